@@ -1,0 +1,6 @@
+''' <summary>
+''' Controls are built in the designer file, where their add order decides how they dock.
+''' </summary>
+Public Class Page_Layout
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class Page_Prep
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Private WithEvents zPageWidth As System.Windows.Forms.TextBox
+    Private WithEvents Label1 As System.Windows.Forms.Label
+    Private WithEvents zPageHeight As System.Windows.Forms.TextBox
+    Private WithEvents Label5 As System.Windows.Forms.Label
+    Private WithEvents LabelTab As System.Windows.Forms.TabPage
+    Friend WithEvents PageLabelsGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents PageEnableText2Chk As System.Windows.Forms.CheckBox
+    Friend WithEvents PageEnableText1Chk As System.Windows.Forms.CheckBox
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents PageEditText2Btn As System.Windows.Forms.Button
+    Friend WithEvents PageEditText1Btn As System.Windows.Forms.Button
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents PageTitleText2 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents PageTitleText1 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents CardLabelsGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents crdTitleText4 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents crdTitleText3 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents crdEnableText4Chk As System.Windows.Forms.CheckBox
+    Friend WithEvents crdEnableText3Chk As System.Windows.Forms.CheckBox
+    Friend WithEvents crdEditText4Btn As System.Windows.Forms.Button
+    Friend WithEvents crdEditText3Btn As System.Windows.Forms.Button
+    Friend WithEvents crdTitleText2 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents crdTitleText1 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents crdEnableText2Chk As System.Windows.Forms.CheckBox
+    Friend WithEvents crdEnableText1Chk As System.Windows.Forms.CheckBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents crdEditText2Btn As System.Windows.Forms.Button
+    Friend WithEvents crdEditText1Btn As System.Windows.Forms.Button
+    Friend WithEvents CardAreasGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents crdTitleView As System.Windows.Forms.Label
+    Friend WithEvents crdTitleCard As System.Windows.Forms.Label
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents crdEnableViewChk As System.Windows.Forms.CheckBox
+    Friend WithEvents crdEditViewBtn As System.Windows.Forms.Button
+    Friend WithEvents crdEditCardBtn As System.Windows.Forms.Button
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents zPageBkgColor As System.Windows.Forms.Button
+End Class

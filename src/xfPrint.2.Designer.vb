@@ -1,0 +1,4 @@
+Partial Class xfPrint
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class xfPrint
+    Inherits System.Windows.Forms.Form
+
+End Class
