@@ -1100,10 +1100,16 @@ Partial Public Class FileManager
 #End Region
 
 #Region "State Interface"
+    Public Sub State_Load(ByVal xDoc As XmlDocument) Implements State.IState.State_Load
+        Me.State_Load(xDoc, State_Node, State_keyPrefix)
+    End Sub
+    Public Sub State_Save(ByVal xDoc As XmlDocument) Implements State.IState.State_Save
+        Me.State_Save(xDoc, State_Node, State_keyPrefix)
+    End Sub
     Public Sub State_Load(ByVal xDoc As XmlDocument, ByVal sNode As String, ByVal keyPrefix As String) Implements State.IState.State_Load
 
         ' Only the sort settings are saved. Loading them does not sort the current lists again.
-        State.xml_LoadProp(mudtProps.SortOrder, Type_SortOrder.Name, keyPrefix & "sort_order", sNode, xDoc)
+        mudtProps.SortOrder = CType(State.xml_GetProp(xDoc, sNode, keyPrefix & "sort_order", Type_SortOrder.Name), Type_SortOrder)
         State.xml_LoadProp(mudtProps.SortReversed, False, keyPrefix & "sort_reversed", sNode, xDoc)
 
     End Sub

@@ -1259,6 +1259,12 @@ NextPath:
 #End Region
 
 #Region "State Members"
+  Public Sub State_Load(ByVal xDoc As System.Xml.XmlDocument) Implements State.IState.State_Load
+    Me.State_Load(xDoc, State_Node, State_keyPrefix)
+  End Sub
+  Public Sub State_Save(ByVal xDoc As System.Xml.XmlDocument) Implements State.IState.State_Save
+    Me.State_Save(xDoc, State_Node, State_keyPrefix)
+  End Sub
   ''' <summary>
   ''' Reads in the sort properties as xml attributes
   ''' </summary>
@@ -1269,7 +1275,7 @@ NextPath:
       ByVal sNode As String, ByVal keyPrefix As String) Implements State.IState.State_Load
 
     'Load sort order.
-    State.xml_LoadProp(mudtProps.SortOrder, Type_SortOrder.Name, keyPrefix & "sort_order", sNode, xDoc)
+    mudtProps.SortOrder = CType(State.xml_GetProp(xDoc, sNode, keyPrefix & "sort_order", Type_SortOrder.Name), Type_SortOrder)
 
     ' The fields are set directly, so nothing is resorted and no ChangedSort is raised until the
     ' next Sort or folder load.

@@ -42,9 +42,9 @@ Public Class MonAdjust
 #Region "New"
     Public Sub New(ByVal VManager As ViewManager)
         mVManager = VManager
-        mVMain = mVManager.View3D(PresData.a_EVBEVELType.Type_Monitor.Main)
-        mVMon2 = mVManager.View3D(PresData.a_EVBEVELType.Type_Monitor.Second)
-        mVMon3 = mVManager.View3D(PresData.a_EVBEVELType.Type_Monitor.Third)
+        mVMain = mVManager.get_View3D(PresData.a_EVBEVELType.Type_Monitor.Main)
+        mVMon2 = mVManager.get_View3D(PresData.a_EVBEVELType.Type_Monitor.Second)
+        mVMon3 = mVManager.get_View3D(PresData.a_EVBEVELType.Type_Monitor.Third)
     End Sub
 #End Region
 

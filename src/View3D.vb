@@ -76,6 +76,13 @@ Partial Public Class View3D
 			.ResumeLayout()
 		End With
 	End Sub
+	Public Sub New(ByVal objBM As belleroLib.Bitmap_GDI, ByVal ViewCtrl As Control)
+		mobjBM = objBM
+		mViewCtrl = ViewCtrl
+		mToolBar = New belleroLib.cShowToolBar
+		mStereoCursor = New StereoCursor(Me)
+		mudtProps.view_Scaling = New PointF(1, 1)
+	End Sub
 #End Region
 
 #Region " props "

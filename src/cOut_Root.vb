@@ -111,6 +111,24 @@ Partial Public Class cOut_Root
         moutReset = outProps.clone
         mflgOut = flg
     End Sub
+    ''' <summary>
+    ''' The reverse of or_Props_Set: the controls' values in a new props object. The element's type
+    ''' and state node and prefix are kept, since the outRootProps setter replaces the whole record.
+    ''' </summary>
+    Public Function or_Props_Get() As outRoot_props
+        Dim outProps As outRoot_props = mOut.outRootProps.clone
+        With outProps
+            .name = root_Name.Text
+            .Size = New SizeF(root_Width.a_Value, root_Height.a_Value)
+            .Margin = root_Margin.m_ToMargin()
+            .Loc = New PointF(root_LocX.a_Value, root_LocY.a_Value)
+            .bkgColor = root_BkgColor.BackColor
+            If root_RotateFlip.SelectedItem IsNot Nothing Then .RotateFlip = System.Enum.Parse(GetType(RotateFlipType), root_RotateFlip.SelectedItem.ToString)
+            If root_RenderUnit.SelectedItem IsNot Nothing Then .render_Unit = System.Enum.Parse(GetType(GraphicsUnit), root_RenderUnit.SelectedItem.ToString)
+            .render_Scaling = root_RenderScaling.a_Value
+        End With
+        Return outProps
+    End Function
 #End Region
 #Region " index name "
     Private Sub root_Name_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles root_Name.TextChanged

@@ -114,6 +114,24 @@ Public Class cOut_View
         mflgOut = lastOutState
     End Sub
 
+    ''' <summary>
+    ''' The reverse of ov_Props_Set: the controls' values in a new props object.
+    ''' </summary>
+    Public Function ov_Props_Get() As outView_props
+        Dim outProps As New outView_props
+        With outProps
+            If view_type.SelectedItem IsNot Nothing Then .view_Type = [Enum].Parse(GetType(PresData.a_EVBEVELType.ViewTypes), view_type.SelectedItem.ToString())
+            If view_leftRotateFlip.SelectedItem IsNot Nothing Then .view_leftRotateFlip = [Enum].Parse(GetType(Drawing.RotateFlipType), view_leftRotateFlip.SelectedItem.ToString())
+            If view_rightRotateFlip.SelectedItem IsNot Nothing Then .view_rightRotateFlip = [Enum].Parse(GetType(Drawing.RotateFlipType), view_rightRotateFlip.SelectedItem.ToString())
+            .spacial_fracStereoCrop = view_crop.m_ToMargin()
+            .spacial_fracStereoShift = New PointF(view_shiftX.a_Value, view_shiftY.a_Value)
+            .spacial_septumWidth = view_septum.a_Value
+            .render_Resolution = New PointF(view_resolutionX.a_Value, view_resolutionY.a_Value)
+            If view_interpolation.SelectedItem IsNot Nothing Then .render_Interpolation = [Enum].Parse(GetType(System.Drawing.Drawing2D.InterpolationMode), view_interpolation.SelectedItem.ToString())
+        End With
+        Return outProps
+    End Function
+
 #Region "set value events"
 
     Private Sub view_type_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles view_type.SelectedValueChanged

@@ -5,6 +5,14 @@ Partial Public Class outOverlay_Grid : Inherits outOverlay
     End Structure
     Private mudtProps As outProps
 
+    ''' <summary>
+    ''' New grids have 10 x 10 intervals with the border on, the same defaults State_Load uses.
+    ''' </summary>
+    Public Sub New()
+        MyBase.New(Type_Overlay.grid)
+        mudtProps.numIntervals = New Point(10, 10)
+        mudtProps.flgBorder = True
+    End Sub
 
     Public Property numIntervals() As Point
         Get

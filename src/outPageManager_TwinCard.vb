@@ -302,7 +302,7 @@ Public Class outPageManager_TwinCard
 			If .overlays.Length > 0 Then
 				State.xml_SetProp(xDoc, StateProps.node_overlay, "numOverlay", .overlays.Length.ToString)
 				For i As Integer = 0 To .overlays.Length - 1 Step 1
-					.Item(i).State_Save(xDoc, StateProps.node_overlay, "ol" & (i + 1).ToString & ".")
+					.overlay(i).State_Save(xDoc, StateProps.node_overlay, "ol" & (i + 1).ToString & ".")
 				Next
 			End If
 		End With

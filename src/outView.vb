@@ -6,6 +6,42 @@ Partial Public Class outView : Inherits outRoot
 
 #Region "initialization and copying"
     ''' <summary>
+    ''' A cross-eye view with no crop, shift or septum, 96 x 96 dpi, an empty overlay list and the
+    ''' grid at its State_Load defaults.
+    ''' </summary>
+    Public Sub New()
+        MyBase.New(Type_out.view)
+        moutProps = New outView_props
+        moutProps.view_Type = ViewTypes.CrossEye
+        moutProps.render_Resolution = New PointF(96, 96)
+        mOverlays = New ArrayList
+        mOverlay_Grid = New outOverlay_Grid
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the source, resolution and interpolation, then renders the source into the buffer
+    ''' that Render draws.
+    ''' </summary>
+    Public Sub LoadRenderToBuff(ByVal objBM As Bitmap_GDI, ByVal dpiX As Single, ByVal dpiY As Single, ByVal interpolation As InterpolationMode)
+        msrcBM = objBM
+        moutProps.render_Resolution = New PointF(dpiX, dpiY)
+        moutProps.render_Interpolation = interpolation
+        RenderToBuffer()
+    End Sub
+
+    ''' <summary>
+    ''' Draws the render buffer into the view's margined area, between Render_Begin and Render_End.
+    ''' </summary>
+    Public Overrides Sub Render(ByVal g As Graphics)
+        Render_Begin(g)
+        If mbm IsNot Nothing Then
+            g.InterpolationMode = moutProps.render_Interpolation
+            g.DrawImage(mbm, New RectangleF(PointF.Empty, MarginedBounds.Size))
+        End If
+        Render_End(g)
+    End Sub
+
+    ''' <summary>
     ''' Sets the base size directly, so the grid overlay keeps its old size. The shadowed Size
     ''' property resizes both.
     ''' </summary>
@@ -398,7 +434,7 @@ Partial Public Class outView : Inherits outRoot
     ''' <summary>
     ''' Draws in pixel page units inside a saved graphics state, after clearing to the back colour.
     ''' </summary>
-    Private Sub Render(ByVal g As Graphics, ByVal destSize As SizeF)
+    Private Overloads Sub Render(ByVal g As Graphics, ByVal destSize As SizeF)
         Dim inchUnits As Boolean = g.PageUnit = GraphicsUnit.Inch
         Dim gs As GraphicsState = g.Save
         g.PageUnit = GraphicsUnit.Pixel
@@ -464,7 +500,7 @@ Partial Public Class outView : Inherits outRoot
     ''' transforms, so those affect only the overlays, which are clipped to the crop and drawn in
     ''' the image's scale and rotate/flip frame.
     ''' </summary>
-    Private Sub Render(ByVal g As Graphics, ByVal VT As ViewTypes, ByVal RP As Bitmap_Root.Type_RenderProps, ByVal destCenterX As Single, ByVal destCenterY As Single)
+    Private Overloads Sub Render(ByVal g As Graphics, ByVal VT As ViewTypes, ByVal RP As Bitmap_Root.Type_RenderProps, ByVal destCenterX As Single, ByVal destCenterY As Single)
         Dim gState As GraphicsState = g.Save
         g.TranslateTransform(destCenterX, destCenterY)
         Me.msrcBM.bm_RenderToGDI(VT, g, RP)
@@ -492,6 +528,43 @@ Partial Public Class outView : Inherits outRoot
     ''' </summary>
     Private Function Render_GetRP_(ByVal srcRect As Rectangle, ByVal destSize As Size) As Type_RP
         Return Render_GetRP_(New RectangleF(srcRect.X, srcRect.Y, srcRect.Width, srcRect.Height), New SizeF(destSize.Width, destSize.Height))
+    End Function
+
+    ''' <summary>
+    ''' Render props for each eye: the stereo crop of the source scaled to fit the eye's pane (half
+    ''' the width less half the septum for the side by side types), centred in the pane and moved
+    ''' by half the stereo shift, to the right for the left eye and to the left for the right eye.
+    ''' </summary>
+    Private Function Render_GetRP_(ByVal srcRect As RectangleF, ByVal destSize As SizeF) As Type_RP
+        Dim paneSize As SizeF = destSize
+        Select Case moutProps.view_Type
+            Case ViewTypes.Parallel, ViewTypes.CrossEye, ViewTypes.PenginL, ViewTypes.PenginR
+                Dim septum As Single = 0
+                If Me.Size.Width > 0 Then septum = moutProps.spacial_septumWidth * destSize.Width / Me.Size.Width
+                paneSize.Width = (destSize.Width - septum) / 2
+        End Select
+        Dim crop As out_Margin = moutProps.spacial_fracStereoCrop
+        Dim cropRect As New RectangleF(srcRect.X + crop.left * srcRect.Width, srcRect.Y + crop.top * srcRect.Height, _
+            srcRect.Width * (1 - crop.left - crop.right), srcRect.Height * (1 - crop.top - crop.bottom))
+        Dim RP As Type_RP
+        RP.RP_Left = Render_GetRP_(cropRect, paneSize, moutProps.view_leftRotateFlip, moutProps.spacial_fracStereoShift.X / 2)
+        RP.RP_Right = Render_GetRP_(cropRect, paneSize, moutProps.view_rightRotateFlip, -moutProps.spacial_fracStereoShift.X / 2)
+        Return RP
+    End Function
+    Private Function Render_GetRP_(ByVal cropRect As RectangleF, ByVal paneSize As SizeF, ByVal rf As RotateFlipType, ByVal fracShiftX As Single) As Bitmap_Root.Type_RenderProps
+        Dim fitSize As SizeF = cropRect.Size
+        ' A quarter turn lays the crop on its side in the pane.
+        If (CInt(rf) And 1) = 1 Then fitSize = New SizeF(cropRect.Height, cropRect.Width)
+        Dim scale As Single = 1
+        If fitSize.Width > 0 And fitSize.Height > 0 Then scale = Math.Min(paneSize.Width / fitSize.Width, paneSize.Height / fitSize.Height)
+        Dim RP As Bitmap_Root.Type_RenderProps = Bitmap_Root.bm_GetRenderPropsDefault(New SizeF(cropRect.Width * scale, cropRect.Height * scale))
+        RP.BkgColor = Me.BackColor
+        RP.RotateFlip = rf
+        RP.Scale = New PointF(scale, scale)
+        RP.CropRect = New RectangleF(cropRect.X * scale, cropRect.Y * scale, cropRect.Width * scale, cropRect.Height * scale)
+        Dim cropCenter As New PointF(cropRect.X + cropRect.Width / 2, cropRect.Y + cropRect.Height / 2)
+        RP.Shift = New PointF(-cropCenter.X * scale + fracShiftX * cropRect.Width * scale, -cropCenter.Y * scale)
+        Return RP
     End Function
 
 #End Region

@@ -47,6 +47,15 @@ Partial Public Class xfPrint
 	Private WithEvents mfPrintProgress As PageProgress
 #End Region
 
+	''' <summary>
+	''' Called by the constructor after InitializeComponent: creates the print document and its
+	''' progress window.
+	''' </summary>
+	Private Sub Init()
+		mPrintDoc = New PrintDocument
+		mfPrintProgress = New PageProgress
+	End Sub
+
 #Region "Print Functions"
 
 #Region "Page Scan"

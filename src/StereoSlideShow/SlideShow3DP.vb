@@ -422,7 +422,7 @@ Public Class SlideShow3DP
         End Select
 
         'send command to toolbar
-        ShowTooBar(False) = cmd
+        ShowTooBar.Show_CurrentCommand(False) = cmd
 
     End Sub
 

@@ -109,10 +109,10 @@ Public Class SlideShow3DPv43
     End Sub
 
     Private Sub init_UserType(ByVal ut As PresData.a_EVBEVELType.Type_User)
-        ' Only user types above Public get the directory menu and the "Save Settings include"
+        ' Only user types above Unregistered get the directory menu and the "Save Settings include"
         ' submenu. State_Save also uses that submenu's visibility to decide whether the directory
         ' and monitor adjustments are written.
-        Dim fFullAuth As Boolean = (ut > PresData.a_EVBEVELType.Type_User.Public)
+        Dim fFullAuth As Boolean = (ut > PresData.a_EVBEVELType.Type_User.Unregistered)
         Me.mnuFile_Directory.Visible = fFullAuth
         Me.mnuFile_sep1.Visible = fFullAuth
         Me.mnuFile_SettingsInc.Visible = fFullAuth
@@ -327,7 +327,7 @@ Public Class SlideShow3DPv43
             Case cShowToolBar.Type_ShowCmd.cmd_GoPrevious
                 Me.Slide_Show(Me.mudtProps.CurIndex - 1)
         End Select
-        Me.ShowTooBar.SetShowCmd(False) = cmd
+        Me.ShowTooBar.Show_CurrentCommand(False) = cmd
     End Sub
 
     Private Sub Show_StartStop()

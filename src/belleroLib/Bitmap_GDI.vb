@@ -3,7 +3,6 @@ Option Explicit On
 
 Imports System.Drawing
 Imports System.Math
-Imports _Imaging = belleroLib._Imaging
 
 Namespace belleroLib
 
@@ -81,7 +80,7 @@ Public Class Bitmap_GDI
     ''' <summary>
     ''' Update
     ''' </summary>
-    Private Function Load(ByRef bm As Bitmap, _
+    Private Overloads Function Load(ByRef bm As Bitmap, _
                           ByVal LeftOrRight As PresData.a_EVBEVELType.ViewLeftOrRight) As Boolean
 
         'if loading failed
@@ -442,6 +441,37 @@ Public Class Bitmap_GDI
 
         End Select
         Return flgResult
+    End Function
+
+    ''' <summary>
+    ''' Render a view type into a new bitmap of the given size. Each view is scaled to fit its
+    ''' part of the bitmap, a half for the side by side types, and centred there. Returns Nothing
+    ''' when nothing is loaded, the size is empty or the view type does not render.
+    ''' </summary>
+    Public Function bm_RenderToBitmap(ByVal sz As Size, ByVal ViewType As PresData.a_EVBEVELType.ViewTypes) As Bitmap
+        If Not mflgInit Or sz.Width <= 0 Or sz.Height <= 0 Then Return Nothing
+        Dim destSize As New SizeF(sz.Width, sz.Height)
+        If ViewType = PresData.a_EVBEVELType.ViewTypes.Parallel Or ViewType = PresData.a_EVBEVELType.ViewTypes.CrossEye Then
+            destSize.Width = destSize.Width / 2
+        End If
+        Dim srcSize As SizeF = BoundingRect.Size
+        Dim rcFit As Rectangle = GetRectFittedToDest(srcSize, destSize)
+        Dim RP As Type_RenderProps = bm_GetRenderPropsDefault(New SizeF(rcFit.Width, rcFit.Height))
+        RP.Scale = New PointF(CSng(rcFit.Width / srcSize.Width), CSng(rcFit.Height / srcSize.Height))
+
+        Dim bm As New Bitmap(sz.Width, sz.Height)
+        Dim flgResult As Boolean
+        Using g As Graphics = Graphics.FromImage(bm)
+            g.Clear(RP.BkgColor)
+            ' The views are drawn centred on the origin, so the origin is moved to the centre.
+            g.TranslateTransform(CSng(sz.Width / 2), CSng(sz.Height / 2))
+            flgResult = bm_RenderToGDI(ViewType, g, RP)
+        End Using
+        If Not flgResult Then
+            bm.Dispose()
+            Return Nothing
+        End If
+        Return bm
     End Function
 
     ''' <summary>

@@ -420,6 +420,18 @@ Namespace belleroLib
 			Return bm_GetRenderPropsDefault(New SizeF(sz.Width, sz.Height))
 		End Function
 
+		'Given a BitmapSize, return the default render properties: no transform, cropped to the
+		'bitmap drawn centred on the origin
+		Public Shared Function bm_GetRenderPropsDefault(ByVal sz As SizeF) As Type_RenderProps
+			Dim RP As New Type_RenderProps
+			RP.IsInit = True
+			RP.BkgColor = Color.Black
+			RP.RotateFlip = RotateFlipType.RotateNoneFlipNone
+			RP.CropRect = New RectangleF(-sz.Width / 2, -sz.Height / 2, sz.Width, sz.Height)
+			RP.Scale = New PointF(1, 1)
+			Return RP
+		End Function
+
 		Public Shared Function bm_GetAlign(ByVal bmSize As Size, ByVal LeftOrRight As PresData.a_EVBEVELType.ViewLeftOrRight) As Bitmap
 
 			' The layout is in percentages of bmSize. The caller owns the returned bitmap.

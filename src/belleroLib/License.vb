@@ -1,7 +1,7 @@
 Imports System.Security.Cryptography
 Imports System.Text
 Imports System.Xml
-Imports belleroLib.PresData
+Imports PresData
 Imports System.Windows.Forms
 
 
