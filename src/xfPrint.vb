@@ -48,6 +48,18 @@ Partial Public Class xfPrint
 #End Region
 
 	''' <summary>
+	''' The number of slides in the file set that is printed.
+	''' </summary>
+	Public Property NumSlides() As Integer
+		Get
+			Return mudtProps.NumSlides
+		End Get
+		Set(ByVal Value As Integer)
+			mudtProps.NumSlides = Value
+		End Set
+	End Property
+
+	''' <summary>
 	''' Called by the constructor after InitializeComponent: creates the print document and its
 	''' progress window.
 	''' </summary>

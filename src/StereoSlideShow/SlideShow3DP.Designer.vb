@@ -62,6 +62,10 @@ Partial Class SlideShow3DP
     Friend WithEvents mnuFile_Options_AllImageFiles As System.Windows.Forms.MenuItem
     Friend WithEvents mnuFile_Options_StereoImageFilesOnly As System.Windows.Forms.MenuItem
     Friend WithEvents mnuFile_sep3 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuFile_Print As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuFile_PageLayout As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuView_Overlays As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuView_ViewProps As System.Windows.Forms.MenuItem
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
@@ -82,6 +86,8 @@ Partial Class SlideShow3DP
         Me.mnuFile_sep2 = New System.Windows.Forms.MenuItem
         Me.mnuFile_Options = New System.Windows.Forms.MenuItem
         Me.mnuFile_sep3 = New System.Windows.Forms.MenuItem
+        Me.mnuFile_Print = New System.Windows.Forms.MenuItem
+        Me.mnuFile_PageLayout = New System.Windows.Forms.MenuItem
         Me.mnuFile_Exit = New System.Windows.Forms.MenuItem
         Me.mnuView = New System.Windows.Forms.MenuItem
         Me.mnuView_FullScreen = New System.Windows.Forms.MenuItem
@@ -91,6 +97,8 @@ Partial Class SlideShow3DP
         Me.mnuView_3rdMonitor = New System.Windows.Forms.MenuItem
         Me.mnuView_sep2 = New System.Windows.Forms.MenuItem
         Me.mnuView_Alignment = New System.Windows.Forms.MenuItem
+        Me.mnuView_Overlays = New System.Windows.Forms.MenuItem
+        Me.mnuView_ViewProps = New System.Windows.Forms.MenuItem
         Me.mnuShow = New System.Windows.Forms.MenuItem
         Me.mnuShow_Next = New System.Windows.Forms.MenuItem
         Me.mnuShow_Previous = New System.Windows.Forms.MenuItem
@@ -149,7 +157,7 @@ Partial Class SlideShow3DP
         'nmuFile
         '
         Me.nmuFile.Index = 0
-        Me.nmuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile_Directory, Me.mnuFile_sep1, Me.mnuFile_SaveSettings, Me.mnuFile_SaveSettingsOnExit, Me.mnuFile_SettingsInc, Me.mnuFile_sep2, Me.mnuFile_Options, Me.mnuFile_sep3, Me.mnuFile_Exit})
+        Me.nmuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile_Directory, Me.mnuFile_sep1, Me.mnuFile_SaveSettings, Me.mnuFile_SaveSettingsOnExit, Me.mnuFile_SettingsInc, Me.mnuFile_sep2, Me.mnuFile_Options, Me.mnuFile_Print, Me.mnuFile_PageLayout, Me.mnuFile_sep3, Me.mnuFile_Exit})
         Me.nmuFile.Text = "&File"
         '
         'mnuFile_Directory
@@ -204,20 +212,30 @@ Partial Class SlideShow3DP
         Me.mnuFile_Options.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile_Options_AllImageFiles, Me.mnuFile_Options_StereoImageFilesOnly})
         Me.mnuFile_Options.Text = "Options"
         '
+        'mnuFile_Print
+        '
+        Me.mnuFile_Print.Index = 7
+        Me.mnuFile_Print.Text = "&Print..."
+        '
+        'mnuFile_PageLayout
+        '
+        Me.mnuFile_PageLayout.Index = 8
+        Me.mnuFile_PageLayout.Text = "Page &Layout..."
+        '
         'mnuFile_sep3
         '
-        Me.mnuFile_sep3.Index = 7
+        Me.mnuFile_sep3.Index = 9
         Me.mnuFile_sep3.Text = "-"
         '
         'mnuFile_Exit
         '
-        Me.mnuFile_Exit.Index = 8
+        Me.mnuFile_Exit.Index = 10
         Me.mnuFile_Exit.Text = "&Exit"
         '
         'mnuView
         '
         Me.mnuView.Index = 1
-        Me.mnuView.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuView_FullScreen, Me.mnuView_sep1, Me.mnuView_MainView, Me.mnuView_2ndMonitor, Me.mnuView_3rdMonitor, Me.mnuView_sep2, Me.mnuView_Alignment})
+        Me.mnuView.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuView_FullScreen, Me.mnuView_sep1, Me.mnuView_MainView, Me.mnuView_2ndMonitor, Me.mnuView_3rdMonitor, Me.mnuView_sep2, Me.mnuView_Alignment, Me.mnuView_Overlays, Me.mnuView_ViewProps})
         Me.mnuView.Text = "&View"
         '
         'mnuView_FullScreen
@@ -255,6 +273,16 @@ Partial Class SlideShow3DP
         Me.mnuView_Alignment.Index = 6
         Me.mnuView_Alignment.Shortcut = System.Windows.Forms.Shortcut.CtrlM
         Me.mnuView_Alignment.Text = "&Adjust monitors..."
+        '
+        'mnuView_Overlays
+        '
+        Me.mnuView_Overlays.Index = 7
+        Me.mnuView_Overlays.Text = "&Overlays..."
+        '
+        'mnuView_ViewProps
+        '
+        Me.mnuView_ViewProps.Index = 8
+        Me.mnuView_ViewProps.Text = "View &Properties..."
         '
         'mnuShow
         '

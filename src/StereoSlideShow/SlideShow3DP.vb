@@ -797,6 +797,40 @@ Public Class SlideShow3DP
     Private Sub mnuHelp_Registration_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelp_Registration.Click
         Me.Dialog_Registration()
     End Sub
+    Private Sub mnuFile_Print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFile_Print.Click
+        Dim dlg As New xfPrint
+        dlg.NumSlides = mobjFM.Files_Count
+        dlg.ShowDialog(Me)
+        dlg.Dispose()
+    End Sub
+    Private Sub mnuFile_PageLayout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFile_PageLayout.Click
+        Dim pm As New PageManager
+        pm.SelectTab(PageManager.Type_PageOut.Print)
+        pm.ShowDialog()
+        pm.Dispose()
+    End Sub
+    ''' <summary>
+    ''' The current slide as a pair, loaded the way the slide show loads it.
+    ''' </summary>
+    Private Function CurrentSlideBM() As belleroLib.Bitmap_GDI
+        Dim objBM As New belleroLib.Bitmap_GDI
+        Dim file As String = mobjFM.Cur_Path
+        If file <> "" Then objBM.Load(file, File_IsType(file, Type_FileExt.StereoRL))
+        Return objBM
+    End Function
+    Private Sub mnuView_Overlays_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuView_Overlays.Click
+        Dim dlg As New fOutOverlay
+        dlg.objBM = CurrentSlideBM()
+        dlg.ShowDialog(Me)
+        dlg.Dispose()
+    End Sub
+    Private Sub mnuView_ViewProps_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuView_ViewProps.Click
+        Dim view As New outView
+        view.LoadRenderToBuff(CurrentSlideBM())
+        Dim dlg As New fViewRoot(view)
+        dlg.ShowDialog(Me)
+        dlg.Dispose()
+    End Sub
 #End Region
 
 
