@@ -35,6 +35,7 @@ Implements System.IDisposable
     Public Sub New()
         Dim szDLgSize As New Size()
 
+        mPage_Prep = New Page_Prep
         mPage_Print = New Page_Print(mPage_Prep)
         mProgress = New PageProgress
 
@@ -85,6 +86,27 @@ Implements System.IDisposable
         mPage_Layout.Close()
     End Sub
 
+    ''' <summary>
+    ''' Shows the progress window for each printed page and hides it when printing ends (PageNum 0).
+    ''' </summary>
+    Private Sub mPage_Print__Printing(ByVal PageNum As Integer, ByVal PagesTotal As Integer) Handles mPage_Print.pp_Printing
+        If PageNum = 0 Then
+            mProgress.Hide()
+            Exit Sub
+        End If
+        With mProgress
+            If Not .Visible Then
+                .Reset()
+                .PrintState = PageProgress.Type_PrintState.Printing
+                .Show(mPage_Layout)
+            End If
+            .PagesTotal = PagesTotal
+            .PageNum = PageNum
+            .SlidesTotal = mPage_Prep.pp_NumSlidesOnPage(PageNum)
+            .Refresh()
+        End With
+    End Sub
+
     Private Sub mPage_Prep__Rendering(ByVal SlideTitle As String, ByVal SlideNum As Integer) Handles mPage_Prep.a_Rendering
         With mProgress
             .SlideNum = SlideNum
@@ -98,7 +120,17 @@ Implements System.IDisposable
 #Region "Public Access"
 
     Public Sub Dispose() Implements System.IDisposable.Dispose
+        ' The layout form owns Page_Prep and Page_Print as child controls and disposes them too.
+        mPage_Layout.Dispose()
+        mProgress.Dispose()
     End Sub
+
+    ''' <summary>Number of slides in the current file set, handed on to Page_Prep.</summary>
+    Public WriteOnly Property NumSlides() As Integer
+        Set(ByVal Value As Integer)
+            mPage_Prep.pp_NumSlides = Value
+        End Set
+    End Property
 
     Public Sub ShowDialog()
         mPage_Layout.ShowDialog()

@@ -30,17 +30,25 @@ Partial Public Class Page_Prep
 #Region "   Form_Layout Events"
 
     Private Sub Init()
+        mudtProps.Labels = New Type_LabelEx() {}
         InitCBO()
         Me.Name = ""
         '   Initialize the properties structure and get important values
         mudtProps.Preview_FirstGroupSlideEx = Get_1stGroupSlideOnPage(1)
+        ' From here on the preview draws; the first refresh makes the buffer that Preview_Paint shows.
+        mflgInit = True
+        Preview_PrepPageCount()
+        PreviewRefresh(True)
     End Sub
 
     ''' <summary>
-    ''' AddRange appends, so this must run only once per form or the lists repeat. Enum.GetNames
-    ''' lists the names in order of their values.
+    ''' The image lists are filled on the first call only, since AddRange appends; every call
+    ''' reloads the print styles from the settings file. Enum.GetNames lists the names in order of
+    ''' their values.
     ''' </summary>
     Private Sub InitCBO()
+        State.xml_Load(mCONFIGFILE, AddressOf DataList)
+        If Me.imgViewTypeCBO.Items.Count > 0 Then Exit Sub
         '   We want to display the names of the view modes in the combobox
         '   on the display, to do that we have to set their enumerated 
         '   list to the list of view mode names.
@@ -115,6 +123,8 @@ Partial Public Class Page_Prep
         '   multiple copies of the data
         Dim NumSlides As Integer = pp_NumRows * pp_NumColumns
         Dim NumCopies As Integer = pp_NumDataCopies
+        ' The total already holds every copy; a page holds a full layout, the last one what is left.
+        Return Math.Max(0, Math.Min(NumSlides, pp_NumSlidesTotal - (PageNum - 1) * NumSlides))
     End Function
 
     Public Function pp_NumSlidesOnPage() As Integer
@@ -126,7 +136,19 @@ Partial Public Class Page_Prep
             '   Returns the number of slides that actually show up on the printed
             '   page.  This includes the multiple copies of the data as well
             '   as the actual number of slides
+            Return mudtProps.NumSlides
         End Get
+    End Property
+
+    ''' <summary>
+    ''' The slides of the program's file set: one group, whose slides the starting-slide list offers.
+    ''' </summary>
+    Public WriteOnly Property pp_NumSlides() As Integer
+        Set(ByVal Value As Integer)
+            DataGroupingCBO.Items.Clear()
+            DataGroupingCBO.Items.Add(New NumNameValue(1, "all slides", CObj(Value)))
+            DataGroupingCBO.SelectedIndex = 0
+        End Set
     End Property
 
     Public Sub pp_Preview_Refresh()
@@ -307,11 +329,12 @@ Partial Public Class Page_Prep
 
     Private Sub zPageWidth_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zPageWidth.Validated
+        zLayoutChange(True)
     End Sub
 
     Private Sub zPageWidth_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
         Handles zPageWidth.Validating
-        zValidateTextBox(Me.zPageViewLeft, e)
+        zValidateTextBox(Me.zPageWidth, e)
     End Sub
 
     Private Sub zPageWidth_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
@@ -321,11 +344,12 @@ Partial Public Class Page_Prep
 
     Private Sub zPageHeight_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zPageHeight.Validated
+        zLayoutChange(True)
     End Sub
 
     Private Sub zPageHeight_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
         Handles zPageHeight.Validating
-        zValidateTextBox(Me.zPageViewLeft, e)
+        zValidateTextBox(Me.zPageHeight, e)
     End Sub
 
     Private Sub zPageHeight_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
@@ -335,6 +359,7 @@ Partial Public Class Page_Prep
 
     Private Sub zPageViewLeft_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zPageViewLeft.Validated
+        zLayoutChange(True)
     End Sub
 
     Private Sub zPageViewLeft_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -349,6 +374,7 @@ Partial Public Class Page_Prep
 
     Private Sub zPageViewTop_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zPageViewTop.Validated
+        zLayoutChange(True)
     End Sub
 
     Private Sub zPageViewTop_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -363,6 +389,7 @@ Partial Public Class Page_Prep
 
     Private Sub zPageViewWidth_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zPageViewWidth.Validated
+        zLayoutChange(True)
     End Sub
 
     Private Sub zPageViewWidth_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -377,6 +404,7 @@ Partial Public Class Page_Prep
 
     Private Sub zPageViewHeight_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zPageViewHeight.Validated
+        zLayoutChange(True)
     End Sub
 
     Private Sub zPageViewHeight_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -392,15 +420,18 @@ Partial Public Class Page_Prep
     Private Sub zNumCols_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zNumCols.ValueChanged
         Preview_PrepPageCount()
+        zLayoutChange(True)
     End Sub
 
     Private Sub zNumRows_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zNumRows.ValueChanged
         Preview_PrepPageCount()
+        zLayoutChange(True)
     End Sub
 
     Private Sub zCardLeft_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zCardLeft.Validated
+        zLayoutChange(True)
     End Sub
 
     Private Sub zCardLeft_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -415,6 +446,7 @@ Partial Public Class Page_Prep
 
     Private Sub zCardTop_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zCardTop.Validated
+        zLayoutChange(True)
     End Sub
 
     Private Sub zCardTop_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -429,6 +461,8 @@ Partial Public Class Page_Prep
 
     Private Sub zCardWidth_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zCardWidth.Validated
+        ChangedCardSize()
+        zLayoutChange(True)
     End Sub
 
     Private Sub zCardWidth_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -443,6 +477,8 @@ Partial Public Class Page_Prep
 
     Private Sub zCardHeight_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zCardHeight.Validated
+        ChangedCardSize()
+        zLayoutChange(True)
     End Sub
 
     Private Sub zCardHeight_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -455,11 +491,13 @@ Partial Public Class Page_Prep
         zValidateAsDigit(e)
     End Sub
 
-    Private Sub PageEnableText1Chk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PageEnableText1Chk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles PageEnableText1Chk.CheckedChanged
         PageEnableText(1, Me.PageEnableText1Chk.Checked)
     End Sub
 
-    Private Sub PageEnableText2Chk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PageEnableText2Chk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles PageEnableText2Chk.CheckedChanged
         PageEnableText(2, Me.PageEnableText2Chk.Checked)
     End Sub
 
@@ -474,7 +512,8 @@ Partial Public Class Page_Prep
         lbl.Enabled = flgEnabled
     End Sub
 
-    Private Sub PageEditText1Btn_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PageEditText1Btn_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles PageEditText1Btn.Click
         ' The mode is set before the dialog opens because mfPrintText__Changed picks the target
         ' label from it. Resetting it to None afterwards means any later _Changed event stores
         ' nothing.
@@ -487,7 +526,8 @@ Partial Public Class Page_Prep
         mEditTextMode = Type_EditTextMode.None
     End Sub
 
-    Private Sub PageEditText2Btn_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PageEditText2Btn_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles PageEditText2Btn.Click
         mEditTextMode = Type_EditTextMode.PageText2
         mfPrintText = New fPrintText(PageLabel(2))
         mfPrintText.ShowDialog()
@@ -532,24 +572,29 @@ Partial Public Class Page_Prep
         End If
     End Sub
 
-    Private Sub crdEnableViewChk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub crdEnableViewChk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles crdEnableViewChk.CheckedChanged
         DataIsDirty = True
         PreviewRefresh(True)
     End Sub
 
-    Private Sub crdEnableText1Chk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub crdEnableText1Chk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles crdEnableText1Chk.CheckedChanged
         crdEnableText(1, Me.crdEnableText1Chk.Checked)
     End Sub
 
-    Private Sub crdEnableText2Chk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub crdEnableText2Chk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles crdEnableText2Chk.CheckedChanged
         crdEnableText(2, Me.crdEnableText2Chk.Checked)
     End Sub
 
-    Private Sub crdEnableText3Chk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub crdEnableText3Chk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles crdEnableText3Chk.CheckedChanged
         crdEnableText(3, Me.crdEnableText3Chk.Checked)
     End Sub
 
-    Private Sub crdEnableText4Chk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub crdEnableText4Chk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles crdEnableText4Chk.CheckedChanged
         crdEnableText(4, Me.crdEnableText4Chk.Checked)
     End Sub
 
@@ -566,15 +611,18 @@ Partial Public Class Page_Prep
         PreviewRefresh(True)
     End Sub
 
-    Private Sub crdEditCardBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub crdEditCardBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles crdEditCardBtn.Click
         Me.TabControl.SelectedTab = PageTab
     End Sub
 
-    Private Sub crdEditViewBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub crdEditViewBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles crdEditViewBtn.Click
         Me.TabControl.SelectedTab = ViewTab
     End Sub
 
-    Private Sub crdEditText1Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub crdEditText1Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles crdEditText1Btn.Click
         mEditTextMode = Type_EditTextMode.CardText1
         mfPrintText = New fPrintText(CardLabel(1))
         mfPrintText.txtFormTitle = "Card label 1"
@@ -586,7 +634,8 @@ Partial Public Class Page_Prep
         mEditTextMode = Type_EditTextMode.None
     End Sub
 
-    Private Sub crdEditText2Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub crdEditText2Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles crdEditText2Btn.Click
         mEditTextMode = Type_EditTextMode.CardText2
         mfPrintText = New fPrintText(CardLabel(2))
         mfPrintText.ShowDialog()
@@ -594,7 +643,8 @@ Partial Public Class Page_Prep
         mEditTextMode = Type_EditTextMode.None
     End Sub
 
-    Private Sub crdEditText3Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub crdEditText3Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles crdEditText3Btn.Click
         mEditTextMode = Type_EditTextMode.CardText3
         mfPrintText = New fPrintText(CardLabel(3))
         mfPrintText.ShowDialog()
@@ -602,7 +652,8 @@ Partial Public Class Page_Prep
         mEditTextMode = Type_EditTextMode.None
     End Sub
 
-    Private Sub crdEditText4Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub crdEditText4Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles crdEditText4Btn.Click
         mEditTextMode = Type_EditTextMode.CardText4
         mfPrintText = New fPrintText(CardLabel(4))
         mfPrintText.ShowDialog()
@@ -694,6 +745,7 @@ Partial Public Class Page_Prep
 
     Private Sub zViewLeft_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zViewLeft.Validated
+        zLayoutChange(True)
     End Sub
 
     Private Sub zViewLeft_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -708,6 +760,7 @@ Partial Public Class Page_Prep
 
     Private Sub zViewTop_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zViewTop.Validated
+        zLayoutChange(True)
     End Sub
 
     Private Sub zViewTop_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -720,19 +773,26 @@ Partial Public Class Page_Prep
         zValidateAsDigit(e)
     End Sub
 
-    Private Sub zViewWidth_Validated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub zViewWidth_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles zViewWidth.Validated
+        ChangedViewSize()
+        zLayoutChange(True)
     End Sub
 
-    Private Sub zViewWidth_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub zViewWidth_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
+        Handles zViewWidth.Validating
         zValidateTextBox(Me.zViewWidth, e)
     End Sub
 
-    Private Sub zViewWidth_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub zViewWidth_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
+        Handles zViewWidth.KeyPress
         zValidateAsDigit(e)
     End Sub
 
     Private Sub zViewHeight_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zViewHeight.Validated
+        ChangedViewSize()
+        zLayoutChange(True)
     End Sub
 
     Private Sub zViewHeight_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -747,6 +807,7 @@ Partial Public Class Page_Prep
 
     Private Sub zViewSeptum_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zViewSeptum.Validated
+        zLayoutChange(True)
     End Sub
 
     Private Sub zViewSeptum_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -968,7 +1029,16 @@ Partial Public Class Page_Prep
 
     Private Function zValidateTextBox( _
     ByRef tb As TextBox, ByRef e As System.ComponentModel.CancelEventArgs) As Boolean
-
+        '   A size or position is a whole number of hundredths of an inch; anything else keeps the
+        '   focus in the box and marks it
+        Dim Value As Integer
+        If Integer.TryParse(tb.Text, Globalization.NumberStyles.None, Nothing, Value) Then
+            ErrorProvider.SetError(tb, "")
+            Return True
+        End If
+        ErrorProvider.SetError(tb, "Enter a whole number (hundredths of an inch)")
+        e.Cancel = True
+        Return False
     End Function
 
     ''' <summary>
@@ -1050,6 +1120,7 @@ Partial Public Class Page_Prep
     Handles DataSelectorCBO.SelectedIndexChanged
         Dim sText As String
         sText = Me.DataSelectorCBO.SelectedItem.ToString
+        DataLoad(DataID)
     End Sub
 
     Private Sub DataSelectorCBO_TextChanged( _
@@ -1069,6 +1140,14 @@ Partial Public Class Page_Prep
 
         '   Grab the selection that the user made
         NumGroup = CType(Me.DataGroupingCBO.SelectedItem, NumNameValue)
+        '   Its slides are the ones to start with
+        Me.DataStartingSlideCBO.Items.Clear()
+        For i As Integer = 1 To CInt(NumGroup.Value)
+            Me.DataStartingSlideCBO.Items.Add(i)
+        Next
+        If Me.DataStartingSlideCBO.Items.Count > 0 Then Me.DataStartingSlideCBO.SelectedIndex = 0
+        Preview_PrepPageCount()
+        PreviewRefresh(True)
     End Sub
 
     Private Sub DataStartingSlideCBO_SelectedIndexChanged( _
@@ -1100,6 +1179,8 @@ Partial Public Class Page_Prep
 
     Public ReadOnly Property DataID() As Integer
         Get
+            '   The print style's place in the selector
+            Return Me.DataSelectorCBO.SelectedIndex
         End Get
     End Property
 

@@ -82,7 +82,15 @@ Partial Public Class Page_Prep
     '    This routine gets the next slide that needs to be printed from a GroupSlide structure
 
     Private Function DataGetNextGroupSlide(ByRef GroupSlideEx As Type_GroupSlideExProps) As Type_GroupSlideExProps
-
+        Dim udtNext As Type_GroupSlideExProps = GroupSlideEx
+        ' Each slide is printed DataCopy times in a row; after its last copy the next slide starts
+        ' again at copy 1, the same step Get_1stGroupSlideOnPage counts.
+        If udtNext.CopyCount < DataCopy.Value Then
+            udtNext.CopyCount += 1
+        Else
+            udtNext.CopyCount = 1
+        End If
+        Return udtNext
     End Function
 
 #End Region
@@ -96,10 +104,88 @@ Partial Public Class Page_Prep
     Public Sub DataLoad(ByVal ID As Integer)
 
         For Each itm As String In DataSelectorCBO.Items
-
+            If DataSelectorCBO.Items.IndexOf(itm) = ID Then
+                DataName = itm
+                ' Setting the controls redraws nothing until the whole style is in place.
+                mflgInit = False
+                State.xml_Load(mCONFIGFILE, AddressOf DataLoad)
+                mflgInit = True
+                Preview_PrepPageCount()
+                PreviewRefresh(True)
+                DataIsDirty = False
+            End If
 
         Next
 
+    End Sub
+
+    '   Print styles are kept in the program's settings file, one node per style, each control's
+    '   value under the control's name.
+    Private Const mCONFIGFILE As String = "SlideShow3DP.config"
+    Private Const mSTYLENODE As String = "PageLayoutStyle_"
+
+    Private Function DataNode(ByVal sName As String) As String
+        Return mSTYLENODE & Xml.XmlConvert.EncodeLocalName(sName)
+    End Function
+
+    '   The controls whose values make up a print style
+    Private Function DataControls() As Control()
+        Return New Control() {DataDescription, DataCopy, zPageWidth, zPageHeight, zPageBkgColor, _
+          zPageViewLeft, zPageViewTop, zPageViewWidth, zPageViewHeight, zNumCols, zNumRows, _
+          zCardWidth, zCardHeight, zCardLeft, zCardTop, crdBorderVisible, crdBorderColor, crdBorderWidth, _
+          crdBkgColor, crdEnableViewChk, zViewLeft, zViewTop, zViewWidth, zViewHeight, zViewSeptum, _
+          imgViewTypeCBO, imgRotateCBO, imgFlipCBO, imgFrameVisible, imgFrameColor, imgFrameWidth}
+    End Function
+
+    Private Sub DataList(ByVal xDoc As Xml.XmlDocument)
+        DataSelectorCBO.Items.Clear()
+        For Each xNode As Xml.XmlNode In xDoc.DocumentElement.ChildNodes
+            If xNode.Name.StartsWith(mSTYLENODE) Then
+                DataSelectorCBO.Items.Add(State.xml_GetProp(xDoc, xNode.Name, "Name", ""))
+            End If
+        Next
+    End Sub
+
+    Private Sub DataLoad(ByVal xDoc As Xml.XmlDocument)
+        Dim sNode As String = DataNode(DataName)
+        For Each ctrl As Control In DataControls()
+            Dim sValue As String = State.xml_GetProp(xDoc, sNode, ctrl.Name)
+            If sValue Is Nothing Then
+            ElseIf TypeOf ctrl Is NumericUpDown Then
+                CType(ctrl, NumericUpDown).Value = CDec(sValue)
+            ElseIf TypeOf ctrl Is CheckBox Then
+                CType(ctrl, CheckBox).Checked = CBool(sValue)
+            ElseIf TypeOf ctrl Is ComboBox Then
+                CType(ctrl, ComboBox).SelectedIndex = CInt(sValue)
+            ElseIf TypeOf ctrl Is Button Then
+                ctrl.BackColor = Color.FromArgb(CInt(sValue))
+            Else
+                ctrl.Text = sValue
+            End If
+        Next
+    End Sub
+
+    Private Sub DataSave(ByVal xDoc As Xml.XmlDocument)
+        Dim sNode As String = DataNode(DataName)
+        State.xml_SetProp(xDoc, sNode, "Name", DataName)
+        For Each ctrl As Control In DataControls()
+            If TypeOf ctrl Is NumericUpDown Then
+                State.xml_SetProp(xDoc, sNode, ctrl.Name, CType(ctrl, NumericUpDown).Value.ToString)
+            ElseIf TypeOf ctrl Is CheckBox Then
+                State.xml_SetProp(xDoc, sNode, ctrl.Name, CType(ctrl, CheckBox).Checked.ToString)
+            ElseIf TypeOf ctrl Is ComboBox Then
+                State.xml_SetProp(xDoc, sNode, ctrl.Name, CType(ctrl, ComboBox).SelectedIndex.ToString)
+            ElseIf TypeOf ctrl Is Button Then
+                State.xml_SetProp(xDoc, sNode, ctrl.Name, ctrl.BackColor.ToArgb.ToString)
+            Else
+                State.xml_SetProp(xDoc, sNode, ctrl.Name, ctrl.Text)
+            End If
+        Next
+    End Sub
+
+    Private Sub DataRemove(ByVal xDoc As Xml.XmlDocument)
+        Dim xNode As Xml.XmlNode = xDoc.DocumentElement.SelectSingleNode(DataNode(DataName))
+        If xNode IsNot Nothing Then xDoc.DocumentElement.RemoveChild(xNode)
     End Sub
     '--------------------------------------------------------------------------------
     '  DataValidate
@@ -156,14 +242,25 @@ Partial Public Class Page_Prep
     '  11:53:54 AM 1/17/2009
 
     Private Sub DataBTNSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataBTNSave.Click
-
+        '   A style is saved under its name; a blank name cannot be saved
+        If DataName = "" Then Exit Sub
+        State.xml_Save(mCONFIGFILE, AddressOf DataSave)
+        If Not DataSelectorCBO.Items.Contains(DataName) Then DataSelectorCBO.Items.Add(DataName)
+        DataIsDirty = False
     End Sub
     '--------------------------------------------------------------------------------
     '  DataBTNSaveAsNew_Click
     '  11:55:32 AM 1/17/2009
 
     Private Sub DataBTNSaveAsNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataBTNSaveAsNew.Click
-
+        '   A name already in use gets the first free number appended
+        Dim sName As String = DataName
+        Dim i As Integer = 1
+        Do While DataSelectorCBO.Items.Contains(DataName)
+            i += 1
+            DataSelectorCBO.Text = sName & " " & i.ToString
+        Loop
+        DataBTNSave_Click(sender, e)
     End Sub
     '--------------------------------------------------------------------------------
     '  DataBTNRemove_Click
@@ -179,6 +276,7 @@ Partial Public Class Page_Prep
         ' Only a Yes answer reloads the list and blanks the selection; No leaves the form
         ' untouched.
         If MessageBox.Show(prompt, "Print Style Removal", MessageBoxButtons.YesNo) = DialogResult.Yes Then
+            State.xml_Save(mCONFIGFILE, AddressOf DataRemove)
 
             '--------------------------------------------
             '  Reload the combo box with all the items in the database
@@ -228,7 +326,8 @@ Partial Public Class Page_Prep
     '  & Caluculate slides total number of pages 
     '-----------------------------------
     mudtProps.NumSlides = 0
-    Dim NumSlidesOnLayout As Integer
+    ' The slides from the starting slide to the end of the group
+    Dim NumSlidesOnLayout As Integer = DataStartingSlideCBO.Items.Count - Math.Max(0, DataStartingSlideCBO.SelectedIndex)
 
     Do While NumSlidesOnLayout > 0
       mudtProps.NumSlides = mudtProps.NumSlides + 1
@@ -309,6 +408,8 @@ Partial Public Class Page_Prep
       ' buffer that fits it.
       mPreviewViewBuffer = New Bitmap(Preview.Width, Preview.Height)
       g = Graphics.FromImage(mPreviewViewBuffer)
+      Page_Draw(g, mudtProps.Preview_FirstGroupSlideEx, RenderProps)
+      g.Dispose()
     End If
 
     RenderProps.flgShowImages = False
@@ -320,6 +421,8 @@ Partial Public Class Page_Prep
     mPreviewBuffer = mPreviewViewBuffer
 
     g = Graphics.FromImage(mPreviewBuffer)
+    Page_Draw(g, mudtProps.Preview_FirstGroupSlideEx, RenderProps)
+    g.Dispose()
 
     '  Update form
     Preview.Invalidate()
@@ -476,7 +579,11 @@ Partial Public Class Page_Prep
                 '    x,y offset of card
                 CardStackIndex += 1
 
+                RaiseEvent a_Rendering("copy " & GroupSlideEx.CopyCount.ToString, CardStackIndex)
                 If PrintRowsFirst Then
+                    Page_DrawCard(g, RenderProps, ColIndex, RowIndex)
+                Else
+                    Page_DrawCard(g, RenderProps, RowIndex, ColIndex)
                 End If
 
                 ' Find the next slide
@@ -533,6 +640,7 @@ Partial Public Class Page_Prep
         Dim CardTop As Single
         CardTop = PageOrigin.Y + CType(RowIndex * CardHeight, Integer)
         g.TranslateTransform(CardLeft, CardTop)
+        Page_DrawCard(g, RenderProps)
 
         '  Restore Graphics original state
         g.Restore(WhatToDrawNowState)

@@ -2,7 +2,7 @@ Imports System.Drawing.Printing
 
 ''' <summary>
 ''' The print page of the page layout dialog: prints the pages that Page_Prep prepares, 1 to
-''' pp_TotalNumOfPages, on the printer chosen in the print dialog. Cancel/Done closes the layout.
+''' pp_TotalNumOfPages, on the printer chosen in the print dialog. Cancel closes the layout.
 ''' </summary>
 Public Class Page_Print : Inherits System.Windows.Forms.Form
 
@@ -21,7 +21,7 @@ Public Class Page_Print : Inherits System.Windows.Forms.Form
         MinimumSize = New Size(400, 80)
         btnPrint.Text = "Print..."
         btnPrint.Location = New Point(10, 10)
-        btnCancel.Text = "Done"
+        btnCancel.Text = "Cancel"
         btnCancel.Location = New Point(100, 10)
         Controls.Add(btnPrint)
         Controls.Add(btnCancel)
@@ -47,10 +47,12 @@ Public Class Page_Print : Inherits System.Windows.Forms.Form
 
     Private Sub mPrintDoc_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs) Handles mPrintDoc.BeginPrint
         mPageNum = 1
+        ' With no slides there is no page to print.
+        e.Cancel = mPage_Prep.pp_TotalNumOfPages = 0
     End Sub
 
     Private Sub mPrintDoc_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles mPrintDoc.PrintPage
-        Dim PagesTotal As Integer = Math.Max(1, mPage_Prep.pp_TotalNumOfPages)
+        Dim PagesTotal As Integer = mPage_Prep.pp_TotalNumOfPages
         RaiseEvent pp_Printing(mPageNum, PagesTotal)
         mPage_Prep.pp_Render(e.Graphics, mPageNum)
         mPageNum += 1

@@ -805,6 +805,7 @@ Public Class SlideShow3DP
     End Sub
     Private Sub mnuFile_PageLayout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFile_PageLayout.Click
         Dim pm As New PageManager
+        pm.NumSlides = mobjFM.Files_Count
         pm.SelectTab(PageManager.Type_PageOut.Print)
         pm.ShowDialog()
         pm.Dispose()
