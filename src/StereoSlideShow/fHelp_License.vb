@@ -142,7 +142,10 @@ Public Class fHelp_License
             strAddress = "http://www.slideshowvendor.example/StereoSlideshow/belleroRegChange.aspx"
         End If
 
-        System.Diagnostics.Process.Start(strAddress)
+        Try
+            System.Diagnostics.Process.Start(strAddress)
+        Catch ex As Exception
+        End Try
 
     End Sub
 

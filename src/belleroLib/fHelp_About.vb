@@ -52,8 +52,12 @@ Public Class fHelp_About
 
     Private Sub AboutTB_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) _
             Handles AboutTB.LinkClicked
-        ' The link text goes to the shell, which opens it with the system's default handler.
-        System.Diagnostics.Process.Start(e.LinkText)
+        ' The link text goes to the shell, which opens it with the system's default handler; a
+        ' machine without one leaves the link unopened.
+        Try
+            System.Diagnostics.Process.Start(e.LinkText)
+        Catch ex As Exception
+        End Try
     End Sub
 End Class
 End Namespace
