@@ -82,6 +82,18 @@ Implements System.IDisposable
         mPage_Layout.ResumeLayout()
     End Sub
 
+    ''' <summary>
+    ''' Mono's ShowDialog disables every form already open, and here those are the layout itself and
+    ''' the two pages shown inside it; they are enabled again once the layout shows.
+    ''' </summary>
+    Private Sub mPage_Layout_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles mPage_Layout.VisibleChanged
+        If mPage_Layout.Visible Then
+            mPage_Layout.Enabled = True
+            mPage_Prep.Enabled = True
+            mPage_Print.Enabled = True
+        End If
+    End Sub
+
     Private Sub mPage_Print__Cancel() Handles mPage_Print.pp_Cancel
         mPage_Layout.Close()
     End Sub
@@ -151,7 +163,7 @@ Implements System.IDisposable
 
     Private WithEvents mPage_Prep As Page_Prep
     Private WithEvents mPage_Print As Page_Print
-    Private mPage_Layout As New Page_Layout
+    Private WithEvents mPage_Layout As New Page_Layout
     Private WithEvents mProgress As PageProgress
 
 #End Region

@@ -495,10 +495,11 @@ Partial Public Class Page_Prep
         '---------------------------------------------------------------------
         ' Initialize graphics object
         '----------------------------------------------------------------------
-        g.PageUnit = GraphicsUnit.Inch
-        ' Inch units scaled by 0.01 make one page unit equal 1/100 inch. This matches the
-        ' hundredths entered in the layout text boxes, so 350 means 3.5 inches.
-        g.PageScale = 0.01F
+        g.PageUnit = GraphicsUnit.Pixel
+        ' Device pixels scaled by a hundredth of the resolution make one unit equal 1/100 inch. This
+        ' matches the hundredths entered in the layout text boxes, so 350 means 3.5 inches. (Mono's
+        ' drawing library ignores PageScale, so the scale is set as a transform.)
+        g.ScaleTransform(g.DpiX * 0.01F, g.DpiY * 0.01F)
 
         '  Draw background color
         If RenderProps.flgShowBkgColor Then
