@@ -115,18 +115,27 @@ Implements System.IDisposable
             .PagesTotal = PagesTotal
             .PageNum = PageNum
             .SlidesTotal = mPage_Prep.pp_NumSlidesOnPage(PageNum)
-            .Refresh()
         End With
+        ProgressRefresh()
+    End Sub
+
+    ''' <summary>
+    ''' Refresh repaints the window at once; Mono repaints its labels only when each is updated too.
+    ''' </summary>
+    Private Sub ProgressRefresh()
+        mProgress.Refresh()
+        For Each ctrl As Control In mProgress.Controls
+            ctrl.Update()
+        Next
     End Sub
 
     Private Sub mPage_Prep__Rendering(ByVal SlideTitle As String, ByVal SlideNum As Integer) Handles mPage_Prep.a_Rendering
         With mProgress
             .SlideNum = SlideNum
             .SlideTitle = SlideTitle
-            ' Refresh repaints at once, so the labels update even while rendering keeps the
-            ' message loop busy.
-            .Refresh()
         End With
+        ' Repaints at once, so the labels update even while rendering keeps the message loop busy.
+        ProgressRefresh()
     End Sub
 
 #Region "Public Access"

@@ -329,7 +329,7 @@ Partial Public Class Page_Prep
 
     Private Sub zPageWidth_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zPageWidth.Validated
-        zLayoutChange(True)
+        zLayoutChange(zPageWidth)
     End Sub
 
     Private Sub zPageWidth_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -344,7 +344,7 @@ Partial Public Class Page_Prep
 
     Private Sub zPageHeight_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zPageHeight.Validated
-        zLayoutChange(True)
+        zLayoutChange(zPageHeight)
     End Sub
 
     Private Sub zPageHeight_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -359,7 +359,7 @@ Partial Public Class Page_Prep
 
     Private Sub zPageViewLeft_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zPageViewLeft.Validated
-        zLayoutChange(True)
+        zLayoutChange(zPageViewLeft)
     End Sub
 
     Private Sub zPageViewLeft_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -374,7 +374,7 @@ Partial Public Class Page_Prep
 
     Private Sub zPageViewTop_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zPageViewTop.Validated
-        zLayoutChange(True)
+        zLayoutChange(zPageViewTop)
     End Sub
 
     Private Sub zPageViewTop_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -389,7 +389,7 @@ Partial Public Class Page_Prep
 
     Private Sub zPageViewWidth_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zPageViewWidth.Validated
-        zLayoutChange(True)
+        zLayoutChange(zPageViewWidth)
     End Sub
 
     Private Sub zPageViewWidth_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -404,7 +404,7 @@ Partial Public Class Page_Prep
 
     Private Sub zPageViewHeight_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zPageViewHeight.Validated
-        zLayoutChange(True)
+        zLayoutChange(zPageViewHeight)
     End Sub
 
     Private Sub zPageViewHeight_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -431,7 +431,7 @@ Partial Public Class Page_Prep
 
     Private Sub zCardLeft_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zCardLeft.Validated
-        zLayoutChange(True)
+        zLayoutChange(zCardLeft)
     End Sub
 
     Private Sub zCardLeft_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -446,7 +446,7 @@ Partial Public Class Page_Prep
 
     Private Sub zCardTop_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zCardTop.Validated
-        zLayoutChange(True)
+        zLayoutChange(zCardTop)
     End Sub
 
     Private Sub zCardTop_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -462,7 +462,7 @@ Partial Public Class Page_Prep
     Private Sub zCardWidth_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zCardWidth.Validated
         ChangedCardSize()
-        zLayoutChange(True)
+        zLayoutChange(zCardWidth)
     End Sub
 
     Private Sub zCardWidth_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -478,7 +478,7 @@ Partial Public Class Page_Prep
     Private Sub zCardHeight_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zCardHeight.Validated
         ChangedCardSize()
-        zLayoutChange(True)
+        zLayoutChange(zCardHeight)
     End Sub
 
     Private Sub zCardHeight_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -745,7 +745,7 @@ Partial Public Class Page_Prep
 
     Private Sub zViewLeft_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zViewLeft.Validated
-        zLayoutChange(True)
+        zLayoutChange(zViewLeft)
     End Sub
 
     Private Sub zViewLeft_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -760,7 +760,7 @@ Partial Public Class Page_Prep
 
     Private Sub zViewTop_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zViewTop.Validated
-        zLayoutChange(True)
+        zLayoutChange(zViewTop)
     End Sub
 
     Private Sub zViewTop_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -776,7 +776,7 @@ Partial Public Class Page_Prep
     Private Sub zViewWidth_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zViewWidth.Validated
         ChangedViewSize()
-        zLayoutChange(True)
+        zLayoutChange(zViewWidth)
     End Sub
 
     Private Sub zViewWidth_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -792,7 +792,7 @@ Partial Public Class Page_Prep
     Private Sub zViewHeight_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zViewHeight.Validated
         ChangedViewSize()
-        zLayoutChange(True)
+        zLayoutChange(zViewHeight)
     End Sub
 
     Private Sub zViewHeight_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -807,7 +807,7 @@ Partial Public Class Page_Prep
 
     Private Sub zViewSeptum_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zViewSeptum.Validated
-        zLayoutChange(True)
+        zLayoutChange(zViewSeptum)
     End Sub
 
     Private Sub zViewSeptum_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
@@ -1077,6 +1077,17 @@ Partial Public Class Page_Prep
         End If
 
         PreviewRefresh(True)
+    End Sub
+
+    ''' <summary>
+    ''' A box the user edited changes the layout. Boxes validated unedited, as all are when the form
+    ''' closes, redraw nothing.
+    ''' </summary>
+    Private Sub zLayoutChange(ByVal tb As TextBox)
+        If tb.Modified Then
+            tb.Modified = False
+            zLayoutChange(True)
+        End If
     End Sub
 
     '   Mark the data dirty and refresh the preview screen

@@ -156,7 +156,8 @@ Partial Public Class Page_Prep
             ElseIf TypeOf ctrl Is CheckBox Then
                 CType(ctrl, CheckBox).Checked = CBool(sValue)
             ElseIf TypeOf ctrl Is ComboBox Then
-                CType(ctrl, ComboBox).SelectedIndex = CInt(sValue)
+                ' A list saved with nothing chosen keeps its current choice.
+                If CInt(sValue) >= 0 Then CType(ctrl, ComboBox).SelectedIndex = CInt(sValue)
             ElseIf TypeOf ctrl Is Button Then
                 ctrl.BackColor = Color.FromArgb(CInt(sValue))
             Else
@@ -495,11 +496,18 @@ Partial Public Class Page_Prep
         '---------------------------------------------------------------------
         ' Initialize graphics object
         '----------------------------------------------------------------------
-        g.PageUnit = GraphicsUnit.Pixel
-        ' Device pixels scaled by a hundredth of the resolution make one unit equal 1/100 inch. This
-        ' matches the hundredths entered in the layout text boxes, so 350 means 3.5 inches. (Mono's
-        ' drawing library ignores PageScale, so the scale is set as a transform.)
-        g.ScaleTransform(g.DpiX * 0.01F, g.DpiY * 0.01F)
+        ' One unit is 1/100 inch. This matches the hundredths entered in the layout text boxes, so
+        ' 350 means 3.5 inches. A printer's Display unit is 1/100 inch already; on the preview bitmap
+        ' device pixels are scaled by a hundredth of the resolution. (Mono's drawing library ignores
+        ' PageScale and draws printer pen widths wrong in other units, and it hands every printed
+        ' page the same Graphics, so the transform starts from scratch.)
+        g.ResetTransform()
+        If RenderProps.flgLowResPreview Then
+            g.PageUnit = GraphicsUnit.Pixel
+            g.ScaleTransform(g.DpiX * 0.01F, g.DpiY * 0.01F)
+        Else
+            g.PageUnit = GraphicsUnit.Display
+        End If
 
         '  Draw background color
         If RenderProps.flgShowBkgColor Then
