@@ -107,7 +107,7 @@ Public MustInherit Class outOverlay : Inherits outRoot
     Public Overloads Sub Render(ByVal g As Graphics, ByVal destRect As RectangleF)
         If Not mudtProps.visible Then Exit Sub
         MyBase.Render_Begin(g, destRect, Margin)
-        destRect = Margin.ToRectF(destRect.Size)
+        destRect = New RectangleF(PointF.Empty, Margin.ToRectF(destRect.Size).Size)
         Me.RenderOverlay(g, destRect)
         MyBase.Render_End(g)
     End Sub
@@ -162,7 +162,7 @@ Public MustInherit Class outOverlay : Inherits outRoot
     Public Overrides Sub State_Load(ByVal xDoc As System.Xml.XmlDocument, ByVal sNode As String, ByVal keyPrefix As String)
         MyBase.State_Load(xDoc, sNode, keyPrefix)
         With mudtProps
-            xml_LoadProp(CInt(.overlayType), .overlayType, keyPrefix & "overlay_type", sNode, xDoc)
+            .overlayType = xml_GetProp(xDoc, sNode, keyPrefix & "overlay_type", .overlayType)
             xml_LoadProp(.color, Color.Empty, keyPrefix & "overlay_forecolor", sNode, xDoc)
             xml_LoadProp(.visible, True, keyPrefix & "overlay_visible", sNode, xDoc)
             xml_LoadProp(.stereo_shiftZ, 0.0F, keyPrefix & "overlay_stereoshiftz", sNode, xDoc)

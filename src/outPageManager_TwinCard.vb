@@ -269,11 +269,11 @@ Public Class outPageManager_TwinCard
 		State.xml_LoadProp(numOvl, 0, "numOverlay", StateProps.node_overlay, xDoc)
 		' When numOverlay is missing or zero, the views keep the overlays they already have.
 		If numOvl > 0 Then
-			ReDim overlays(numOvl)
+			ReDim overlays(numOvl - 1)
 			For i = 1 To numOvl Step 1
 				' Overlay keys are numbered from 1: "ol1.", "ol2.", and so on.
 				ovlPrefix = "ol" & i.ToString & "."
-				State.xml_LoadProp(CInt(Type_Ovl), -1, StateProps.node_overlay, ovlPrefix, xDoc)
+				Type_Ovl = CType(State.xml_GetProp(xDoc, StateProps.node_overlay, ovlPrefix & "overlay_type", -1), outOverlay.Type_Overlay)
 				overlays(i - 1) = outOverlay.getOverlay(Type_Ovl)
 				overlays(i - 1).State_Load(xDoc, StateProps.node_overlay, ovlPrefix)
 			Next

@@ -277,7 +277,7 @@ Public MustInherit Class outRoot
 		If Not margin.IsEmpty Then
 			' The margin rectangle is in local coordinates after the translation. It clips to the
 			' content area and moves the origin there.
-			Dim mRect As RectangleF = margin.ToRectF(moutProps.Size)
+			Dim mRect As RectangleF = margin.ToRectF(destRect.Size)
 			g.SetClip(mRect, Drawing2D.CombineMode.Intersect)
 			g.TranslateTransform(mRect.Left, mRect.Top)
 		End If
@@ -440,8 +440,8 @@ Public MustInherit Class outRoot
 
 			State.xml_LoadProp(.render_Scaling, 1.0!, keyPrefix & "render_scaling", sNode, xDoc)
 			.RotateFlip = CType(State.xml_GetProp(xDoc, sNode, keyPrefix & "rotateflip", RotateFlipType.RotateNoneFlipNone), RotateFlipType)
-			' A missing render_unit falls back to Display, not to Pixel as the constructor sets.
-			.render_Unit = CType(State.xml_GetProp(xDoc, sNode, keyPrefix & "render_unit", GraphicsUnit.Display), GraphicsUnit)
+			' A missing render_unit falls back to Pixel, as the constructor sets.
+			.render_Unit = CType(State.xml_GetProp(xDoc, sNode, keyPrefix & "render_unit", GraphicsUnit.Pixel), GraphicsUnit)
 
 		End With
 		' Changed is raised once for each load, whether or not anything differed.

@@ -7,7 +7,7 @@ Partial Public Class outView : Inherits outRoot
 #Region "initialization and copying"
     ''' <summary>
     ''' A cross-eye view with no crop, shift or septum, 96 x 96 dpi, an empty overlay list and the
-    ''' grid at its State_Load defaults.
+    ''' grid at its State_Load defaults (an empty colour, so it draws nothing that shows).
     ''' </summary>
     Public Sub New()
         MyBase.New(Type_out.view)
@@ -16,6 +16,7 @@ Partial Public Class outView : Inherits outRoot
         moutProps.render_Resolution = New PointF(96, 96)
         mOverlays = New ArrayList
         mOverlay_Grid = New outOverlay_Grid
+        mOverlay_Grid.State_Reset()
     End Sub
 
     ''' <summary>
@@ -118,7 +119,7 @@ Partial Public Class outView : Inherits outRoot
             xml_LoadProp(.spacial_fracStereoCrop, out_Margin.Empty, keyPrefix & "view_stereocrop", sNode, xDoc)
             xml_LoadProp(.spacial_fracStereoShift, PointF.Empty, keyPrefix & "view_stereoshift", sNode, xDoc)
             xml_LoadProp(.render_Resolution, New PointF(96, 96), keyPrefix & "view_resolution", sNode, xDoc)
-            xml_LoadProp(CInt(.render_Interpolation), InterpolationMode.Default, keyPrefix & "view_interpolation", sNode, xDoc)
+            .render_Interpolation = xml_GetProp(xDoc, sNode, keyPrefix & "view_interpolation", InterpolationMode.Default)
         End With
     End Sub
 
@@ -288,6 +289,7 @@ Partial Public Class outView : Inherits outRoot
             If Not Value Is Nothing Then
                 mOverlays.Clear()
                 mOverlays.AddRange(Value)
+                For Each ovl As outOverlay In Value : AddHandler ovl.Changed, AddressOf overlay_changed : Next
                 MyBase.OnChanged()
             End If
         End Set
