@@ -246,7 +246,17 @@ Public Class outLayout : Implements State.IState
   End Sub
   ''' <summary> Callers translate so that rect starts at 0,0, draws rect outline for each cell in rectView</summary>
   Public Sub Render_OutlineCells(g As Graphics, rectView As RectangleF)
-    Dim ex As New Exception("Not implements")
+    Dim p As New Pen(Color.Blue, -1) ' 1 pixel wide
+    Dim szExt As SizeF = cellSizeExt()
+    ' The same rows and columns as Render draws cards in, restricted to the layout's columns
+    Dim cLast As Integer = Math.Min(Math.Floor(rectView.Right / szExt.Width), mudtProps.numCols - 1)
+    For r As Integer = Math.Floor(rectView.Top / szExt.Height) To Math.Floor(rectView.Bottom / szExt.Height)
+      For c As Integer = Math.Floor(rectView.Left / szExt.Width) To cLast
+        Dim rect As RectangleF = cellRect(r * mudtProps.numCols + c)
+        g.DrawRectangle(p, rect.X - rectView.X, rect.Y - rectView.Y, rect.Width, rect.Height)
+      Next
+    Next
+    p.Dispose()
   End Sub
   Public Sub Render_OutlineCells(g As Graphics, ndxCard_first As Integer, ndxCard_last As Integer)
     Dim p As New Pen(Color.Blue, -1) ' 1 pixel wide

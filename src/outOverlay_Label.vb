@@ -223,7 +223,7 @@ Public Class outOverlay_Label
     ''' The caller owns brush and format; any drawing exception is swallowed, so nothing is drawn
     ''' and no error surfaces.
     ''' </summary>
-    Public Shared Sub Render(ByVal g As Graphics, ByVal loc As PointF, ByVal str As String, ByVal font As Font, ByVal brush As Brush, ByVal format As StringFormat)
+    Public Overloads Shared Sub Render(ByVal g As Graphics, ByVal loc As PointF, ByVal str As String, ByVal font As Font, ByVal brush As Brush, ByVal format As StringFormat)
         Try
             g.DrawString(str, font, brush, CType(loc, PointF), format)
         Catch ex As System.Exception
@@ -233,7 +233,7 @@ Public Class outOverlay_Label
     ''' <summary>
     ''' The brush is created here and disposed in Finally even when DrawString throws.
     ''' </summary>
-    Public Shared Sub Render(ByVal g As Graphics, ByVal loc As PointF, ByVal str As String, ByVal font As Font, ByVal color As System.Drawing.Color)
+    Public Overloads Shared Sub Render(ByVal g As Graphics, ByVal loc As PointF, ByVal str As String, ByVal font As Font, ByVal color As System.Drawing.Color)
         Dim sb As New SolidBrush(color)
         Try
             g.DrawString(str, font, sb, CType(loc, PointF))
@@ -245,7 +245,7 @@ Public Class outOverlay_Label
             sb.Dispose()
         End Try
     End Sub
-    Public Shared Sub Render(ByVal g As Graphics, ByVal loc As PointF, ByVal str As String)
+    Public Overloads Shared Sub Render(ByVal g As Graphics, ByVal loc As PointF, ByVal str As String)
         outOverlay_Label.Render(g, loc, str, Control.DefaultFont, Control.DefaultForeColor)
     End Sub
 #End Region

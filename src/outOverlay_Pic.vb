@@ -141,7 +141,7 @@ Public Class outOverlay_Pic
     End Sub
 
 #Region "public shared methods"
-    Public Shared Sub Render(ByVal g As Graphics, ByVal destRect As RectangleF, ByVal bm As Bitmap, ByVal align As ContentAlignment)
+    Public Overloads Shared Sub Render(ByVal g As Graphics, ByVal destRect As RectangleF, ByVal bm As Bitmap, ByVal align As ContentAlignment)
         Dim srcSize As New SizeF(bm.Size.Width, bm.Size.Height)
         Dim loc As PointF = align_getLoc(srcSize, destRect, align)
 

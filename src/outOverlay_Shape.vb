@@ -40,10 +40,14 @@ Public Class outOverlay_Shape
     End Sub
 
 #Region "public shared methods"
-    Public Shared Sub Render(ByVal g As Graphics, ByVal loc As PointF, ByVal color As System.Drawing.Color)
+    Public Overloads Shared Sub Render(ByVal g As Graphics, ByVal loc As PointF, ByVal color As System.Drawing.Color)
+        ' A 10 x 10 circle with its bounds' top-left corner at loc.
+        Dim objPen As New Pen(color)
         Try
+            g.DrawEllipse(objPen, loc.X, loc.Y, 10.0F, 10.0F)
         Catch ex As Exception
         Finally
+            objPen.Dispose()
         End Try
     End Sub
 #End Region

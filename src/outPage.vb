@@ -89,6 +89,9 @@ Public Class outPage : Inherits outRoot
   End Sub
   Sub init_Layout_FitCardSize(pageSize As SizeF, pageMargin As out_Margin, _
                               cardSize As SizeF, cardSpacing As SizeF)
+    ' Lay out cards of cardSize, then take as many columns as fit within the page's inner width
+    init_Layout(pageSize, pageMargin, cardSize, 1, cardSpacing)
+    moutLayout.numCol = moutLayout.numCols_Get(pageMargin.ToRectF(pageSize).Width)
   End Sub
   Public ReadOnly Property objDefaultCard As outCard
     Get
