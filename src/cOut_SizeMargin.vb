@@ -32,14 +32,14 @@ Public Class cOut_SizeMargin
         Set(ByVal Value As outRoot)
             ' A Nothing value is ignored, so the panel keeps its previous output object.
             If Value Is Nothing Then Exit Property
+            ' Assigned before the controls are filled, so their change handlers write to the new
+            ' object; assigning the WithEvents field moves the Changed handler to it.
+            mOut = Value
 
             Me.size_width.a_Value = Value.Size.Width
             Me.size_height.a_Value = Value.Size.Height
 
             Call Me.cMargin.m_setValue(Value.Margin)
-            ' Assigned after the controls are filled; assigning the WithEvents field moves the
-            ' Changed handler to the new object.
-            mOut = Value
         End Set
     End Property
     Public ReadOnly Property outType() As outRoot.Type_out

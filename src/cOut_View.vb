@@ -18,8 +18,8 @@ Public Class cOut_View
     Private Sub init(ByVal out As outView)
         'add items into list
         view_type.Items.AddRange([Enum].GetNames(GetType(PresData.a_EVBEVELType.ViewTypes)))
-        view_leftRotateFlip.Items.AddRange([Enum].GetNames(GetType(PresData.a_EVBEVELType.RF_RotateType)))
-        view_rightRotateFlip.Items.AddRange([Enum].GetNames(GetType(PresData.a_EVBEVELType.RF_FlipType)))
+        view_leftRotateFlip.Items.AddRange([Enum].GetNames(GetType(System.Drawing.RotateFlipType)))
+        view_rightRotateFlip.Items.AddRange([Enum].GetNames(GetType(System.Drawing.RotateFlipType)))
         view_interpolation.Items.AddRange([Enum].GetNames(GetType(System.Drawing.Drawing2D.InterpolationMode)))
 
         ' This must come after the lists are filled, because ov_Props_Set selects items by name

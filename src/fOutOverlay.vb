@@ -46,6 +46,7 @@ Public Class fOutOverlay
         With mobjView
             .Size = New SizeF(panView.Width, panView.Height)
         End With
+        CViewType.vt_SelectedView = mobjView.view_Type
         ' This leaves only the placeholder in the list, selected.
         overlays = Nothing
         init_cbAddNew()
@@ -95,6 +96,7 @@ Public Class fOutOverlay
                 .Items.Add("--- none ---")
                 If Not Value Is Nothing Then
                     .Items.AddRange(Value)
+                    mobjView.overlays = Value
                 End If
                 .SelectedIndex = 0
             End With
@@ -156,7 +158,7 @@ Public Class fOutOverlay
     End Sub
     Private Sub overlay_AddNew(ByVal overlayType As outOverlay.Type_Overlay)
         Dim obj As outOverlay = Nothing
-        Dim strType As String = String.Empty
+        Dim strType As String = IIf(overlayType = outOverlay.Type_Overlay.pic, "_Pic", "_Text")
         Dim strName As String = String.Empty
 
         Dim flgOk As Boolean = True
@@ -165,10 +167,10 @@ Public Class fOutOverlay
             flgOk = True
             ' The first candidate number is the current item count, which includes the
             ' placeholder. With two overlays, Count is 3, so "Overlay3" is tried first.
-            strName = "Overlay" & (cbOverlays.Items.Count + i).ToString & strType
+            strName = "Overlay" & (cbOverlays.Items.Count + i).ToString
             For j As Integer = 1 To cbOverlays.Items.Count - 1
-                ' The name comparison ignores case.
-                If String.Compare(Me.overlay(j).name, strName, True) = 0 Then
+                ' Names are stored with their type suffix; the comparison ignores case.
+                If String.Compare(Me.overlay(j).name, strName & strType, True) = 0 Then
                     flgOk = False
                     Exit For
                 End If

@@ -55,6 +55,9 @@ Public Class fViewRoot
     Private Sub btnApply_Click(ByVal sender As object, ByVal e As EventArgs) handles btnApply.Click
         apply()
     End Sub
+    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+        apply()
+    End Sub
     ''' <summary>
     ''' Cancel first resets both editors to undo pending edits, and the button's DialogResult then
     ''' closes the dialog.
