@@ -134,4 +134,40 @@ Public Class cOverlay_Root
 
 #End Region
 
+#Region " Spacial"
+
+    ''' <summary>
+    ''' One press of an arrow moves the overlay's rectangle (through its margin) or changes its
+    ''' stereo depth shift by this much, in the units the overlay is drawn in.
+    ''' </summary>
+    Private Const ShiftStep As Single = 10.0F
+
+    Private Sub oShiftXY_a_ShiftClick(ByVal sender As Object, ByVal e As cShiftEventArgs) Handles oShiftXY.a_ShiftClick
+
+        If Not Me.mflgEvents Then Exit Sub
+        Dim objMargin As out_Margin = mOverlay.Margin.Clone
+        Select Case e.shiftType
+            Case cShiftEventArgs.type_shift.left : objMargin.Shift(-ShiftStep, 0)
+            Case cShiftEventArgs.type_shift.right : objMargin.Shift(ShiftStep, 0)
+            Case cShiftEventArgs.type_shift.up : objMargin.Shift(0, -ShiftStep)
+            Case cShiftEventArgs.type_shift.down : objMargin.Shift(0, ShiftStep)
+        End Select
+        mOverlay.Margin = objMargin
+
+    End Sub
+
+    Private Sub oShiftZ_left_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles oShiftZ_left.Click
+
+        If Me.mflgEvents Then mOverlay.stereo_shiftZ -= ShiftStep
+
+    End Sub
+
+    Private Sub oShiftZ_right_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles oShiftZ_right.Click
+
+        If Me.mflgEvents Then mOverlay.stereo_shiftZ += ShiftStep
+
+    End Sub
+
+#End Region
+
 End Class
