@@ -98,16 +98,12 @@ Public Class outOverlay_Pic
             End Try
         End If
 
-        ' parallelogram
+        ' destination rectangle
         Dim rDest As New RectangleF(dest.X, dest.Y, srcSize.Width, srcSize.Height)
-        ' DrawImage takes upper-left, upper-right and lower-left corners and infers the fourth;
-        ' matching rDest exactly means no skew or scaling.
-        Dim pPara(2) As PointF
-        pPara(0) = New PointF(CSng(rDest.Left), CSng(rDest.Top))
-        pPara(1) = New PointF(CSng(rDest.Right), CSng(rDest.Top))
-        pPara(2) = New PointF(CSng(rDest.Left), CSng(rDest.Bottom))
+        ' Drawn into rDest, so with no skew or scaling. The rectangle overload is used because
+        ' Mono's corner-points overload of DrawImage ignores the world transform.
         Dim rSrc As New RectangleF(0, 0, bm.Width, bm.Height)
-        g.DrawImage(bm, pPara, rSrc, render_Unit, ia)
+        g.DrawImage(bm, Rectangle.Round(rDest), rSrc.X, rSrc.Y, rSrc.Width, rSrc.Height, render_Unit, ia)
     End Sub
 
     Protected Overrides Sub RenderOverlay(ByVal g As Graphics, ByVal destRect As RectangleF)
