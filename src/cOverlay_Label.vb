@@ -1,6 +1,8 @@
 Public Class cOverlay_Label
 	Public Sub New(ByVal outOverlay As outOverlay_Label)
 		MyBase.New(outOverlay)
+		' Events stay off while the designer sets its start values, which are not the overlay's.
+		flgEvents = False
 		' This call is required by the Windows Form Designer.
 		InitializeComponent()
 

@@ -2,6 +2,8 @@ Public Class cOverlay_Pic
 
     Public Sub New(ByVal outOverlay As outOverlay_Pic)
         MyBase.New(outOverlay)
+		' Events stay off while the designer sets its start values, which are not the overlay's.
+		flgEvents = False
 		' This call is required by the Windows Form Designer.
 		InitializeComponent()
 
