@@ -826,6 +826,8 @@ Public Class SlideShow3DP
     End Sub
     Private Sub mnuView_ViewProps_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuView_ViewProps.Click
         Dim view As New outView
+        view.Size = New SizeF(panImage.Width, panImage.Height)
+        view.view_Type = mobjVM.ViewType(Type_Monitor.Preview)
         view.LoadRenderToBuff(CurrentSlideBM())
         Dim dlg As New fViewRoot(view)
         dlg.ShowDialog(Me)
