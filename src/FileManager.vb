@@ -223,6 +223,7 @@ Partial Public Class FileManager
         End If
         'set the source dir
         mudtProps.srcDir = FI.Path
+        msrcDir = FI
         'and the file watchers
         With mWatcher
             .Path = FI.Path
@@ -708,17 +709,16 @@ Partial Public Class FileManager
             If mudtProps.Filter_Ext <> Value Then
                 Dim eFIs As IDictionaryEnumerator
                 mudtProps.Filter_Ext = Value
-                ' The rebuilt list takes mFiles' key order and is not passed through the comparer
-                ' here.
                 mFilteredKeys.Clear()
                 eFIs = mFiles.GetEnumerator
                 Do While eFIs.MoveNext
                     With DirectCast(eFIs.Value, FileItem)
-                        If PresData.a_EVBEVELType.File_IsType(.Path, Value) Then
+                        If PresData.a_EVBEVELType.File_IsType(.Path, Value) And Not (mudtProps.Filter_ExcludeDir And .IsFolder) Then
                             mFilteredKeys.Add(.Path.ToLower)
                         End If
                     End With
                 Loop
+                mFilteredKeys.Sort(Me)
                 'set the current file to a null ref
                 mudtProps.keyCurrent = ""
                 'save the selected and raise the changed selected

@@ -3,7 +3,7 @@ Public Class cShift2
 
       Public Event ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
-      Private mflgEvents As Boolean
+      Private mflgEvents As Boolean = True
 
       Public Sub New()
             MyBase.New
@@ -16,7 +16,7 @@ Public Class cShift2
       ''' new empty EventArgs.
       ''' </summary>
       Private Sub onValueChanged(ByVal sender As Object, _
-         ByVal e As System.EventArgs)
+         ByVal e As System.EventArgs) Handles HScrollBar.ValueChanged, VScrollBar.ValueChanged, HScrollBar_Fine.ValueChanged, VScrollBar_Fine.ValueChanged
 
             If mflgEvents Then
                   RaiseEvent ValueChanged(Me, New System.EventArgs)

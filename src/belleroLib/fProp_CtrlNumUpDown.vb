@@ -165,6 +165,8 @@ Public Class fProp_CtrlNumUpDown
         ' shows no change.
         Tag = value
         MyBase.Value = value
+        ' An unchanged value raises no ValueChanged, so the dirty state is checked here too.
+        CtrlValueChanged()
         mflgDataLoading = False
     End Sub
 
