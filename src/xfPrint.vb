@@ -202,9 +202,11 @@ Partial Public Class xfPrint
 		Const DotsPerInch As Double = 0.01
 		' The paper choice gives the page size in hundredths of an inch.
 		If RadioButton2.Checked Then mudtPageProps.PageSize = New Size(850, 1400) Else mudtPageProps.PageSize = New Size(850, 1100)
-		' On a printer one Display unit is 1/100 inch, so every z* text box is read as hundredths
-		' of an inch; the preview is scaled to its panel below. Mono ignores PageScale, so the unit
-		' is not built from Inch and a scale of 0.01.
+		' Every z* text box is read as hundredths of an inch: on a printer one Display unit is
+		' 1/100 inch, and the preview is scaled to its panel below. Mono ignores PageScale, so the
+		' unit is not built from Inch and a scale of 0.01. Mono also keeps the transform from page
+		' to page, so it starts afresh here.
+		g.ResetTransform()
 		g.PageUnit = GraphicsUnit.Display
 
 		Select Case mPrintType
@@ -229,6 +231,9 @@ Partial Public Class xfPrint
 				g.ScaleTransform(Scaling, Scaling)
 			Case Else
 				g.InterpolationMode = InterpolationMode.HighQualityBicubic
+				' Mono places printed text right only in points; 72 points make 100 units.
+				g.PageUnit = GraphicsUnit.Point
+				g.ScaleTransform(0.72!, 0.72!)
 		End Select
 
 		Dim sz As Size
@@ -371,7 +376,9 @@ Partial Public Class xfPrint
 				If (Label.LabelNum > Type_EditTextMode.PageText2) = flgCardLabels And Label.uiFormEnable.Enabled And .Enabled Then
 					Dim rect As New Rectangle(.Location, .Size)
 					g.FillRectangle(New SolidBrush(.BackColor), rect)
-					g.DrawString(Page_DrawLabels_TextPrep(.Text), .Font, New SolidBrush(.ForeColor), rect, StringFormat_Get(.TextAlign))
+					' The font is sized in page units, so it scales with the layout.
+					Dim fnt As New Font(.Font.FontFamily, .Font.SizeInPoints * 100 / 72, .Font.Style, GraphicsUnit.World)
+					g.DrawString(Page_DrawLabels_TextPrep(.Text), fnt, New SolidBrush(.ForeColor), rect, StringFormat_Get(.TextAlign))
 					' The text areas are outlined on the preview only.
 					If mPrintType = Type_PrintType.PreviewImage Then g.DrawRectangle(penRed, rect)
 				End If
@@ -831,7 +838,7 @@ Partial Public Class xfPrint
 				If flgSave Then s = CType(c, CheckBox).Checked.ToString Else If s IsNot Nothing Then CType(c, CheckBox).Checked = CBool(s)
 			ElseIf TypeOf c Is ComboBox Then
 				If c Is DataSelectorCBO Then s = Nothing Else If flgSave Then s = CType(c, ComboBox).SelectedIndex.ToString Else If s IsNot Nothing Then CType(c, ComboBox).SelectedIndex = CInt(s)
-			ElseIf TypeOf c Is Button Then
+			ElseIf TypeOf c Is Button And c.Name.EndsWith("Color") Then
 				If flgSave Then s = c.BackColor.ToArgb.ToString Else If s IsNot Nothing Then c.BackColor = Color.FromArgb(CInt(s))
 			Else
 				DataIO(xDoc, c, flgSave)
@@ -846,6 +853,7 @@ Partial Public Class xfPrint
 			Dim lbl As Label = mudtProps.Labels(i).lblLocalCopy
 			If flgSave Then
 				State.xml_SetProp(xDoc, cStyleNode, key & "set", mudtProps.Labels(i).uiFormEnable.Enabled)
+				If Not mudtProps.Labels(i).uiFormEnable.Enabled Then Continue For
 				State.xml_SetProp(xDoc, cStyleNode, key & "title", lbl.Tag.ToString)
 				State.xml_SetProp(xDoc, cStyleNode, key & "text", lbl.Text)
 				State.xml_SetProp(xDoc, cStyleNode, key & "bounds", lbl.Bounds)
