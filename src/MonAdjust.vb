@@ -81,12 +81,13 @@ Public Class MonAdjust
         mVMon2.Enabled = True
         mVMain.Enabled = True
         mVMain.frm_TopMost = True
-        ' Undoes any a_MainVisible change made during the session.
-        mVMain.Visible = Not mudtProps.apMain.flgDisabled
+        ' Undoes any a_MainVisible change made during the session, the preview's state with it.
+        mVManager.mon_Visible(PresData.a_EVBEVELType.Type_Monitor.Main) = Not mudtProps.apMain.flgDisabled
 
-        ' The slide is reloaded before the view types are set, so each monitor ends on its
-        ' DefaultView, replacing any blank chosen while aligning.
-        mVManager.imgLoad(mImageFile)
+        ' The slide is reloaded as the slide show loads it (a pair, .jps right/left) before the
+        ' view types are set, so each monitor ends on its DefaultView, replacing any blank chosen
+        ' while aligning.
+        mVManager.imgLoadTwin(mImageFile, PresData.a_EVBEVELType.File_IsStereoImage(mImageFile))
         mVMon3.ViewType = mudtProps.apMon3.DefaultView
         mVMon2.ViewType = mudtProps.apMon2.DefaultView
         mVMain.ViewType = mudtProps.apMain.DefaultView
@@ -162,7 +163,7 @@ Public Class MonAdjust
                 mVManager.imgLoadAlign(True)
                 mVManager.imgShow()
             Case fAlign.Type_Slide.CurrentSlide
-                mVManager.imgLoad(mImageFile)
+                mVManager.imgLoadTwin(mImageFile, PresData.a_EVBEVELType.File_IsStereoImage(mImageFile))
                 mVManager.imgShow()
         End Select
     End Sub
@@ -219,20 +220,22 @@ Public Class MonAdjust
     End Sub
 
     ''' <summary>
-    ''' The file name has no folder, so it resolves against the current working directory. The root
-    ''' element is named after the file, and any read or write failure is ignored.
+    ''' Writes each monitor's offset and scaling into the slide show's settings file, under the keys
+    ''' MonAdjust_Load reads at start when Monitor Adjust is included. The file name has no folder,
+    ''' so it resolves against the current working directory. Any read or write failure is ignored.
     ''' </summary>
     Private Sub mfAlign__Save() Handles mfAlign.a_Save
         Dim myXmlDocument As New XmlDocument
         Dim mc_ModuleName = "MonitorAdjust"
-        Dim aFile = "SlideShow3DP_MonitorAdjust.config"
+        Dim aFile = "SlideShow3DP.config"
 
         Try
             If System.IO.File.Exists(aFile) Then
                 myXmlDocument.Load(aFile)
             Else
-                myXmlDocument.LoadXml("<" & aFile & "></" & aFile & ">")
+                myXmlDocument.LoadXml("<Configuration></Configuration>")
             End If
+            mVManager.MonAdjust_Save(myXmlDocument)
 
             Dim myWriter As XmlTextWriter
             ' The writer opens the file only after Load has finished with it, so reading and

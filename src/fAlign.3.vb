@@ -12,11 +12,8 @@ Partial Public Class fAlign
         AlignProps(Type_MonNum.Mon2) = mon2_AlignProps
         AlignProps(Type_MonNum.Mon3) = mon3_AlignProps
 
-        ' The save click records the current adjust values and raises a_Save.
-        btnSave.PerformClick()
-
-        ' Init_Adjust runs after the save click, so the adjust controls end up tagged with their
-        ' Type_Adjust, which Adjust_ValueChanged casts from nud.Tag.
+        ' The adjust controls are tagged with their Type_Adjust, which Adjust_ValueChanged casts
+        ' from nud.Tag.
         Init_Show()
         Init_Adjust()
         Init_View()
@@ -215,31 +212,8 @@ Partial Public Class fAlign
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
-
-        If Me.main_gb.Enabled Then
-
-            Me.main_Adjust_OffsetX.Tag = Me.main_Adjust_OffsetX.Value
-            Me.main_Adjust_OffsetY.Tag = Me.main_Adjust_OffsetY.Value
-            Me.main_Adjust_ScaleX.Tag = Me.main_Adjust_ScaleX.Value
-            Me.main_Adjust_ScaleY.Tag = Me.main_Adjust_ScaleX.Value
-
-        End If
-        If Me.mon2_gb.Enabled Then
-
-            Me.mon2_Adjust_OffsetX.Tag = Me.mon2_Adjust_OffsetX.Value
-            Me.mon2_Adjust_OffsetY.Tag = Me.mon2_Adjust_OffsetY.Value
-            Me.mon2_Adjust_ScaleX.Tag = Me.mon2_Adjust_ScaleX.Value
-            Me.mon2_Adjust_ScaleY.Tag = Me.mon2_Adjust_ScaleX.Value
-
-        End If
-        If Me.mon3_gb.Enabled Then
-
-            Me.mon3_Adjust_OffsetX.Tag = Me.mon3_Adjust_OffsetX.Value
-            Me.mon3_Adjust_OffsetY.Tag = Me.mon3_Adjust_OffsetY.Value
-            Me.mon3_Adjust_ScaleX.Tag = Me.mon3_Adjust_ScaleX.Value
-            Me.mon3_Adjust_ScaleY.Tag = Me.mon3_Adjust_ScaleX.Value
-
-        End If
+        ' The current values are held in the props and on the views; a_Save asks the listener to
+        ' keep them. The spinners' Tags keep their Type_Adjust.
         RaiseEvent a_Save()
     End Sub
 
