@@ -435,6 +435,7 @@ Public Class Bitmap_GDI
             Case PresData.a_EVBEVELType.ViewTypes.Blank_White
                 'clear the screen to white
                 gDest.Clear(Color.White)
+                Return True
 
             Case Else
                 Return False
