@@ -33,10 +33,10 @@ Public Class MonAdjustTests
         Return p
     End Function
 
-    ' The preview's rendered picture, as the user sees it on the panel.
-    Private Shared Function PreviewPicture(ByVal vm As ViewManager) As Bitmap
+    ' A monitor's rendered picture, as the user sees it on that view.
+    Private Shared Function Picture(ByVal vm As ViewManager, ByVal mon As Type_Monitor) As Bitmap
         Dim mi = GetType(ViewManager).GetMethod("get_View3D", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Return CType(mi.Invoke(vm, New Object() {Type_Monitor.Preview}), View3D).bmBuffer
+        Return CType(mi.Invoke(vm, New Object() {mon}), View3D).bmBuffer
     End Function
 
     <Fact>
@@ -51,7 +51,7 @@ Public Class MonAdjustTests
         vm.ViewType(Type_Monitor.Main) = ViewTypes.CrossEye
         vm.imgLoadTwin(mPair, False)
 
-        Dim offsetSeen As Point, scaleSeen As PointF, blankSeen As ViewTypes
+        Dim offsetSeen As Point, scaleSeen As PointF, blankSeen As Color
         Dim driver As EventHandler = Nothing
         driver = Sub(s, e)
                      Dim f As fAlign = Nothing
@@ -66,8 +66,9 @@ Public Class MonAdjustTests
                          offsetSeen = vm.mon_Offset(Type_Monitor.Main)
                          scaleSeen = vm.mon_Scaling(Type_Monitor.Main)
                          Ctl(Of CheckBox)(f, "main_ShowCB").Checked = True
-                         Ctl(Of RadioButton)(f, "main_Show_Black").Checked = True
-                         blankSeen = vm.ViewType(Type_Monitor.Main)
+                         Ctl(Of RadioButton)(f, "main_Show_White").Checked = True
+                         Dim pm As Bitmap = Picture(vm, Type_Monitor.Main)
+                         blankSeen = pm.GetPixel(pm.Width \ 2, pm.Height \ 2)
                          Ctl(Of RadioButton)(f, "main_view_parallel").Checked = True
                          Ctl(Of RadioButton)(f, "rbSlideView").Checked = True
                      Finally
@@ -80,7 +81,7 @@ Public Class MonAdjustTests
 
         Assert.Equal(New Point(40, 0), offsetSeen)
         Assert.Equal(New PointF(1, 1.5F), scaleSeen)
-        Assert.Equal(ViewTypes.Blank_Black, blankSeen)
+        Assert.Equal(Color.White.ToArgb, blankSeen.ToArgb)
         ' Done: the adjusted main view keeps its alignment and takes the chosen view type, the
         ' preview is back in charge and shows the slide as a left/right pair again.
         Assert.Equal(New Point(40, 0), vm.mon_Offset(Type_Monitor.Main))
@@ -88,7 +89,7 @@ Public Class MonAdjustTests
         Assert.Equal(ViewTypes.Parallel, vm.ViewType(Type_Monitor.Preview))
         Assert.False(vm.mon_Visible(Type_Monitor.Main))
         Assert.True(vm.mon_IsActive(Type_Monitor.Preview))
-        Dim pic As Bitmap = PreviewPicture(vm)
+        Dim pic As Bitmap = Picture(vm, Type_Monitor.Preview)
         Assert.True(pic.GetPixel(3 * pic.Width \ 8, pic.Height \ 2).R > 200, "left eye red")
         Assert.True(pic.GetPixel(7 * pic.Width \ 8, pic.Height \ 2).B > 200, "right eye blue")
         host.Dispose()
