@@ -10,7 +10,7 @@ Public Class MonAdjustTests
 
     ' A side by side .jpg: left half red, right half blue, each 80x60.
     Private Shared Function MakePair() As String
-        Dim file As String = Path.Combine(Path.GetTempPath(), "h4_monadjust_pair.jpg")
+        Dim file As String = Path.Combine(Path.GetTempPath(), "monadjust_pair.jpg")
         Using bm As New Bitmap(160, 60)
             Using g As Graphics = Graphics.FromImage(bm)
                 g.Clear(Color.Blue)
@@ -132,7 +132,7 @@ Public Class MonAdjustTests
 
     <Fact>
     Public Sub Saved_alignment_is_read_back_into_a_new_ViewManager()
-        Dim file As String = Path.Combine(Path.GetTempPath(), "h4_monadjust.config")
+        Dim file As String = Path.Combine(Path.GetTempPath(), "monadjust_test.config")
         If IO.File.Exists(file) Then IO.File.Delete(file)
         Dim vm1 As New ViewManager()
         vm1.mon_Offset(Type_Monitor.Main) = New Point(12, -7)
