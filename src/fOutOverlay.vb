@@ -237,6 +237,11 @@ Public Class fOutOverlay
         overlay_AddNew(CInt(cbNewOverlay.SelectedItem))
     End Sub
 
+    Private Sub cbOverlays_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbOverlays.SelectionChangeCommitted
+        ' The user's pick is edited; the placeholder is no overlay and clears the editor.
+        SelectedOverlay = TryCast(cbOverlays.SelectedItem, outOverlay)
+    End Sub
+
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         ' Index 0 is the placeholder and cannot be deleted.
         If cbOverlays.SelectedIndex > 0 Then

@@ -107,8 +107,17 @@ Public Class outOverlay_Pic
     End Sub
 
     Protected Overrides Sub RenderOverlay(ByVal g As Graphics, ByVal destRect As RectangleF)
-        ' New Bitmap throws if the file is missing or is not a readable image.
-        RenderOverlay(g, destRect, New Bitmap(mudtProps.picFile))
+        ' Image-type files go through Bitmap_GDI.Load_WithStereoAutoDetect; anything else uses the
+        ' plain Bitmap path.
+        If PresData.a_EVBEVELType.File_IsType(mudtProps.picFile, PresData.a_EVBEVELType.Type_FileExt.Image) Then
+            With New Bitmap_GDI
+                .Load_WithStereoAutoDetect(mudtProps.picFile)
+                RenderOverlay(g, destRect, .Bitmap)
+            End With
+        Else
+            ' New Bitmap throws if the file is missing or is not a readable image.
+            RenderOverlay(g, destRect, New Bitmap(mudtProps.picFile))
+        End If
     End Sub
 
     ''' <summary>
@@ -120,16 +129,9 @@ Public Class outOverlay_Pic
         If LR = PresData.a_EVBEVELType.ViewLeftOrRight.Right Then shift = -shift    ' move to the other "eye"
         g.TranslateTransform(shift, 0)
 
-        ' Image-type files go through Bitmap_GDI.Load_WithStereoAutoDetect; anything else uses the
-        ' plain Bitmap path.
-        If PresData.a_EVBEVELType.File_IsType(mudtProps.picFile, PresData.a_EVBEVELType.Type_FileExt.Image) Then
-            With New Bitmap_GDI
-                .Load_WithStereoAutoDetect(mudtProps.picFile)
-                RenderOverlay(g, destRect, .Bitmap)
-            End With
-        Else
-            RenderOverlay(g, destRect)
-        End If
+        ' Drawn through the base Render, so visibility, margin and back colour apply as to every
+        ' overlay.
+        Me.Render(g, destRect)
 
         ' Undoes the translation above so later drawing on g is not offset; it must mirror that
         ' call.
