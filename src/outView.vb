@@ -563,8 +563,9 @@ Partial Public Class outView : Inherits outRoot
         RP.BkgColor = Me.BackColor
         RP.RotateFlip = rf
         RP.Scale = New PointF(scale, scale)
-        RP.CropRect = New RectangleF(cropRect.X * scale, cropRect.Y * scale, cropRect.Width * scale, cropRect.Height * scale)
         Dim cropCenter As New PointF(cropRect.X + cropRect.Width / 2, cropRect.Y + cropRect.Height / 2)
+        ' The clip is taken before the rotate/flip, so it has the turned crop's shape.
+        RP.CropRect = New RectangleF((cropCenter.X - fitSize.Width / 2) * scale, (cropCenter.Y - fitSize.Height / 2) * scale, fitSize.Width * scale, fitSize.Height * scale)
         RP.Shift = New PointF(-cropCenter.X * scale + fracShiftX * cropRect.Width * scale, -cropCenter.Y * scale)
         Return RP
     End Function
