@@ -369,14 +369,14 @@ Namespace _Imaging
             For iScan As Integer = 0 To nHeight - 1
                 '   count from left to right 0-> width of the image
                 For iLine As Integer = 0 To nWidth - 1
-                    '   grey intensity of the left image into the red of the right image
-                    Marshal.WriteByte(Scan0Right, 2, CByte(Fix(0.299 * Marshal.ReadByte(Scan0Left, 2) _
-                                                               + 0.587 * Marshal.ReadByte(Scan0Left, 1) _
-                                                               + 0.114 * Marshal.ReadByte(Scan0Left, 0))))
                     'Compute the grayscale Intensite of the right image into its green
                     Marshal.WriteByte(Scan0Right, 1, CByte(Fix(0.299 * Marshal.ReadByte(Scan0Right, 2) _
                                                                + 0.587 * Marshal.ReadByte(Scan0Right, 1) _
                                                                + 0.114 * Marshal.ReadByte(Scan0Right, 0))))
+                    '   grey intensity of the left image into the red of the right image
+                    Marshal.WriteByte(Scan0Right, 2, CByte(Fix(0.299 * Marshal.ReadByte(Scan0Left, 2) _
+                                                               + 0.587 * Marshal.ReadByte(Scan0Left, 1) _
+                                                               + 0.114 * Marshal.ReadByte(Scan0Left, 0))))
                     '   Copy the Green of Right image to the Blue of Right Image
                     Marshal.WriteByte(Scan0Right, 0, Marshal.ReadByte(Scan0Right, 1))
 

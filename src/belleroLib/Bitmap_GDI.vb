@@ -523,10 +523,10 @@ Public Class Bitmap_GDI
         Else
             rcClip = RP.CropRect
         End If
-        ' The clip is set before the transform is multiplied in, so it stays in the destination's
-        ' own coordinates, moved only by Shift.
+        ' The clip is in the destination's own coordinates, moved only by Shift. It is set after the
+        ' transform through the transform's inverse, since Mono's GDI+ drops a clip set before a
+        ' scale, flip or rotation is multiplied in.
         rcClip.Offset(RP.Shift)
-        gDest.SetClip(rcClip, Drawing2D.CombineMode.Intersect)
 
         'establish a new resolution for the bitamp based
         'on the dpi from the dest graphics object
@@ -534,7 +534,12 @@ Public Class Bitmap_GDI
         bm.SetResolution(gDest.DpiX, gDest.DpiY)
 
         'do gdi render transform magic
-        gDest.MultiplyTransform(Bitmap_GDI.bm_RenderPropsToGDITransform(RP))
+        Dim mx As Drawing2D.Matrix = Bitmap_GDI.bm_RenderPropsToGDITransform(RP)
+        gDest.MultiplyTransform(mx)
+        mx.Invert()
+        Dim rgClip As New Region(rcClip)
+        rgClip.Transform(mx)
+        gDest.SetClip(rgClip, Drawing2D.CombineMode.Intersect)
 
         'set the pixel size and draw the image unscaled; the scaling is
         'applied via the transform matrix
