@@ -51,6 +51,8 @@ Partial Public Class FileManager2
   Private msrcDir As FileItem
 
   Private mflgEvents As Boolean = True
+  ' The context of the thread that made this object (the UI thread in the program).
+  Private mSync As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
 
 
 #Region " Structures "
@@ -405,7 +407,7 @@ NextPath:
 
   Public Function Files_Count(ByVal filter As PresData.a_EVBEVELType.Type_FileExt) As Integer
     Dim enum_ As IDictionaryEnumerator
-    Dim item As FileItem
+    Dim item As CShItem
     Dim i As Integer
 
     ' All counts every cached entry, folders included. The current filter uses the filtered list.
@@ -519,8 +521,8 @@ NextPath:
     Return mSelKeys.Item(index).ToString
   End Function
 
-  Public Function Selected_FileItems() As FileItem()
-    Dim sels(mSelKeys.Count - 1) As FileItem
+  Public Function Selected_FileItems() As CShItem()
+    Dim sels(mSelKeys.Count - 1) As CShItem
     Dim selKey As String
     Dim num As Integer
 
@@ -1235,10 +1237,12 @@ NextPath:
   End Function
 
   ''' <summary>
-  ''' SynchronizingObject is not set, so these handlers run on a thread-pool thread. Change_FileNew
-  ''' and Change_FileRemoved therefore reach subscribers off the UI thread.
+  ''' The watcher raises this on a worker thread, so it is posted on to the thread that made this
+  ''' object (sender mSync marks the posted call), which also reads the lists and gets Change_FileNew
+  ''' and Change_FileRemoved.
   ''' </summary>
   Private Sub mWatcher_OnChange(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
+    If mSync IsNot Nothing And sender IsNot mSync Then mSync.Post(Sub(o) mWatcher_OnChange(mSync, e), Nothing) : Exit Sub
     If e.Name.StartsWith("~") Then Exit Sub
     If e.Name.EndsWith("tmp") Then Exit Sub
     ' Only Created and Deleted are handled. Changed events pass the name checks but alter nothing.

@@ -97,6 +97,9 @@ Public Class SlideShow3DP
         ' saved one. The GoFirst that follows then shows the first file of the final folder.
         init_Dir()
         Show_cmd(belleroLib.cShowToolBar.Type_ShowCmd.cmd_GoFirst)
+        ' A folder without images leaves the current file empty from the start, so no change is
+        ' raised; the empty status is shown here.
+        If mobjFM.Cur_Path = String.Empty Then Slide_Show(String.Empty)
 
         Me.ResumeLayout()
     End Sub

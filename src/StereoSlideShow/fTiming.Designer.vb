@@ -53,6 +53,7 @@ Partial Class fTiming
         'TimingUpDown
         '
         Me.TimingUpDown.Location = New System.Drawing.Point(105, 20)
+        Me.TimingUpDown.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.TimingUpDown.Name = "TimingUpDown"
         Me.TimingUpDown.Size = New System.Drawing.Size(50, 20)
         Me.TimingUpDown.TabIndex = 0

@@ -37,6 +37,8 @@ Namespace belleroLib
 		Protected WithEvents mWatchLeft As FileSystemWatcher 'used to detect when the image has been modified
 		Private mobjTag As Object ' for misc use
 		Protected mflgInit As Boolean
+		' The context of the thread that made this object (the UI thread in the program).
+		Private mSync As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
 
 		'Derived class must overload these guys
 		Protected MustOverride Function UnLoad(ByVal LeftOrRight As PresData.a_EVBEVELType.ViewLeftOrRight) As Boolean
@@ -815,11 +817,12 @@ Namespace belleroLib
 		End Sub
 
 		''' <summary>
-		''' The watchers have no SynchronizingObject, so this runs on a thread-pool thread and the
-		''' Changed raised by the reload arrives off the UI thread. Reloading calls UnLoad, which
-		''' disposes the watcher that raised this event and makes a new one.
+		''' The watchers raise their events on a worker thread, so the reload is posted on to the thread
+		''' that made this object, where the views are drawn and Changed is heard. Reloading calls
+		''' UnLoad, which disposes the watcher that raised this event and makes a new one.
 		''' </summary>
-		Private Sub mWatchChanged(ByVal file As String, ByVal LeftOrRight As PresData.a_EVBEVELType.ViewLeftOrRight)
+		Private Sub mWatchChanged(ByVal file As String, ByVal LeftOrRight As PresData.a_EVBEVELType.ViewLeftOrRight, Optional ByVal flgPosted As Boolean = False)
+			If mSync IsNot Nothing And Not flgPosted Then mSync.Post(Sub(o) mWatchChanged(file, LeftOrRight, True), Nothing) : Return
 			Select Case mudtProps.Type_Src '.ViewingSetup
 				Case Type_scrFile.StereoFile_RL
 					Me.Load(file, True)
