@@ -359,10 +359,11 @@ Partial Public Class View3D
 
 #End Region
 	Public Sub Show()
-		If mudtProps.flgActive And mudtProps.flgBMRendered Then
+		If mudtProps.flgActive Then
 			mViewCtrl.Invalidate()
 			' Refresh paints now instead of waiting for the message queue, so the new bitmap
-			' appears before control returns.
+			' appears before control returns. A view with nothing rendered is repainted too, so
+			' the last picture does not stay.
 			mViewCtrl.Refresh()
 		End If
 	End Sub
