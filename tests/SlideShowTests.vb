@@ -7,6 +7,13 @@ Imports StereoSlideShow
 ''' screen and settings, run on folders of side by side pairs made here.
 ''' </summary>
 Public Class SlideShowTests
+    Implements IDisposable
+
+    Private ReadOnly mCwd As String = Directory.GetCurrentDirectory()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.SetCurrentDirectory(mCwd)
+    End Sub
 
     Private Const BF As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
