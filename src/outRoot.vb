@@ -263,7 +263,7 @@ Public MustInherit Class outRoot
 		g.PageScale = moutProps.render_Scaling
 
 		' Intersecting keeps drawing inside any clip the caller already set.
-		g.SetClip(destRect, Drawing2D.CombineMode.Intersect)
+		g.SetClip(ClipPath(destRect), Drawing2D.CombineMode.Intersect)
 
 		'color
 		If Not moutProps.bkgColor.IsEmpty Then
@@ -278,7 +278,7 @@ Public MustInherit Class outRoot
 			' The margin rectangle is in local coordinates after the translation. It clips to the
 			' content area and moves the origin there.
 			Dim mRect As RectangleF = margin.ToRectF(destRect.Size)
-			g.SetClip(mRect, Drawing2D.CombineMode.Intersect)
+			g.SetClip(ClipPath(mRect), Drawing2D.CombineMode.Intersect)
 			g.TranslateTransform(mRect.Left, mRect.Top)
 		End If
 
@@ -289,11 +289,22 @@ Public MustInherit Class outRoot
 			Dim xHalf As Single = Me.Size.Width / 2
 			Dim yHalf As Single = Me.Size.Height / 2
 			g.TranslateTransform(xHalf, yHalf)
-			g.MultiplyTransform(a_EVBEVELType.RF_GetTransformMatrix(Me.RotateFlip))
+			Dim mx As Drawing2D.Matrix = a_EVBEVELType.RF_GetTransformMatrix(Me.RotateFlip)
+			mx.Multiply(g.Transform, Drawing2D.MatrixOrder.Append)
+			g.Transform = mx
 			g.TranslateTransform(-xHalf, -yHalf)
 		End If
 
 	End Sub
+	''' <summary>
+	''' Clips are set as paths and the rotate/flip is set as the whole transform: on Mono, a clip
+	''' rectangle under a rotation or flip comes out empty, and MultiplyTransform moves a clip
+	''' already set.
+	''' </summary>
+	Private Shared Function ClipPath(ByVal rect As RectangleF) As Drawing2D.GraphicsPath
+		ClipPath = New Drawing2D.GraphicsPath
+		ClipPath.AddRectangle(rect)
+	End Function
 	''' <summary>
 	''' Overlays and the grid draw inside the transforms set by Render_Begin, which are then
 	''' restored.

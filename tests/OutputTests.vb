@@ -369,6 +369,18 @@ Public Class OutputTests
         Assert.Equal(New SizeF(6.0F, 4.0F), tc.objPage.Size)
         Assert.Equal(New SizeF(5.0F, 1.7F), tc.objPage.layoutCellSize)
         Assert.Equal(RotateFlipType.Rotate180FlipNone, tc.objCard(outPageManager_TwinCard.Type_TopBottom.Top).RotateFlip)
+        ' 3DPix card: 5 x 1.75 inch parallel cards 2.15 inches apart, the top one turned half round.
+        Dim bm As New belleroLib.Bitmap_GDI
+        bm.Load(Path.Combine(mDir, "card1.jps"), True)
+        tc(outPageManager_TwinCard.Type_TopBottom.Top).LoadRenderToBuff(bm)
+        tc(outPageManager_TwinCard.Type_TopBottom.Bot).LoadRenderToBuff(bm)
+        Using page As New Bitmap(576, 384)
+            Using g As Graphics = Graphics.FromImage(page)
+                tc.Render(g)
+            End Using
+            Assert.True(IsBlue(page.GetPixel(48 + 120, 5 + 84)) And IsRed(page.GetPixel(48 + 360, 5 + 84)))
+            Assert.True(IsRed(page.GetPixel(48 + 120, 211 + 84)) And IsBlue(page.GetPixel(48 + 360, 211 + 84)))
+        End Using
 
         Dim lbl As New outOverlay_Label("Hi")
         lbl.TextAlign = ContentAlignment.BottomRight
