@@ -36,13 +36,14 @@ Public Class cTextAlign
         Set(ByVal Value As System.Drawing.ContentAlignment)
             ' An unchanged value raises nothing.
             If Value <> mTextAlign Then
+                ' Stored first, so the button's CheckedChanged coming back here finds no change.
+                mTextAlign = Value
                 Dim rb As RadioButton
                 For Each rb In Me.Panel1.Controls
                     If CInt(rb.Tag) = Value Then
                         rb.Checked = True
                     End If
                 Next
-                mTextAlign = Value
                 RaiseEvent a_Changed(Me, New System.EventArgs)
             End If
 

@@ -236,6 +236,7 @@ Public Class LibraryTests
             c.TextAlign = ContentAlignment.BottomCenter
             Assert.True(Child(Of RadioButton)(c, "zAlignBottomCenter").Checked)
             Assert.False(Child(Of RadioButton)(c, "zAlignMiddleRight").Checked)
+            Assert.Equal(2, n)   ' once for the click, once for the set from code
         End Using
     End Sub
 
