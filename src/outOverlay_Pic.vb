@@ -98,21 +98,26 @@ Public Class outOverlay_Pic
             End Try
         End If
 
-        ' parallelogram
+        ' destination rectangle
         Dim rDest As New RectangleF(dest.X, dest.Y, srcSize.Width, srcSize.Height)
-        ' DrawImage takes upper-left, upper-right and lower-left corners and infers the fourth;
-        ' matching rDest exactly means no skew or scaling.
-        Dim pPara(2) As PointF
-        pPara(0) = New PointF(CSng(rDest.Left), CSng(rDest.Top))
-        pPara(1) = New PointF(CSng(rDest.Right), CSng(rDest.Top))
-        pPara(2) = New PointF(CSng(rDest.Left), CSng(rDest.Bottom))
+        ' Drawn into rDest, so with no skew or scaling. The rectangle overload is used because
+        ' Mono's corner-points overload of DrawImage ignores the world transform.
         Dim rSrc As New RectangleF(0, 0, bm.Width, bm.Height)
-        g.DrawImage(bm, pPara, rSrc, render_Unit, ia)
+        g.DrawImage(bm, Rectangle.Round(rDest), rSrc.X, rSrc.Y, rSrc.Width, rSrc.Height, render_Unit, ia)
     End Sub
 
     Protected Overrides Sub RenderOverlay(ByVal g As Graphics, ByVal destRect As RectangleF)
-        ' New Bitmap throws if the file is missing or is not a readable image.
-        RenderOverlay(g, destRect, New Bitmap(mudtProps.picFile))
+        ' Image-type files go through Bitmap_GDI.Load_WithStereoAutoDetect; anything else uses the
+        ' plain Bitmap path.
+        If PresData.a_EVBEVELType.File_IsType(mudtProps.picFile, PresData.a_EVBEVELType.Type_FileExt.Image) Then
+            With New Bitmap_GDI
+                .Load_WithStereoAutoDetect(mudtProps.picFile)
+                RenderOverlay(g, destRect, .Bitmap)
+            End With
+        Else
+            ' New Bitmap throws if the file is missing or is not a readable image.
+            RenderOverlay(g, destRect, New Bitmap(mudtProps.picFile))
+        End If
     End Sub
 
     ''' <summary>
@@ -124,16 +129,9 @@ Public Class outOverlay_Pic
         If LR = PresData.a_EVBEVELType.ViewLeftOrRight.Right Then shift = -shift    ' move to the other "eye"
         g.TranslateTransform(shift, 0)
 
-        ' Image-type files go through Bitmap_GDI.Load_WithStereoAutoDetect; anything else uses the
-        ' plain Bitmap path.
-        If PresData.a_EVBEVELType.File_IsType(mudtProps.picFile, PresData.a_EVBEVELType.Type_FileExt.Image) Then
-            With New Bitmap_GDI
-                .Load_WithStereoAutoDetect(mudtProps.picFile)
-                RenderOverlay(g, destRect, .Bitmap)
-            End With
-        Else
-            RenderOverlay(g, destRect)
-        End If
+        ' Drawn through the base Render, so visibility, margin and back colour apply as to every
+        ' overlay.
+        Me.Render(g, destRect)
 
         ' Undoes the translation above so later drawing on g is not offset; it must mirror that
         ' call.
@@ -141,7 +139,7 @@ Public Class outOverlay_Pic
     End Sub
 
 #Region "public shared methods"
-    Public Shared Sub Render(ByVal g As Graphics, ByVal destRect As RectangleF, ByVal bm As Bitmap, ByVal align As ContentAlignment)
+    Public Overloads Shared Sub Render(ByVal g As Graphics, ByVal destRect As RectangleF, ByVal bm As Bitmap, ByVal align As ContentAlignment)
         Dim srcSize As New SizeF(bm.Size.Width, bm.Size.Height)
         Dim loc As PointF = align_getLoc(srcSize, destRect, align)
 

@@ -97,6 +97,9 @@ Public Class SlideShow3DP
         ' saved one. The GoFirst that follows then shows the first file of the final folder.
         init_Dir()
         Show_cmd(belleroLib.cShowToolBar.Type_ShowCmd.cmd_GoFirst)
+        ' A folder without images leaves the current file empty from the start, so no change is
+        ' raised; the empty status is shown here.
+        If mobjFM.Cur_Path = String.Empty Then Slide_Show(String.Empty)
 
         Me.ResumeLayout()
     End Sub
@@ -827,6 +830,8 @@ Public Class SlideShow3DP
     End Sub
     Private Sub mnuView_ViewProps_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuView_ViewProps.Click
         Dim view As New outView
+        view.Size = New SizeF(panImage.Width, panImage.Height)
+        view.view_Type = mobjVM.ViewType(Type_Monitor.Preview)
         view.LoadRenderToBuff(CurrentSlideBM())
         Dim dlg As New fViewRoot(view)
         dlg.ShowDialog(Me)
