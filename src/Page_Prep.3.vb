@@ -1130,6 +1130,8 @@ Partial Public Class Page_Prep
     ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles DataSelectorCBO.SelectedIndexChanged
         Dim sText As String
+        '   Nothing is selected once the list is reloaded or the style removed
+        If DataID < 0 Then Exit Sub
         sText = Me.DataSelectorCBO.SelectedItem.ToString
         DataLoad(DataID)
     End Sub

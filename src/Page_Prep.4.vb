@@ -119,14 +119,11 @@ Partial Public Class Page_Prep
 
     End Sub
 
-    '   Print styles are kept in the program's settings file, one node per style, each control's
-    '   value under the control's name.
+    '   Print styles are kept in the program's settings file as the print dialog keeps its own:
+    '   node pageLayoutStyles, the key styles lists their names, and each value of a style is kept
+    '   under its name and the control's name.
     Private Const mCONFIGFILE As String = "SlideShow3DP.config"
-    Private Const mSTYLENODE As String = "PageLayoutStyle_"
-
-    Private Function DataNode(ByVal sName As String) As String
-        Return mSTYLENODE & Xml.XmlConvert.EncodeLocalName(sName)
-    End Function
+    Private Const mSTYLENODE As String = "pageLayoutStyles"
 
     '   The controls whose values make up a print style
     Private Function DataControls() As Control()
@@ -139,17 +136,21 @@ Partial Public Class Page_Prep
 
     Private Sub DataList(ByVal xDoc As Xml.XmlDocument)
         DataSelectorCBO.Items.Clear()
-        For Each xNode As Xml.XmlNode In xDoc.DocumentElement.ChildNodes
-            If xNode.Name.StartsWith(mSTYLENODE) Then
-                DataSelectorCBO.Items.Add(State.xml_GetProp(xDoc, xNode.Name, "Name", ""))
-            End If
+        Dim s As String = State.xml_GetProp(xDoc, mSTYLENODE, "styles", "")
+        If s <> "" Then DataSelectorCBO.Items.AddRange(s.Split("|"c))
+    End Sub
+
+    Private Sub DataListSave(ByVal xDoc As Xml.XmlDocument)
+        Dim names As New List(Of String)
+        For Each itm As Object In DataSelectorCBO.Items
+            names.Add(itm.ToString)
         Next
+        State.xml_SetProp(xDoc, mSTYLENODE, "styles", String.Join("|", names.ToArray))
     End Sub
 
     Private Sub DataLoad(ByVal xDoc As Xml.XmlDocument)
-        Dim sNode As String = DataNode(DataName)
         For Each ctrl As Control In DataControls()
-            Dim sValue As String = State.xml_GetProp(xDoc, sNode, ctrl.Name)
+            Dim sValue As String = State.xml_GetProp(xDoc, mSTYLENODE, DataName & "." & ctrl.Name)
             If sValue Is Nothing Then
             ElseIf TypeOf ctrl Is NumericUpDown Then
                 CType(ctrl, NumericUpDown).Value = CDec(sValue)
@@ -167,26 +168,21 @@ Partial Public Class Page_Prep
     End Sub
 
     Private Sub DataSave(ByVal xDoc As Xml.XmlDocument)
-        Dim sNode As String = DataNode(DataName)
-        State.xml_SetProp(xDoc, sNode, "Name", DataName)
+        DataListSave(xDoc)
         For Each ctrl As Control In DataControls()
+            Dim key As String = DataName & "." & ctrl.Name
             If TypeOf ctrl Is NumericUpDown Then
-                State.xml_SetProp(xDoc, sNode, ctrl.Name, CType(ctrl, NumericUpDown).Value.ToString)
+                State.xml_SetProp(xDoc, mSTYLENODE, key, CType(ctrl, NumericUpDown).Value.ToString)
             ElseIf TypeOf ctrl Is CheckBox Then
-                State.xml_SetProp(xDoc, sNode, ctrl.Name, CType(ctrl, CheckBox).Checked.ToString)
+                State.xml_SetProp(xDoc, mSTYLENODE, key, CType(ctrl, CheckBox).Checked.ToString)
             ElseIf TypeOf ctrl Is ComboBox Then
-                State.xml_SetProp(xDoc, sNode, ctrl.Name, CType(ctrl, ComboBox).SelectedIndex.ToString)
+                State.xml_SetProp(xDoc, mSTYLENODE, key, CType(ctrl, ComboBox).SelectedIndex.ToString)
             ElseIf TypeOf ctrl Is Button Then
-                State.xml_SetProp(xDoc, sNode, ctrl.Name, ctrl.BackColor.ToArgb.ToString)
+                State.xml_SetProp(xDoc, mSTYLENODE, key, ctrl.BackColor.ToArgb.ToString)
             Else
-                State.xml_SetProp(xDoc, sNode, ctrl.Name, ctrl.Text)
+                State.xml_SetProp(xDoc, mSTYLENODE, key, ctrl.Text)
             End If
         Next
-    End Sub
-
-    Private Sub DataRemove(ByVal xDoc As Xml.XmlDocument)
-        Dim xNode As Xml.XmlNode = xDoc.DocumentElement.SelectSingleNode(DataNode(DataName))
-        If xNode IsNot Nothing Then xDoc.DocumentElement.RemoveChild(xNode)
     End Sub
     '--------------------------------------------------------------------------------
     '  DataValidate
@@ -245,8 +241,8 @@ Partial Public Class Page_Prep
     Private Sub DataBTNSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataBTNSave.Click
         '   A style is saved under its name; a blank name cannot be saved
         If DataName = "" Then Exit Sub
-        State.xml_Save(mCONFIGFILE, AddressOf DataSave)
         If Not DataSelectorCBO.Items.Contains(DataName) Then DataSelectorCBO.Items.Add(DataName)
+        State.xml_Save(mCONFIGFILE, AddressOf DataSave)
         DataIsDirty = False
     End Sub
     '--------------------------------------------------------------------------------
@@ -277,7 +273,8 @@ Partial Public Class Page_Prep
         ' Only a Yes answer reloads the list and blanks the selection; No leaves the form
         ' untouched.
         If MessageBox.Show(prompt, "Print Style Removal", MessageBoxButtons.YesNo) = DialogResult.Yes Then
-            State.xml_Save(mCONFIGFILE, AddressOf DataRemove)
+            DataSelectorCBO.Items.Remove(DataName)
+            State.xml_Save(mCONFIGFILE, AddressOf DataListSave)
 
             '--------------------------------------------
             '  Reload the combo box with all the items in the database

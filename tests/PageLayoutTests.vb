@@ -214,9 +214,9 @@ Public Class PageLayoutTests
     End Sub
 
     ' A print style is saved under its name in the settings file and listed and loaded by the next
-    ' dialog; Save as new keeps the first and saves a numbered copy.
+    ' dialog; Save as new keeps the first and saves a numbered copy; Remove takes it off the list.
     <Fact>
-    Public Sub Print_styles_are_saved_listed_and_loaded()
+    Public Sub Print_styles_are_saved_listed_loaded_and_removed()
         Const Name As String = "PageLayoutTests style"
         Try
             Using pm As PageManager = NewLayout(5, 2, 3, 1)
@@ -230,9 +230,10 @@ Public Class PageLayoutTests
             End Using
             Using pm As PageManager = NewLayout(5, 1, 1, 1)
                 Dim p As Page_Prep = Prep(pm)
+                Layout(pm).Show()
+                Application.DoEvents()
                 Dim selector As ComboBox = Ctl(Of ComboBox)(p, "DataSelectorCBO")
-                Assert.Contains(Name, selector.Items.Cast(Of String))
-                Assert.Contains(Name & " 2", selector.Items.Cast(Of String))
+                Assert.Equal({Name, Name & " 2"}, selector.Items.Cast(Of String).Where(Function(n) n.StartsWith(Name)))
                 selector.SelectedItem = Name
                 Assert.Equal(selector.SelectedIndex, p.DataID)
                 Assert.Equal(2D, Ctl(Of NumericUpDown)(p, "zNumRows").Value)
@@ -241,12 +242,26 @@ Public Class PageLayoutTests
                 Assert.Equal(1, p.pp_TotalNumOfPages)
                 selector.SelectedItem = Name & " 2"
                 Assert.Equal(4D, Ctl(Of NumericUpDown)(p, "zNumRows").Value)
+                Dim tm As New Timer With {.Interval = 50}
+                AddHandler tm.Tick, Sub()
+                                        Dim yes As Button = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible) _
+                                            .SelectMany(Function(f) f.Controls.OfType(Of Button)).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                                        If yes Is Nothing Then Exit Sub
+                                        tm.Stop()
+                                        yes.PerformClick()
+                                    End Sub
+                tm.Start()
+                Ctl(Of Button)(p, "DataBTNRemove").PerformClick()
+                tm.Dispose()
+                Assert.Equal("", selector.Text)
+            End Using
+            Using pm As New PageManager
+                Assert.Equal({Name}, Ctl(Of ComboBox)(Prep(pm), "DataSelectorCBO").Items.Cast(Of String).Where(Function(n) n.StartsWith(Name)))
             End Using
         Finally
             State.xml_Save("SlideShow3DP.config", Sub(xDoc)
-                                                        For Each n As XmlNode In xDoc.DocumentElement.SelectNodes("*[add[@key='Name' and starts-with(@value,'" & Name & "')]]")
-                                                            xDoc.DocumentElement.RemoveChild(n)
-                                                        Next
+                                                        Dim n As XmlNode = xDoc.DocumentElement.SelectSingleNode("pageLayoutStyles")
+                                                        If n IsNot Nothing Then xDoc.DocumentElement.RemoveChild(n)
                                                     End Sub)
         End Try
     End Sub
