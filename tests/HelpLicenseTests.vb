@@ -13,73 +13,45 @@ Public Class HelpLicenseTests
 
     ' Opens the main window, clicks a menu item (sub item Nothing: the top item itself), and runs
     ' check on the modal dialog of type T once it shows; check must close the dialog.
-    Private Shared Function RunDialog(Of T As Form)(ByVal top As String, ByVal item As String, ByVal check As Action(Of SlideShow3DP, T)) As SlideShow3DP
+    Private Shared Function RunDialog(Of T As Form)(ByVal top As String, ByVal item As String, ByVal check As Action(Of T)) As SlideShow3DP
         Dim main As New SlideShow3DP
         main.Show()
         Application.DoEvents()
         Dim mi As MenuItem = main.Menu.MenuItems.Cast(Of MenuItem).First(Function(m) m.Text = top)
         If item IsNot Nothing Then mi = mi.MenuItems.Cast(Of MenuItem).First(Function(m) m.Text = item)
-        OnDialog(Of T)(main, check, AddressOf mi.PerformClick)
+        OnDialog(AddressOf mi.PerformClick, check)
         Return main
-    End Function
-
-    Private Shared Sub OnDialog(Of T As Form)(ByVal main As SlideShow3DP, ByVal check As Action(Of SlideShow3DP, T), ByVal open As Action)
-        Dim failure As Exception = Nothing
-        Dim seen As T = Nothing
-        Dim tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                Dim dlg As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
-                                If dlg Is Nothing Then Exit Sub
-                                tm.Stop()
-                                seen = dlg
-                                Try
-                                    check(main, dlg)
-                                Catch ex As Exception
-                                    failure = ex
-                                    dlg.Close()
-                                End Try
-                            End Sub
-        tm.Start()
-        open()
-        tm.Dispose()
-        If failure IsNot Nothing Then Throw failure
-        Assert.NotNull(seen)
-        Assert.True(seen.IsDisposed)   ' the dialog closed and was disposed
-    End Sub
-
-    Private Shared Function Ctl(ByVal f As Form, ByVal name As String) As Control
-        Return f.Controls.Find(name, True)(0)
     End Function
 
     <Fact>
     Public Sub Keyboard_opens_from_menu_and_F1_with_the_key_list_and_closes()
-        Dim check As Action(Of SlideShow3DP, fHelp_Keyboard) =
-            Sub(m, dlg)
-                Dim lines() As String = CType(Ctl(dlg, "ShowCodesTB"), RichTextBox).Lines
+        Dim check As Action(Of fHelp_Keyboard) =
+            Sub(dlg)
+                Dim lines() As String = Ctl(Of RichTextBox)(dlg, "ShowCodesTB").Lines
                 Assert.Contains("Stop Slideshow   Esc", lines)
                 Assert.Contains("Monitor Setup            Ctrl M", lines)
                 dlg.AcceptButton.PerformClick()
             End Sub
         Dim main As SlideShow3DP = RunDialog("&Help", "&Keyboard...", check)
         Dim onKeyDown As MethodInfo = GetType(Form).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance)
-        OnDialog(main, check, Sub() onKeyDown.Invoke(main, New Object() {New KeyEventArgs(Keys.F1)}))
+        OnDialog(Sub() onKeyDown.Invoke(main, New Object() {New KeyEventArgs(Keys.F1)}), check)
         main.Dispose()
     End Sub
 
     <Fact>
     Public Sub About_shows_name_version_about_lines_and_licence_and_survives_an_unopenable_link()
         Dim main As SlideShow3DP = RunDialog(Of belleroLib.fHelp_About)("&Help", "&About...",
-            Sub(m, dlg)
+            Sub(dlg)
                 Assert.Equal(10, dlg.AboutLines.Length)
                 Assert.Contains("Distribution of this software is not allowed without a license. ", dlg.AboutLines)
                 Assert.StartsWith("About ", dlg.Text)
-                Assert.Equal(bellero_Global.gLicense.txt_AppName, Ctl(dlg, "lblName").Text)
-                Assert.Contains("    Version ", Ctl(dlg, "lblName").Text)
-                Assert.Equal(bellero_Global.gLicense.txt_Registered, Ctl(dlg, "lblRegister").Text)
-                Assert.StartsWith("Copyright", Ctl(dlg, "lblCopyright").Text)
+                Assert.Equal(bellero_Global.gLicense.txt_AppName, Ctl(Of Control)(dlg, "lblName").Text)
+                Assert.Contains("    Version ", Ctl(Of Control)(dlg, "lblName").Text)
+                Assert.Equal(bellero_Global.gLicense.txt_Registered, Ctl(Of Control)(dlg, "lblRegister").Text)
+                Assert.StartsWith("Copyright", Ctl(Of Control)(dlg, "lblCopyright").Text)
                 ' A link the machine has no handler for leaves the dialog open.
                 Dim onLink As MethodInfo = GetType(RichTextBox).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance)
-                onLink.Invoke(Ctl(dlg, "AboutTB"), New Object() {New LinkClickedEventArgs("no-handler-h5:link")})
+                onLink.Invoke(Ctl(Of Control)(dlg, "AboutTB"), New Object() {New LinkClickedEventArgs("no-handler-h5:link")})
                 Assert.True(dlg.Visible)
                 dlg.AcceptButton.PerformClick()
             End Sub)
@@ -91,17 +63,17 @@ Public Class HelpLicenseTests
     <InlineData("DevTest", Nothing)>
     Public Sub Registration_with_a_wrong_key_stays_Unregistered(ByVal top As String, ByVal item As String)
         Dim main As SlideShow3DP = RunDialog(Of fHelp_License)(top, item,
-            Sub(m, dlg)
-                Dim editApply As Button = CType(Ctl(dlg, "btnEditApply"), Button)
+            Sub(dlg)
+                Dim editApply As Button = Ctl(Of Button)(dlg, "btnEditApply")
                 editApply.PerformClick()
                 Assert.Equal("Apply", editApply.Text)
-                Ctl(dlg, "txUserName").Text = "Test User"
-                Ctl(dlg, "txUserEmail").Text = "test@example.invalid"
-                Ctl(dlg, "txLicense").Text = WrongKey
+                Ctl(Of Control)(dlg, "txUserName").Text = "Test User"
+                Ctl(Of Control)(dlg, "txUserEmail").Text = "test@example.invalid"
+                Ctl(Of Control)(dlg, "txLicense").Text = WrongKey
                 editApply.PerformClick()
                 Assert.Equal("Edit", editApply.Text)
-                Assert.Equal("Licensing has been changed", CType(Ctl(dlg, "tbNote"), RichTextBox).Lines(0))
-                Assert.Equal(bellero_Global.gLicense.txt_Registered, Ctl(dlg, "lblRegister").Text)
+                Assert.Equal("Licensing has been changed", Ctl(Of RichTextBox)(dlg, "tbNote").Lines(0))
+                Assert.Equal(bellero_Global.gLicense.txt_Registered, Ctl(Of Control)(dlg, "lblRegister").Text)
                 dlg.AcceptButton.PerformClick()
             End Sub)
         Assert.Equal(a_EVBEVELType.Type_User.Unregistered, bellero_Global.gLicense.UserType)

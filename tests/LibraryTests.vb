@@ -33,10 +33,6 @@ Public Class LibraryTests
         Return String.Join(",", Array.ConvertAll(paths, Function(p) Path.GetFileName(p)))
     End Function
 
-    Private Shared Function Child(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
-        Return CType(parent.Controls.Find(name, True)(0), T)
-    End Function
-
     Private Shared Function Host(ByVal c As Control) As Form
         Dim f As New Form
         f.Size = New Size(700, 500)
@@ -62,7 +58,7 @@ Public Class LibraryTests
         Using f As Form = Host(cf)
             fm.Dir = MakeFolder()
             Application.DoEvents()
-            Dim lv As ListView = Child(Of ListView)(cf, "ListView")
+            Dim lv As ListView = Ctl(Of ListView)(cf, "ListView")
             ' All files and the folder, by extension: .jpg (b, c and the folder d.jpg), .jps, .txt.
             Assert.Equal(5, lv.Items.Count)
             Assert.Equal("a.jps", lv.Items(3).Text)
@@ -93,11 +89,11 @@ Public Class LibraryTests
         Dim fm As New FileManager(MakeFolder())
         Dim cp As New cFileProps(fm)
         Using f As Form = Host(cp)
-            Assert.Equal("", Child(Of Label)(cp, "lblFile").Text)
-            Assert.False(Child(Of GroupBox)(cp, "gbFile").Enabled)
+            Assert.Equal("", Ctl(Of Label)(cp, "lblFile").Text)
+            Assert.False(Ctl(Of GroupBox)(cp, "gbFile").Enabled)
             fm.Cur_SetTo_FirstLast(FileManager.Type_FileSet.Filtered, FileManager.Type_FirstLast.Last)
-            Assert.Equal(Path.Combine(fm.Dir, "c.jpg"), Child(Of Label)(cp, "lblFile").Text)
-            Assert.True(Child(Of GroupBox)(cp, "gbImage").Enabled)
+            Assert.Equal(Path.Combine(fm.Dir, "c.jpg"), Ctl(Of Label)(cp, "lblFile").Text)
+            Assert.True(Ctl(Of GroupBox)(cp, "gbImage").Enabled)
         End Using
     End Sub
 
@@ -207,8 +203,8 @@ Public Class LibraryTests
         Dim n As Integer
         AddHandler c.ValueChanged, Sub(s, e) n += 1
         Using f As Form = Host(c)
-            Child(Of HScrollBar)(c, "HScrollBar").Value = 5
-            Child(Of VScrollBar)(c, "VScrollBar_Fine").Value = 5
+            Ctl(Of HScrollBar)(c, "HScrollBar").Value = 5
+            Ctl(Of VScrollBar)(c, "VScrollBar_Fine").Value = 5
             Assert.Equal(2, n)
         End Using
     End Sub
@@ -218,7 +214,7 @@ Public Class LibraryTests
         Dim c As New cBorder
         Using f As Form = Host(c)
             For i As Integer = 1 To 4
-                Assert.True(Child(Of cNumUpDown)(c, "CNumUpDown" & i).Visible)
+                Assert.True(Ctl(Of cNumUpDown)(c, "CNumUpDown" & i).Visible)
             Next
         End Using
     End Sub
@@ -229,13 +225,13 @@ Public Class LibraryTests
         Dim n As Integer
         AddHandler c.a_Changed, Sub(s, e) n += 1
         Using f As Form = Host(c)
-            Assert.True(Child(Of RadioButton)(c, "zAlignTopLeft").Checked)
-            Child(Of RadioButton)(c, "zAlignMiddleRight").PerformClick()
+            Assert.True(Ctl(Of RadioButton)(c, "zAlignTopLeft").Checked)
+            Ctl(Of RadioButton)(c, "zAlignMiddleRight").PerformClick()
             Assert.Equal(ContentAlignment.MiddleRight, c.TextAlign)
             Assert.Equal(1, n)
             c.TextAlign = ContentAlignment.BottomCenter
-            Assert.True(Child(Of RadioButton)(c, "zAlignBottomCenter").Checked)
-            Assert.False(Child(Of RadioButton)(c, "zAlignMiddleRight").Checked)
+            Assert.True(Ctl(Of RadioButton)(c, "zAlignBottomCenter").Checked)
+            Assert.False(Ctl(Of RadioButton)(c, "zAlignMiddleRight").Checked)
             Assert.Equal(2, n)   ' once for the click, once for the set from code
         End Using
     End Sub
@@ -246,9 +242,9 @@ Public Class LibraryTests
         Dim n As Integer
         AddHandler c.ValueChanged, Sub(s, e) n += 1
         Using f As Form = Host(c)
-            Child(Of NumericUpDown)(c, "NumUpDown_Fine").Value = 2.5D
+            Ctl(Of NumericUpDown)(c, "NumUpDown_Fine").Value = 2.5D
             Assert.Equal(2.5F, c.a_Value)
-            Assert.Equal(2.5D, Child(Of NumericUpDown)(c, "NumUpDown_XFine").Value)
+            Assert.Equal(2.5D, Ctl(Of NumericUpDown)(c, "NumUpDown_XFine").Value)
             Assert.Equal(1, n)
         End Using
     End Sub

@@ -6,24 +6,8 @@ Imports PresData.a_EVBEVELType
 ''' </summary>
 Public Class MonAdjustTests
 
-    Private Shared ReadOnly mPair As String = MakePair()
-
     ' A side by side .jpg: left half red, right half blue, each 80x60.
-    Private Shared Function MakePair() As String
-        Dim file As String = Path.Combine(Path.GetTempPath(), "monadjust_pair.jpg")
-        Using bm As New Bitmap(160, 60)
-            Using g As Graphics = Graphics.FromImage(bm)
-                g.Clear(Color.Blue)
-                g.FillRectangle(Brushes.Red, 0, 0, 80, 60)
-            End Using
-            bm.Save(file, Imaging.ImageFormat.Jpeg)
-        End Using
-        Return file
-    End Function
-
-    Private Shared Function Ctl(Of T As Control)(ByVal f As Form, ByVal name As String) As T
-        Return CType(f.Controls.Find(name, True)(0), T)
-    End Function
+    Private Shared ReadOnly mPair As String = SavePair(Path.Combine(Path.GetTempPath(), "monadjust_pair.jpg"), 160, 60, Brushes.Red, Brushes.Blue, Imaging.ImageFormat.Jpeg)
 
     Private Shared Function Props(ByVal offset As Point, ByVal scaling As PointF) As fAlign.Type_AlignProps
         Dim p As New fAlign.Type_AlignProps
@@ -52,32 +36,20 @@ Public Class MonAdjustTests
         vm.imgLoadTwin(mPair, False)
 
         Dim offsetSeen As Point, scaleSeen As PointF, blankSeen As Color
-        Dim driver As EventHandler = Nothing
-        driver = Sub(s, e)
-                     Dim f As fAlign = Nothing
-                     For Each frm As Form In Application.OpenForms
-                         If TypeOf frm Is fAlign AndAlso frm.Visible Then f = CType(frm, fAlign)
-                     Next
-                     If f Is Nothing Then Exit Sub
-                     RemoveHandler Application.Idle, driver
-                     Try
-                         Ctl(Of NumericUpDown)(f, "main_Adjust_OffsetX").Value = 40
-                         Ctl(Of NumericUpDown)(f, "main_Adjust_ScaleY").Value = 1.5D
-                         offsetSeen = vm.mon_Offset(Type_Monitor.Main)
-                         scaleSeen = vm.mon_Scaling(Type_Monitor.Main)
-                         Ctl(Of CheckBox)(f, "main_ShowCB").Checked = True
-                         Ctl(Of RadioButton)(f, "main_Show_White").Checked = True
-                         Dim pm As Bitmap = Picture(vm, Type_Monitor.Main)
-                         blankSeen = pm.GetPixel(pm.Width \ 2, pm.Height \ 2)
-                         Ctl(Of RadioButton)(f, "main_view_parallel").Checked = True
-                         Ctl(Of RadioButton)(f, "rbSlideView").Checked = True
-                     Finally
-                         Ctl(Of Button)(f, "btnDone").PerformClick()
-                     End Try
-                 End Sub
-        AddHandler Application.Idle, driver
-        vm.AdjustMon()
-        RemoveHandler Application.Idle, driver
+        OnDialog(Of fAlign)(AddressOf vm.AdjustMon,
+            Sub(f)
+                Ctl(Of NumericUpDown)(f, "main_Adjust_OffsetX").Value = 40
+                Ctl(Of NumericUpDown)(f, "main_Adjust_ScaleY").Value = 1.5D
+                offsetSeen = vm.mon_Offset(Type_Monitor.Main)
+                scaleSeen = vm.mon_Scaling(Type_Monitor.Main)
+                Ctl(Of CheckBox)(f, "main_ShowCB").Checked = True
+                Ctl(Of RadioButton)(f, "main_Show_White").Checked = True
+                Dim pm As Bitmap = Picture(vm, Type_Monitor.Main)
+                blankSeen = pm.GetPixel(pm.Width \ 2, pm.Height \ 2)
+                Ctl(Of RadioButton)(f, "main_view_parallel").Checked = True
+                Ctl(Of RadioButton)(f, "rbSlideView").Checked = True
+                Ctl(Of Button)(f, "btnDone").PerformClick()
+            End Sub)
 
         Assert.Equal(New Point(40, 0), offsetSeen)
         Assert.Equal(New PointF(1, 1.5F), scaleSeen)

@@ -19,13 +19,7 @@ Public Class OutputTests
         Dim dir As String = Path.Combine(Path.GetTempPath(), "outputtests_jps")
         Directory.CreateDirectory(dir)
         For i As Integer = 1 To 7
-            Using bm As New Bitmap(400, 150)
-                Using g As Graphics = Graphics.FromImage(bm)
-                    g.Clear(Color.Red)
-                    g.FillRectangle(Brushes.Blue, 0, 0, 200, 150)
-                End Using
-                bm.Save(Path.Combine(dir, "card" & i & ".jps"), Imaging.ImageFormat.Jpeg)
-            End Using
+            SavePair(Path.Combine(dir, "card" & i & ".jps"), 400, 150, Brushes.Blue, Brushes.Red, Imaging.ImageFormat.Jpeg)
         Next
         File.WriteAllText(Path.Combine(dir, "notes.txt"), "no card")
         Return dir
@@ -93,10 +87,6 @@ Public Class OutputTests
         Return bm
     End Function
 
-    Private Shared Function Ctl(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
-        Return CType(parent.Controls.Find(name, True)(0), T)
-    End Function
-
     ' The main window on the test folder, showing its first slide.
     Private Shared Function MainOnFolder() As SlideShow3DP
         Dim main As New SlideShow3DP
@@ -112,31 +102,10 @@ Public Class OutputTests
         Return main.Menu.MenuItems.Cast(Of MenuItem).First(Function(m) m.Text = top).MenuItems.Cast(Of MenuItem).First(Function(m) m.Text = item)
     End Function
 
-    ' Clicks View > item and runs check on the modal dialog of type T once it shows.
-    Private Shared Sub OnDialog(Of T As Form)(ByVal main As SlideShow3DP, ByVal item As String, ByVal check As Action(Of T))
-        Dim failure As Exception = Nothing
-        Dim tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                Dim dlg As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
-                                If dlg Is Nothing Then Exit Sub
-                                tm.Stop()
-                                Try
-                                    check(dlg)
-                                Catch ex As Exception
-                                    failure = ex
-                                End Try
-                                If dlg.Visible Then dlg.Close()
-                            End Sub
-        tm.Start()
-        MenuItem(main, "&View", item).PerformClick()
-        tm.Dispose()
-        If failure IsNot Nothing Then Throw failure
-    End Sub
-
     <Fact>
     Public Sub Overlays_from_the_View_menu_add_edit_and_delete_a_label_on_the_current_slide()
         Dim main As SlideShow3DP = MainOnFolder()
-        OnDialog(Of fOutOverlay)(main, "&Overlays...",
+        OnDialog(Of fOutOverlay)(Sub() MenuItem(main, "&View", "&Overlays...").PerformClick(),
             Sub(dlg)
                 Dim pan As Panel = Ctl(Of Panel)(dlg, "panView")
                 Dim w As Integer = pan.Width \ 2, h As Integer = pan.Height
@@ -163,6 +132,7 @@ Public Class OutputTests
                 Ctl(Of Button)(dlg, "btnDelete").PerformClick()
                 Assert.Equal(1, cb.Items.Count)
                 Assert.Equal(0, Diff(before, Shot(pan), New Rectangle(0, 0, 2 * w, h)))
+                dlg.Close()
             End Sub)
         main.Dispose()
     End Sub
@@ -171,7 +141,7 @@ Public Class OutputTests
     Public Sub View_properties_from_the_View_menu_show_apply_reset_and_OK_on_the_view()
         Dim main As SlideShow3DP = MainOnFolder()
         Dim view As outView = Nothing
-        OnDialog(Of fViewRoot)(main, "View &Properties...",
+        OnDialog(Of fViewRoot)(Sub() MenuItem(main, "&View", "View &Properties...").PerformClick(),
             Sub(dlg)
                 view = dlg.objView
                 Dim cv As cOut_View = Ctl(Of cOut_View)(dlg, "cView"), cr As cOut_Root = Ctl(Of cOut_Root)(dlg, "cRoot")

@@ -13,10 +13,6 @@ Public Class PageLayoutTests
         Return CType(GetType(PageManager).GetField("_mPage_Layout", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pm), Form)
     End Function
 
-    Private Shared Function Ctl(Of T As Control)(ByVal root As Control, ByVal name As String) As T
-        Return CType(root.Controls.Find(name, True)(0), T)
-    End Function
-
     Private Shared Function Prep(ByVal pm As PageManager) As Page_Prep
         Return CType(Ctl(Of Panel)(Layout(pm), "PanelTop").Controls(0), Page_Prep)
     End Function
@@ -41,35 +37,18 @@ Public Class PageLayoutTests
         Dim main As New SlideShow3DP
         main.Show()
         Application.DoEvents()
-        Dim seen As Form = Nothing
-        Dim failure As Exception = Nothing
-        Dim tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                Dim dlg As Form = Application.OpenForms.OfType(Of Page_Layout).FirstOrDefault(Function(f) f.Visible)
-                                If dlg Is Nothing Then Exit Sub
-                                tm.Stop()
-                                seen = dlg
-                                Try
-                                    Assert.IsType(Of Page_Prep)(Ctl(Of Panel)(dlg, "PanelTop").Controls(0))
-                                    Dim printTab As TabPage = Ctl(Of TabPage)(dlg, "PrintTab")
-                                    Assert.Same(printTab, CType(printTab.Parent, TabControl).SelectedTab)
-                                    Dim pp As Page_Print = CType(printTab.Controls(0), Page_Print)
-                                    Assert.True(dlg.Enabled AndAlso pp.Enabled)
-                                    pp.Controls.OfType(Of Button).First(Function(b) b.Text = "Cancel").PerformClick()
-                                Catch ex As Exception
-                                    failure = ex
-                                    dlg.Close()
-                                End Try
-                            End Sub
-        tm.Start()
         Dim item As MenuItem = main.Menu.MenuItems.Cast(Of MenuItem).First(Function(m) m.Text.Replace("&", "") = "File") _
             .MenuItems.Cast(Of MenuItem).First(Function(m) m.Text.Replace("&", "") = "Page Layout...")
-        item.PerformClick()
-        tm.Dispose()
+        OnDialog(Of Page_Layout)(AddressOf item.PerformClick,
+            Sub(dlg)
+                Assert.IsType(Of Page_Prep)(Ctl(Of Panel)(dlg, "PanelTop").Controls(0))
+                Dim printTab As TabPage = Ctl(Of TabPage)(dlg, "PrintTab")
+                Assert.Same(printTab, CType(printTab.Parent, TabControl).SelectedTab)
+                Dim pp As Page_Print = CType(printTab.Controls(0), Page_Print)
+                Assert.True(dlg.Enabled AndAlso pp.Enabled)
+                pp.Controls.OfType(Of Button).First(Function(b) b.Text = "Cancel").PerformClick()
+            End Sub)
         main.Dispose()
-        If failure IsNot Nothing Then Throw failure
-        Assert.NotNull(seen)
-        Assert.True(seen.IsDisposed)
     End Sub
 
     ' Slides from the starting slide on, each printed copies times, fill rows x cols per page.

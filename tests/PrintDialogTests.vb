@@ -15,10 +15,6 @@ Public Class PrintDialogTests
         Return f
     End Function
 
-    Private Shared Function Ctl(ByVal f As Form, ByVal name As String) As Object
-        Return f.Controls.Find(name, True)(0)
-    End Function
-
     Private Shared Function Field(ByVal f As xfPrint, ByVal name As String) As Object
         Return GetType(xfPrint).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
     End Function

@@ -17,27 +17,16 @@ Public Class SlideShowTests
 
     Private Const BF As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
-    ' A side by side pair, left view red and right view blue, each 40x30 with a white bar on the
-    ' view's left quarter; .jps holds the right view on the left. Saved as PNG data, which loads
-    ' through the same path and keeps the colours exact.
-    Private Shared Sub SavePair(ByVal file As String)
-        Dim jps As Boolean = file.EndsWith(".jps")
-        Using bm As New Bitmap(80, 30)
-            Using g As Graphics = Graphics.FromImage(bm)
-                g.FillRectangle(If(jps, Brushes.Blue, Brushes.Red), 0, 0, 40, 30)
-                g.FillRectangle(If(jps, Brushes.Red, Brushes.Blue), 40, 0, 40, 30)
-                g.FillRectangle(Brushes.White, 0, 0, 10, 30)
-                g.FillRectangle(Brushes.White, 40, 0, 10, 30)
-            End Using
-            bm.Save(file, Imaging.ImageFormat.Png)
-        End Using
-    End Sub
-
+    ' A folder of side by side pairs, left view red and right view blue, each 40x30 with a white bar
+    ' on the view's left quarter; .jps holds the right view on the left. Saved as PNG data, which
+    ' loads through the same path and keeps the colours exact. Names ending in / are sub folders.
     Private Shared Function NewDir(ByVal ParamArray files() As String) As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), "slideshow_" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(dir)
         For Each f As String In files
-            If f.EndsWith("/") Then Directory.CreateDirectory(Path.Combine(dir, f)) Else SavePair(Path.Combine(dir, f))
+            Dim jps As Boolean = f.EndsWith(".jps")
+            If f.EndsWith("/") Then Directory.CreateDirectory(Path.Combine(dir, f)) Else _
+                SavePair(Path.Combine(dir, f), 80, 30, If(jps, Brushes.Blue, Brushes.Red), If(jps, Brushes.Red, Brushes.Blue), Imaging.ImageFormat.Png, 10)
         Next
         Return dir
     End Function
@@ -161,21 +150,12 @@ Public Class SlideShowTests
             Assert.Contains("Slide Show Stopped", Status(f))
 
             ' The dialog's smallest value must still make a valid timer interval.
-            Dim driver As EventHandler = Nothing
-            driver = Sub(s, e)
-                         For Each frm As Form In Application.OpenForms
-                             If TypeOf frm Is fTiming AndAlso frm.Visible Then
-                                 RemoveHandler Application.Idle, driver
-                                 Dim ud As NumericUpDown = CType(frm.Controls.Find("TimingUpDown", True)(0), NumericUpDown)
-                                 ud.Value = ud.Minimum
-                                 CType(frm.Controls.Find("btnOK", True)(0), Button).PerformClick()
-                                 Exit For
-                             End If
-                         Next
-                     End Sub
-            AddHandler Application.Idle, driver
-            Click(f, "mnuShow_Timing")
-            RemoveHandler Application.Idle, driver
+            OnDialog(Of fTiming)(Sub() Click(f, "mnuShow_Timing"),
+                Sub(dlg)
+                    Dim ud As NumericUpDown = Ctl(Of NumericUpDown)(dlg, "TimingUpDown")
+                    ud.Value = ud.Minimum
+                    Ctl(Of Button)(dlg, "btnOK").PerformClick()
+                End Sub)
             Assert.Equal("Timing 1 sec...", CType(Member(f, "mnuShow_Timing"), MenuItem).Text)
             Assert.Equal(1000, timer.Interval)
         Finally
@@ -203,7 +183,7 @@ Public Class SlideShowTests
         Dim f As SlideShow3DP = Start(NewDir(), NewDir("a1.jpg"))
         Try
             Dim strip As cViewType2 = CType(Member(f, "vTypeToolStrip"), cViewType2)
-            CType(strip.Controls.Find("ToolStrip", True)(0), ToolStrip).Items("mnuParallel").PerformClick()
+            Ctl(Of ToolStrip)(strip, "ToolStrip").Items("mnuParallel").PerformClick()
             Application.DoEvents()
             Assert.Equal(Color.Red.ToArgb, Pixel(f, Type_Monitor.Preview, 0.3).ToArgb)
             Assert.Equal(ViewTypes.Parallel, strip.vt_SelectedView)
