@@ -27,12 +27,6 @@ Public Class Page_Print : Inherits System.Windows.Forms.Form
         Controls.Add(btnCancel)
     End Sub
 
-    Public ReadOnly Property PrintDocument() As PrintDocument
-        Get
-            Return mPrintDoc
-        End Get
-    End Property
-
     Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrint.Click
         Using dlg As New PrintDialog
             dlg.Document = mPrintDoc

@@ -110,11 +110,12 @@ Public Class PageLayoutTests
             Ctl(Of Button)(p, "crdBorderColor").BackColor = Color.Blue
             Dim pp As Page_Print = CType(Ctl(Of TabPage)(Layout(pm), "PrintTab").Controls(0), Page_Print)
             Dim progress As PageProgress = CType(GetType(PageManager).GetField("_mProgress", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pm), PageProgress)
+            Dim doc As PrintDocument = CType(GetType(Page_Print).GetField("_mPrintDoc", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pp), PrintDocument)
             Dim seen As New List(Of String)
-            AddHandler pp.PrintDocument.PrintPage, Sub(s, e) seen.Add(progress.Visible & " " & progress.PageNum & "/" & progress.PagesTotal)
+            AddHandler doc.PrintPage, Sub(s, e) seen.Add(progress.Visible & " " & progress.PageNum & "/" & progress.PagesTotal)
             Dim ctrl As New BitmapPrintController
-            pp.PrintDocument.PrintController = ctrl
-            pp.PrintDocument.Print()
+            doc.PrintController = ctrl
+            doc.Print()
             Assert.Equal({"True 1/3", "True 2/3", "True 3/3"}, seen)
             Assert.False(progress.Visible)
             Assert.Equal(3, ctrl.Pages.Count)
