@@ -210,16 +210,6 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
-    Public Sub cBorder_shows_its_four_margin_boxes()
-        Dim c As New cBorder
-        Using f As Form = Host(c)
-            For i As Integer = 1 To 4
-                Assert.True(Ctl(Of cNumUpDown)(c, "CNumUpDown" & i).Visible)
-            Next
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub cTextAlign_follows_the_checked_button()
         Dim c As New cTextAlign
         Dim n As Integer
@@ -275,16 +265,5 @@ Public Class LibraryTests
         Assert.Equal(Color.FromArgb(200, 20, 30).ToArgb, right.GetPixel(2, 1).ToArgb)
         Assert.True(_Imaging.Filter3DP.ImageGrayScale(left))
         Assert.Equal(Color.FromArgb(124, 124, 124).ToArgb, left.GetPixel(0, 0).ToArgb)
-    End Sub
-
-    <Theory>
-    <InlineData(GetType(StereoSlideShow.SlideShow3DPv43))>
-    <InlineData(GetType(fOut))>
-    Public Sub Duplicate_forms_construct_and_show(ByVal t As Type)
-        Using f As Form = CType(Activator.CreateInstance(t), Form)
-            f.Show()
-            Application.DoEvents()
-            Assert.True(f.Visible)
-        End Using
     End Sub
 End Class

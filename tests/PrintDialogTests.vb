@@ -134,7 +134,8 @@ Public Class PrintDialogTests
             Assert.Equal(4D, Ctl(f, "zNumRows").Value)
             Assert.Equal(Color.Yellow.ToArgb, Ctl(f, "crdBkgColor").BackColor.ToArgb)
             Assert.Equal("2 pages", Ctl(f, "PreviewPageTotal").Text)
-            GetType(xfPrint).GetMethod("DataRemove", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {"Four rows"})
+            OnDialog(Of Form)(AddressOf CType(Ctl(f, "DataBTNRemove"), Button).PerformClick,
+                              Sub(question) question.DialogResult = DialogResult.Yes, disposed:=False)
             Assert.Equal("", selector.Text)
             f.Dispose()
 
@@ -153,7 +154,7 @@ Public Class PrintDialogTests
     <InlineData("btnPrintCurrent", False, 1)>
     <InlineData("PreviewPrintBtn", True, 1)>
     Public Sub Prints_the_page_range_or_the_preview_page(ByVal button As String, ByVal allPages As Boolean, ByVal pages As Integer)
-        If Not New PrinterSettings().IsValid Then Return
+        Assert.True(New PrinterSettings().IsValid, "no printer: start ../shared/printer.sh")
         Dim f As xfPrint = Open(5)
         Try
             Dim controller As New PreviewPrintController

@@ -16,15 +16,17 @@ Friend Module TestSupport
         Return parent.Controls.Find(name, True)(0)
     End Function
 
-    ' Runs open, which shows a modal dialog of type T, and check on the dialog once it shows;
+    ' Runs open, which shows a modal dialog of type T, and check on the dialog once it shows (the
+    ' newest form of that type, so Of Form finds a message box over an open form);
     ' check must close the dialog. A failure in check closes the dialog and is thrown here. The
-    ' dialog must have shown, and be disposed once open returns.
-    Sub OnDialog(Of T As Form)(ByVal open As Action, ByVal check As Action(Of T))
+    ' dialog must have shown, and be disposed once open returns; a message box, which Mono leaves
+    ' undisposed, is only closed (disposed False).
+    Sub OnDialog(Of T As Form)(ByVal open As Action, ByVal check As Action(Of T), Optional ByVal disposed As Boolean = True)
         Dim failure As Exception = Nothing
         Dim seen As T = Nothing
         Dim tm As New Timer With {.Interval = 50}
         AddHandler tm.Tick, Sub()
-                                Dim dlg As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
+                                Dim dlg As T = Application.OpenForms.OfType(Of T).LastOrDefault(Function(f) f.Visible)
                                 If dlg Is Nothing Then Exit Sub
                                 tm.Stop()
                                 seen = dlg
@@ -40,7 +42,7 @@ Friend Module TestSupport
         tm.Dispose()
         If failure IsNot Nothing Then Throw failure
         Assert.NotNull(seen)
-        Assert.True(seen.IsDisposed)   ' the dialog closed and was disposed
+        Assert.True(If(disposed, seen.IsDisposed, Not seen.Visible))   ' the dialog closed (and was disposed)
     End Sub
 
     ' A side by side pair w x h saved as format to file (returned): the left half in left, the

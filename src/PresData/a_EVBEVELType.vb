@@ -519,8 +519,6 @@ Public Class a_EVBEVELType
         Select Case view
             Case ViewTypes.Left : newView = ViewTypes.Right
             Case ViewTypes.Right : newView = ViewTypes.Left
-            Case ViewTypes.LeftMirrored : newView = ViewTypes.RightMirrored
-            Case ViewTypes.RightMirrored : newView = ViewTypes.LeftMirrored
             Case ViewTypes.CrossEye : newView = ViewTypes.Parallel
             Case ViewTypes.Parallel : newView = ViewTypes.CrossEye
             Case ViewTypes.PenginL : newView = ViewTypes.PenginR
