@@ -178,6 +178,36 @@ Public Class SlideShowTests
         End Try
     End Sub
 
+    ' A click on a show-toolbar button, sent as the mouse messages the button gets, then keys as
+    ' the message loop hands them to the control that has the focus.
+    <Fact>
+    Public Sub Keys_still_move_through_the_slides_after_a_click_on_the_show_toolbar()
+        Dim f As SlideShow3DP = Start(NewDir(), NewDir("a1.jpg", "a2.jpg", "a3.jpg"))
+        Try
+            Dim show As Control = CType(Member(f, "ShowTooBar"), Control)
+            Dim bar As ToolBar = Ctl(Of ToolBar)(show, "ShowToolBar")
+            Dim r As Rectangle = CType(Member(show, "show_btnGoNext"), ToolBarButton).Rectangle
+            Dim at As New IntPtr((r.Y + r.Height \ 2) << 16 Or (r.X + r.Width \ 2))
+            For Each msg As Integer In New Integer() {&H201, &H202}   ' left button down, up
+                GetType(Control).GetMethod("WndProc", BF).Invoke(bar, New Object() {Message.Create(bar.Handle, msg, New IntPtr(If(msg = &H201, 1, 0)), at)})
+            Next
+            Application.DoEvents()
+            Assert.StartsWith("Image File 2 of 3 |", Status(f))
+            For Each k As Keys In New Keys() {Keys.Right, Keys.Home, Keys.End}
+                Dim c As Control = f.ActiveControl
+                Do While TypeOf c Is ContainerControl AndAlso CType(c, ContainerControl).ActiveControl IsNot Nothing
+                    c = CType(c, ContainerControl).ActiveControl
+                Loop
+                Dim m As Message = Message.Create(c.Handle, &H100, New IntPtr(k), IntPtr.Zero)   ' key down
+                If Not c.PreProcessMessage(m) Then GetType(Control).GetMethod("WndProc", BF).Invoke(c, New Object() {m})
+                Application.DoEvents()
+                Assert.StartsWith("Image File " & If(k = Keys.Home, 1, 3) & " of 3 |", Status(f))
+            Next
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Tool_strip_Main_View_menu_and_S_choose_the_view()
         Dim f As SlideShow3DP = Start(NewDir(), NewDir("a1.jpg"))
@@ -195,6 +225,11 @@ Public Class SlideShowTests
             Key(f, Keys.S)
             Assert.Equal(Color.Red.ToArgb, Pixel(f, Type_Monitor.Preview, 0.6).ToArgb)
             Assert.Equal(ViewTypes.Left, strip.vt_SelectedView)
+            For Each mi As MenuItem In CType(Member(f, "mnuView_MainView"), MenuItem).MenuItems
+                If mi.Text = "LeftMirrored" Then mi.PerformClick()
+            Next
+            Key(f, Keys.S)   ' a mirrored view stays as it is
+            Assert.Equal(ViewTypes.LeftMirrored, strip.vt_SelectedView)
         Finally
             f.Dispose()
         End Try

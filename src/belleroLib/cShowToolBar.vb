@@ -82,6 +82,14 @@ Public Class cShowToolBar
 
 
 
+    ''' <summary>
+    ''' Mono's tool bar takes the focus when clicked, and the form's keys then stop: the focus goes
+    ''' on to the next control, as if the bar had not taken it.
+    ''' </summary>
+    Private Sub ShowToolBar_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShowToolBar.GotFocus
+        Me.Parent.SelectNextControl(Me, True, True, True, True)
+    End Sub
+
     Private Sub ShowToolBar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ShowToolBar.ButtonClick
         Show_CurrentCommand() = CType(e.Button.Tag, Type_ShowCmd)
     End Sub
