@@ -429,6 +429,15 @@ Partial Public Class Page_Prep
         zLayoutChange(True)
     End Sub
 
+    '   Mono's spinners can drop the first typed change of their text, so a box that is left takes
+    '   the number typed into it, kept within its limits, as the spinner itself would
+    Private Sub zNumColsRows_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles zNumCols.Validated, zNumRows.Validated
+        Dim nud As NumericUpDown = CType(sender, NumericUpDown)
+        Dim Value As Decimal
+        If Decimal.TryParse(nud.Text, Value) Then nud.Value = Math.Min(nud.Maximum, Math.Max(nud.Minimum, Value))
+    End Sub
+
     Private Sub zCardLeft_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles zCardLeft.Validated
         zLayoutChange(zCardLeft)
@@ -510,6 +519,7 @@ Partial Public Class Page_Prep
         ' record, and no write-back is needed.
         lbl = PageLabel(LabelNum)
         lbl.Enabled = flgEnabled
+        PreviewRefresh(True)
     End Sub
 
     Private Sub PageEditText1Btn_Click(ByVal sender As Object, ByVal e As System.EventArgs) _

@@ -413,6 +413,7 @@ Partial Public Class Page_Prep
     RenderProps.flgShowImages = False
     RenderProps.flgPreviewFrontBuffer = True
     RenderProps.flgShowBkgColor = False
+    RenderProps.flgShowText = True
 
     ' Both fields now refer to the same bitmap object. Preview_Paint draws mPreviewBuffer, so it
     ' shows whatever was drawn into the view buffer.
@@ -494,16 +495,18 @@ Partial Public Class Page_Prep
         ' Initialize graphics object
         '----------------------------------------------------------------------
         ' One unit is 1/100 inch. This matches the hundredths entered in the layout text boxes, so
-        ' 350 means 3.5 inches. A printer's Display unit is 1/100 inch already; on the preview bitmap
-        ' device pixels are scaled by a hundredth of the resolution. (Mono's drawing library ignores
-        ' PageScale and draws printer pen widths wrong in other units, and it hands every printed
-        ' page the same Graphics, so the transform starts from scratch.)
+        ' 350 means 3.5 inches. A printer's unit is built from points; on the preview bitmap device
+        ' pixels are scaled by a hundredth of the resolution. (Mono's drawing library ignores
+        ' PageScale, and it hands every printed page the same Graphics, so the transform starts
+        ' from scratch.)
         g.ResetTransform()
         If RenderProps.flgLowResPreview Then
             g.PageUnit = GraphicsUnit.Pixel
             g.ScaleTransform(g.DpiX * 0.01F, g.DpiY * 0.01F)
         Else
-            g.PageUnit = GraphicsUnit.Display
+            ' Mono places printed text right only in points; 72 points make 100 units.
+            g.PageUnit = GraphicsUnit.Point
+            g.ScaleTransform(0.72!, 0.72!)
         End If
 
         '  Draw background color
@@ -597,6 +600,8 @@ Partial Public Class Page_Prep
 
             Next RowIndex
         Next ColIndex
+
+        If RenderProps.flgShowText Then Page_DrawLabels(g, RenderProps.flgShowTextAreas, Type_Label.prnPage)
 
         ' This is raised once per page, after every card position on the page has been visited.
         RaiseEvent a_RenderingFinished()
@@ -719,6 +724,7 @@ Partial Public Class Page_Prep
         If crdBorderVisible.Checked Then
             g.DrawRectangle(CardBorderPen, 0, 0, CType(zCardWidth.Text, Integer), CType(zCardHeight.Text, Integer))
         End If
+        If RenderProps.flgShowText Then Page_DrawLabels(g, RenderProps.flgShowTextAreas, Type_Label.prnCard)
 
         '-------------------------
         '  Copy to display buffer per card (vs. per print job)
@@ -736,7 +742,7 @@ Partial Public Class Page_Prep
     '  Page_DrawLabels
     '  8:43:52 AM 1/19/2009
 
-  Private Sub Page_DrawLabels(ByRef g As Graphics, ByVal flgShowTextAreas As Boolean)
+  Private Sub Page_DrawLabels(ByRef g As Graphics, ByVal flgShowTextAreas As Boolean, ByVal LabelType As Type_Label)
 
 
         '----------------------------------------------------------------------
@@ -752,8 +758,17 @@ Partial Public Class Page_Prep
         '----------------------------------------------------------------------
         '  Output labels and locations to preview image
         '-----------------------------------------------------------------------
+        '    Page labels go on the page and card labels on each card, in hundredths of an inch; a
+        '    label counts once it is set (its checkbox usable) and while it is checked.
         For Each lbl As Type_LabelEx In mudtProps.Labels
             Dim LabelLocal As Label = lbl.lblLocalCopy
+            If lbl.TypeOfLabel = LabelType AndAlso lbl.uiFormEnable.Enabled AndAlso LabelLocal.Enabled Then
+                Dim rect As New Rectangle(LabelLocal.Location, LabelLocal.Size)
+                '  The font is sized in page units, so it scales with the layout
+                Dim fnt As New Font(LabelLocal.Font.FontFamily, LabelLocal.Font.SizeInPoints * 100 / 72, LabelLocal.Font.Style, GraphicsUnit.World)
+                g.DrawString(Page_DrawLabels_TextPrep(LabelLocal.Text), fnt, New SolidBrush(LabelLocal.ForeColor), rect, StringFormat_Get(LabelLocal.TextAlign))
+                If flgShowTextAreas Then g.DrawRectangle(LabelPen, rect)
+            End If
             LabelLocal = Nothing
         Next lbl
 

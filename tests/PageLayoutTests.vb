@@ -121,7 +121,7 @@ Public Class PageLayoutTests
             Assert.Equal(3, ctrl.Pages.Count)
             For Each page As Bitmap In ctrl.Pages
                 Assert.Equal(Color.Yellow.ToArgb, page.GetPixel(250, 250).ToArgb)   ' inside card 1
-                Assert.Equal(Color.Blue.ToArgb, page.GetPixel(50, 250).ToArgb)      ' its left border
+                Assert.Contains(Color.Blue.ToArgb, {page.GetPixel(49, 250).ToArgb, page.GetPixel(50, 250).ToArgb})   ' its left border, a pen on x = 50
                 Assert.Equal(Color.White.ToArgb, page.GetPixel(412, 250).ToArgb)    ' between the cards
             Next
         End Using
@@ -140,6 +140,67 @@ Public Class PageLayoutTests
             Assert.NotSame(before, after)
             Dim yellow As Func(Of Bitmap, Integer) = Function(bm) Enumerable.Range(0, bm.Width).Count(Function(x) bm.GetPixel(x, 20).ToArgb = Color.Yellow.ToArgb)
             Assert.True(yellow(after) > yellow(before) * 3 \ 2, yellow(before) & " -> " & yellow(after))
+        End Using
+    End Sub
+
+    ' Enabled labels are drawn in their font and colour, page labels on the page and card labels
+    ' on each card, with the dashed red outline of their box on the preview only; an unchecked
+    ' label is left out.
+    <Fact>
+    Public Sub Enabled_page_and_card_labels_show_on_the_preview_and_the_printed_page()
+        Using pm As PageManager = NewLayout(1, 1, 1, 1)
+            Dim p As Page_Prep = Prep(pm)
+            Dim big As New Font(FontFamily.GenericSansSerif, 30)
+            p.PageLabel(1) = New Label With {.Tag = "", .Text = "PAGE", .Location = New Point(450, 50), .Size = New Size(350, 100), .Font = big, .ForeColor = Color.Blue, .BackColor = Color.White}
+            p.CardLabel(1) = New Label With {.Tag = "", .Text = "CARD", .Location = New Point(20, 150), .Size = New Size(300, 100), .Font = big, .ForeColor = Color.Lime, .BackColor = Color.White}
+            ' Pixels near the colour c in r, on the preview when no page is given
+            Dim count As Func(Of Color, Bitmap, Rectangle, Integer) =
+                Function(c, bm, r)
+                    If bm Is Nothing Then bm = CType(GetType(Page_Prep).GetField("mPreviewBuffer", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p), Bitmap) : r = New Rectangle(Point.Empty, bm.Size)
+                    Return (From x In Enumerable.Range(r.X, r.Width) From y In Enumerable.Range(r.Y, r.Height) Let q = bm.GetPixel(x, y)
+                            Where Math.Abs(CInt(q.R) - c.R) + Math.Abs(CInt(q.G) - c.G) + Math.Abs(CInt(q.B) - c.B) < 200).Count()
+                End Function
+            Assert.True(count(Color.Blue, Nothing, Nothing) > 0 AndAlso count(Color.Lime, Nothing, Nothing) > 0 AndAlso count(Color.Red, Nothing, Nothing) > 0)
+
+            ' Printed on the printer stand-in, which writes each job as a PDF into ~/PDF; its page
+            ' at 100 dpi has one pixel a unit.
+            Dim pp As Page_Print = CType(Ctl(Of TabPage)(Layout(pm), "PrintTab").Controls(0), Page_Print)
+            Dim pdfDir As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+            Dim before As Integer = If(Directory.Exists(pdfDir), Directory.GetFiles(pdfDir).Length, 0)
+            CType(GetType(Page_Print).GetField("_mPrintDoc", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pp), PrintDocument).Print()
+            Dim png As String = Path.Combine(Path.GetTempPath(), "PageLayoutTests")
+            For i As Integer = 1 To 60
+                Threading.Thread.Sleep(500)
+                If Not Directory.Exists(pdfDir) OrElse Directory.GetFiles(pdfDir).Length = before Then Continue For
+                Dim pdf As String = New DirectoryInfo(pdfDir).GetFiles().OrderBy(Function(f) f.LastWriteTime).Last().FullName
+                Dim pdftoppm As Diagnostics.Process = Diagnostics.Process.Start("pdftoppm", "-r 100 -png -singlefile """ & pdf & """ " & png)
+                pdftoppm.WaitForExit()
+                If pdftoppm.ExitCode = 0 Then Exit For
+            Next
+            Using page As New Bitmap(png & ".png")
+                Assert.True(count(Color.Blue, page, New Rectangle(450, 50, 175, 60)) > 200)
+                Assert.True(count(Color.Lime, page, New Rectangle(70, 200, 150, 60)) > 200)   ' the card starts at 50,50
+                Assert.Equal(0, count(Color.Red, page, New Rectangle(Point.Empty, page.Size)))
+            End Using
+
+            Ctl(Of CheckBox)(p, "PageEnableText1Chk").Checked = False
+            Assert.Equal(0, count(Color.Blue, Nothing, Nothing))
+        End Using
+    End Sub
+
+    ' Rows and columns typed into a fresh layout (one change of each box's text, as typing over
+    ' the 0 makes) are taken when the boxes are left.
+    <Fact>
+    Public Sub Typed_rows_and_columns_lay_out_the_cards()
+        Using pm As PageManager = NewLayout(3, 0, 0, 1)
+            Dim p As Page_Prep = Prep(pm)
+            Layout(pm).Show()
+            Application.DoEvents()
+            Ctl(Of NumericUpDown)(p, "zNumCols").Text = "2"
+            Ctl(Of NumericUpDown)(p, "zNumRows").Text = "2"
+            Assert.True(p.ValidateChildren())
+            Assert.Equal("1 page", Ctl(Of Label)(p, "PreviewPageTotal").Text)
+            Assert.Equal(3, p.pp_NumSlidesOnPage(1))
         End Using
     End Sub
 
