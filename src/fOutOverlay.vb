@@ -72,6 +72,24 @@ Public Class fOutOverlay
             panView.Invalidate()
         End Set
     End Property
+    ''' <summary>
+    ''' The view the dialog shows and edits, kept by the caller: its overlays are listed, its view
+    ''' type is selected and it is sized to the preview panel.
+    ''' </summary>
+    Public Property objView() As outView
+        Get
+            Return mobjView
+        End Get
+        Set(ByVal Value As outView)
+            ' The overlays are listed, and handed to the dialog's own view, before the given view
+            ' takes its place: handing them to the given view again would subscribe it to their
+            ' changes a second time.
+            overlays = Value.overlays
+            mobjView = Value
+            mobjView.Size = New SizeF(panView.Width, panView.Height)
+            CViewType.vt_SelectedView = mobjView.view_Type
+        End Set
+    End Property
     Public Property overlays() As outOverlay()
         Get
             Dim lngLen As Integer
@@ -247,6 +265,11 @@ Public Class fOutOverlay
         If cbOverlays.SelectedIndex > 0 Then
             overlay_Delete(cbOverlays.SelectedItem)
         End If
+    End Sub
+
+    Private Sub fOutOverlay_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' The view outlives the dialog, which lets go of its Changed event.
+        mobjView = Nothing
     End Sub
 
     Private Sub mobjView_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles mobjView.Changed

@@ -181,6 +181,42 @@ Public Class OutputTests
     End Sub
 
     <Fact>
+    Public Sub View_properties_and_overlays_from_the_View_menu_edit_the_one_view_the_main_window_keeps()
+        Dim main As SlideShow3DP = MainOnFolder()
+        Dim viewProps As Action = Sub() MenuItem(main, "&View", "View &Properties...").PerformClick()
+        Dim overlays As Action = Sub() MenuItem(main, "&View", "&Overlays...").PerformClick()
+        Dim plain As Bitmap = Nothing
+        OnDialog(Of fViewRoot)(viewProps,
+            Sub(dlg)
+                Ctl(Of ComboBox)(dlg, "view_type").SelectedItem = "Parallel"
+                Ctl(Of Button)(dlg, "btnOK").PerformClick()
+            End Sub)
+        OnDialog(Of fOutOverlay)(overlays,
+            Sub(dlg)
+                Dim pan As Panel = Ctl(Of Panel)(dlg, "panView")
+                plain = Shot(pan)
+                ' Parallel: the left view (red) on the left half.
+                Assert.True(IsRed(plain.GetPixel(pan.Width \ 4, pan.Height \ 2)))
+                Ctl(Of Button)(dlg, "btnAddNew").PerformClick()
+                Ctl(Of TextBox)(dlg, "oText").Text = "WWW"
+                Ctl(Of Button)(dlg, "btnDone").PerformClick()
+            End Sub)
+        OnDialog(Of fOutOverlay)(overlays,
+            Sub(dlg)
+                Dim pan As Panel = Ctl(Of Panel)(dlg, "panView")
+                Assert.Equal("Overlay1_Text", Ctl(Of ComboBox)(dlg, "cbOverlays").Items(1).ToString)
+                Assert.True(Diff(plain, Shot(pan), New Rectangle(0, 0, pan.Width, pan.Height)) > 0)
+                dlg.Close()
+            End Sub)
+        OnDialog(Of fViewRoot)(viewProps,
+            Sub(dlg)
+                Assert.Equal("Parallel", Ctl(Of ComboBox)(dlg, "view_type").SelectedItem)
+                dlg.Close()
+            End Sub)
+        main.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub README_example_renders_page_1_of_a_folders_jps_cards_into_a_PNG()
         Dim folder As String = mDir
         Dim png As String = Path.Combine(Path.GetTempPath(), "outputtests_page1.png")

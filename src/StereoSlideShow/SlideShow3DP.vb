@@ -55,6 +55,12 @@ Public Class SlideShow3DP
     ''' </summary>
     Private mViewTypes() As ViewTypes
 
+    ''' <summary>
+    ''' The view, with its overlays, that View Properties and Overlays both edit for as long as the
+    ''' program runs.
+    ''' </summary>
+    Private mobjOutView As New outView
+
 #End Region
 
 #Region " Main "
@@ -824,16 +830,15 @@ Public Class SlideShow3DP
     End Function
     Private Sub mnuView_Overlays_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuView_Overlays.Click
         Dim dlg As New fOutOverlay
+        dlg.objView = mobjOutView
         dlg.objBM = CurrentSlideBM()
         dlg.ShowDialog(Me)
         dlg.Dispose()
     End Sub
     Private Sub mnuView_ViewProps_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuView_ViewProps.Click
-        Dim view As New outView
-        view.Size = New SizeF(panImage.Width, panImage.Height)
-        view.view_Type = mobjVM.ViewType(Type_Monitor.Preview)
-        view.LoadRenderToBuff(CurrentSlideBM())
-        Dim dlg As New fViewRoot(view)
+        mobjOutView.Size = New SizeF(panImage.Width, panImage.Height)
+        mobjOutView.LoadRenderToBuff(CurrentSlideBM())
+        Dim dlg As New fViewRoot(mobjOutView)
         dlg.ShowDialog(Me)
         dlg.Dispose()
     End Sub
