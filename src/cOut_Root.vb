@@ -51,6 +51,11 @@ Partial Public Class cOut_Root
         End Set
     End Property
     Private moutReset As outRoot_props
+    ''' <summary>
+    ''' The back colour loaded or picked. The button cannot hold it: with an empty colour it shows
+    ''' its parent's.
+    ''' </summary>
+    Private mBkgColor As Color
     Protected mflgOut As Boolean
     ''' <summary>
     ''' When False, every change handler leaves the element untouched, and the edits only reach it
@@ -101,6 +106,7 @@ Partial Public Class cOut_Root
             root_LocY.a_Value = .Loc.Y
 
             root_BkgColor.BackColor = .bkgColor
+            mBkgColor = .bkgColor
             root_RotateFlip.SelectedItem = .RotateFlip.ToString
             root_RenderUnit.SelectedItem = .render_Unit.ToString
             root_RenderScaling.a_Value = .render_Scaling
@@ -122,7 +128,7 @@ Partial Public Class cOut_Root
             .Size = New SizeF(root_Width.a_Value, root_Height.a_Value)
             .Margin = root_Margin.m_ToMargin()
             .Loc = New PointF(root_LocX.a_Value, root_LocY.a_Value)
-            .bkgColor = root_BkgColor.BackColor
+            .bkgColor = mBkgColor
             If root_RotateFlip.SelectedItem IsNot Nothing Then .RotateFlip = System.Enum.Parse(GetType(RotateFlipType), root_RotateFlip.SelectedItem.ToString)
             If root_RenderUnit.SelectedItem IsNot Nothing Then .render_Unit = System.Enum.Parse(GetType(GraphicsUnit), root_RenderUnit.SelectedItem.ToString)
             .render_Scaling = root_RenderScaling.a_Value
@@ -168,10 +174,12 @@ Partial Public Class cOut_Root
         Dim cd As New ColorDialog
         cd.Color = root_BkgColor.BackColor
 
-        ' The dialog opens even with live update off, but the colour is only written to the
-        ' element when it is on.
-        If cd.ShowDialog() = DialogResult.OK AndAlso mflgOut = True Then
-            mOut.BackColor = cd.Color
+        ' The dialog opens even with live update off: the picked colour shows on the button and
+        ' waits for or_apply, and is only written to the element at once when it is on.
+        If cd.ShowDialog() = DialogResult.OK Then
+            root_BkgColor.BackColor = cd.Color
+            mBkgColor = cd.Color
+            If mflgOut = True Then mOut.BackColor = cd.Color
         End If
     End Sub
     Private Sub root_RotateFlip_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles root_RotateFlip.SelectedIndexChanged

@@ -217,6 +217,34 @@ Public Class OutputTests
     End Sub
 
     <Fact>
+    Public Sub View_properties_back_colour_shows_as_picked_and_an_untouched_one_stays_as_it_was()
+        Dim main As SlideShow3DP = MainOnFolder()
+        OnDialog(Of fViewRoot)(Sub() MenuItem(main, "&View", "View &Properties...").PerformClick(),
+            Sub(dlg)
+                Ctl(Of TabControl)(dlg, "TabControl1").SelectedIndex = 1   ' the Root tab
+                Dim btn As Button = Ctl(Of Button)(dlg, "root_BkgColor")
+                Ctl(Of cMargin)(dlg, "root_Margin").m_valLeft = 40
+                Ctl(Of Button)(dlg, "btnApply").PerformClick()
+                Assert.True(dlg.objView.BackColor.IsEmpty)
+                ' Mono's colour dialog returns the colour of its one panel, the sample.
+                OnDialog(Of Form)(Sub() btn.PerformClick(),
+                    Sub(cd)
+                        cd.Controls.OfType(Of Panel).Single(Function(p) p.GetType Is GetType(Panel)).BackColor = Color.Green
+                        cd.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                    End Sub, False)
+                Assert.Equal(Color.Green, btn.BackColor)
+                Ctl(Of Button)(dlg, "btnOK").PerformClick()
+            End Sub)
+        OnDialog(Of fOutOverlay)(Sub() MenuItem(main, "&View", "&Overlays...").PerformClick(),
+            Sub(dlg)
+                Dim pan As Panel = Ctl(Of Panel)(dlg, "panView")
+                Assert.Equal(Color.Green.ToArgb, Shot(pan).GetPixel(20, pan.Height \ 2).ToArgb)
+                dlg.Close()
+            End Sub)
+        main.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub README_example_renders_page_1_of_a_folders_jps_cards_into_a_PNG()
         Dim folder As String = mDir
         Dim png As String = Path.Combine(Path.GetTempPath(), "outputtests_page1.png")
