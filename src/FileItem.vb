@@ -83,7 +83,13 @@ Public Class FileItem
     End Function
     Public Shared Function GetFileItem(ByVal item As CShItem) As FileItem
         ' Looks the item up again by its path instead of wrapping the given instance.
-        Return New FileItem(item.Path)
+        If item Is Nothing Then Return Nothing
+        Dim fItem As New FileItem(item.Path)
+        If fItem.CShItem Is Nothing Then
+            Return Nothing
+        Else
+            Return fItem
+        End If
     End Function
 
     Public ReadOnly Property CShItem() As CShItem
