@@ -300,9 +300,13 @@ NextPath:
               Select Case onDuplicate
                 Case FileOp_typeOnDuplicate.overwrite
                   ' File.Copy without an overwrite flag throws when the target exists, so the
-                  ' target is deleted first.
-                  File.Delete(destFile)
-                  flgCopy = True
+                  ' target is deleted first. A file copied onto itself is skipped.
+                  If (String.Compare(IO.Path.GetFullPath(srcFile), IO.Path.GetFullPath(destFile), True) = 0) Then
+                    flgCopy = False
+                  Else
+                    File.Delete(destFile)
+                    flgCopy = True
+                  End If
                 Case FileOp_typeOnDuplicate.rename
                   ' get unique filename
                   destFile = FileOp_GetUniqueFileName(destFile)
@@ -359,8 +363,12 @@ NextPath:
               ' duplicate file
               Select Case onDuplicate
                 Case FileOp_typeOnDuplicate.overwrite
-                  File.Delete(destFile)
-                  flgCopy = True
+                  If (String.Compare(IO.Path.GetFullPath(srcFile), IO.Path.GetFullPath(destFile), True) = 0) Then
+                    flgCopy = False
+                  Else
+                    File.Delete(destFile)
+                    flgCopy = True
+                  End If
                 Case FileOp_typeOnDuplicate.rename
                   ' get unique filename
                   destFile = FileOp_GetUniqueFileName(destFile)
@@ -465,13 +473,12 @@ NextPath:
       'Files of this type that are not in the folder filter.
       Dim ndxMax As Integer = Files_Count(filter) - 1
       FIs = New CShItem(ndxMax) {}
-      For Each key In mFilteredKeys
-        Dim pPath As CShItem = Item(key)
+      For Each pPath As CShItem In mFiles.Values
         If PresData.a_EVBEVELType.File_IsType(pPath.Path, filter) Then
           FIs.SetValue(pPath, i)
           i += 1
         End If
-      Next key
+      Next pPath
     End If
     Return FIs
   End Function
@@ -509,7 +516,7 @@ NextPath:
   End Function
 
   Public Function Selected_IsSelected(ByVal path As String) As Boolean
-    Return mSelKeys.Contains(path)
+    Return mSelKeys.Contains(path.ToLower)
   End Function
 
   Public Function Selected_Paths() As String()
@@ -1112,9 +1119,11 @@ NextPath:
       ' save thumbNail
       If (udtThmUpdate = Type_thmUpdate.Update_Always) Or _
           ((udtThmUpdate = Type_thmUpdate.Update_OnlyIfNoThmFile) And (flgFileExists = False)) Or _
-          ((udtThmUpdate = Type_thmUpdate.Update_IfDifferent) And ((flgMerge Or flgThmSameRatio) = False)) _
+          ((udtThmUpdate = Type_thmUpdate.Update_IfDifferent) And ((flgMerge And flgThmSameRatio) = False)) _
           Then
-        belleroLib.Bitmap_GDI.bm_SaveToFile(bm.bm_RenderToBitmap(thmSize, PresData.a_EVBEVELType.ViewTypes.CrossEye), thmFile, 50)
+        Dim bmThm As Bitmap = bm.bm_RenderToBitmap(thmSize, PresData.a_EVBEVELType.ViewTypes.CrossEye)
+        belleroLib.Bitmap_GDI.bm_SaveToFile(bmThm, thmFile, 50)
+        If bmThm IsNot Nothing Then bmThm.Dispose()
       End If
 
     Catch ex As Exception
@@ -1162,9 +1171,9 @@ NextPath:
     'No longer using PNG 2.7 - 8/25/09
     If PresData.a_EVBEVELType.File_IsType(srcFile, PresData.a_EVBEVELType.Type_FileExt.StereoRL) Then
       ' jps thumbs
-      Path.ChangeExtension(thumbFile, ".jps")
+      thumbFile = Path.ChangeExtension(thumbFile, ".jps")
     ElseIf PresData.a_EVBEVELType.File_IsType(srcFile, PresData.a_EVBEVELType.Type_FileExt.Image) Then
-      Path.ChangeExtension(thumbFile, ".jpg")
+      thumbFile = Path.ChangeExtension(thumbFile, ".jpg")
     End If
 
     Return thumbFile
