@@ -129,7 +129,11 @@ Public Class PageProgress : Inherits System.Windows.Forms.Form
     End Property
 
     Private Sub btnPause_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPause.Click
-        PrintState = Type_PrintState.Paused
+        If PrintState = Type_PrintState.Paused Then
+            PrintState = Type_PrintState.Printing
+        Else
+            PrintState = Type_PrintState.Paused
+        End If
     End Sub
 
     Private Sub btnEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnd.Click
