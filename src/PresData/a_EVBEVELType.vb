@@ -306,7 +306,7 @@ Public Class a_EVBEVELType
     Private Shared Function ViewNames() As String()
         ' Each name is stored at the index equal to its ViewTypes value, so ViewName and ViewType
         ' convert by plain indexing. Slots for numbers without a name stay Nothing.
-        Dim names(17) As String
+        Dim names(22) As String
         names(0) = "None"
         names(2) = "Left"
         names(3) = "Right"
@@ -317,8 +317,13 @@ Public Class a_EVBEVELType
         names(9) = "Anaglyph RBTrueColor"
         names(10) = "Pengin in"
         names(11) = "Pengin out"
+        names(12) = "OverUnder RL"
+        names(13) = "OverUnder LR"
         names(15) = "Left mirrored"
         names(16) = "Right mirrored"
+        names(20) = "Blank Black"
+        names(21) = "Blank White"
+        names(22) = "Blank BkgColor"
         Return names
     End Function
 
@@ -363,6 +368,7 @@ Public Class a_EVBEVELType
         For i As Integer = 0 To arrNNV.Length - 1
             If arrNNV(i).Num = vType Then Return i
         Next
+        Return -1
     End Function
 
     Private Shared Function ViewNamesReducedSet() As String()
@@ -457,21 +463,22 @@ Public Class a_EVBEVELType
                 s.Height = srcSize.Height
                 ' Parallel keeps the left eye in the left half and the right eye in the right
                 ' half. CrossEye swaps them, so only the eye placed on the right half is moved
-                ' across by the half width. The left eye takes the rounded-up half and the right
-                ' eye the rounded-down half; for an odd width of 2269 that is 1135 and 1134.
+                ' across, to start where the other half ends. The left eye takes the rounded-up half
+                ' and the right eye the rounded-down half; for an odd width of 2269 that is 1135
+                ' and 1134.
                 If (LeftOrRight = ViewLeftOrRight.Right) Then
                     s.Width = System.Math.Floor(srcSize.Width / 2)
-                    If vType = ViewTypes.Parallel Then p.X = s.Width
+                    If vType = ViewTypes.Parallel Then p.X = srcSize.Width - s.Width
                 Else
                     s.Width = System.Math.Ceiling(srcSize.Width / 2)
-                    If vType = ViewTypes.CrossEye Then p.X = s.Width
+                    If vType = ViewTypes.CrossEye Then p.X = srcSize.Width - s.Width
                 End If
 
             Case ViewTypes.PenginL, ViewTypes.PenginR
                 s.Height = srcSize.Height
                 If (LeftOrRight = ViewLeftOrRight.Right) Then
-                    p.X = s.Width
                     s.Width = System.Math.Floor(srcSize.Width / 2)
+                    p.X = srcSize.Width - s.Width
                 Else
                     s.Width = System.Math.Ceiling(srcSize.Width / 2)
                 End If
@@ -607,7 +614,10 @@ Public Class a_EVBEVELType
     End Function
 
     Public Function CompName(ByVal value As CompTypes) As String
-        Dim name As String = CStr(mcolComps(value))
+        Dim name As String = Nothing
+        For Each entry As DictionaryEntry In mcolComps
+            If CType(entry.Value, CompTypes) = value Then name = CStr(entry.Key)
+        Next
         Return name
     End Function
 
