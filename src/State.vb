@@ -148,10 +148,13 @@ Public Class State
             xSave.Invoke(xDoc)
             ' save the file
             Dim xtw As XmlTextWriter = New XmlTextWriter(xFile, Nothing)
-            ' Output is indented; a Nothing encoding makes XmlTextWriter write UTF-8.
-            xtw.Formatting = Formatting.Indented
-            xDoc.Save(xtw)
-            xtw.Close()
+            Try
+                ' Output is indented; a Nothing encoding makes XmlTextWriter write UTF-8.
+                xtw.Formatting = Formatting.Indented
+                xDoc.Save(xtw)
+            Finally
+                xtw.Close()
+            End Try
             xml_Save = True
 
         Catch ex As Exception
