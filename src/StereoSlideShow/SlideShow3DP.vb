@@ -504,6 +504,10 @@ Public Class SlideShow3DP
                 Status_FileName.Text = file
 
             Catch ex As Exception
+                Status_FileNum.Text = ""
+                Status_FileName.Text = "Unable to load image file:  " & file & "  (" & ex.Message & ")"
+                mobjVM.imgLoad("")
+                mobjVM.imgShow()
             End Try
 
             'Crossover time for timer
