@@ -86,6 +86,8 @@ Public Class SlideShow3DPv43
                 Array.Sort(mFiles)
             End If
         Catch ex As System.Exception
+            Me.mFiles = New String() {}
+            Windows.Forms.MessageBox.Show("Cannot list files in:  " & Me.mDir & Environment.NewLine & ex.Message, "Note", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
         End Try
         Me.mudtProps.NumFiles = mFiles.Length
         Me.mudtProps.CurIndex = -1
@@ -388,6 +390,8 @@ Public Class SlideShow3DPv43
                 Me.Status_FileNum.Text = sb.ToString
                 Me.Status_FileName.Text = Me.mFiles(Me.mudtProps.CurIndex)
             Catch ex As System.Exception
+                Me.Status_FileNum.Text = "Stereo File " & (Me.mudtProps.CurIndex + 1).ToString & " of " & Me.mudtProps.NumFiles.ToString
+                Me.Status_FileName.Text = "Cannot load:  " & Me.mFiles(Me.mudtProps.CurIndex) & "  (" & ex.Message & ")"
             End Try
             If fMonVis = True Then Me.Cursor = Cursors.Default
             Me.mShowTimer.Enabled = cT
