@@ -305,6 +305,10 @@ Partial Public Class View3D
 	End Sub
 
 	Public Sub Render()
+		If mbm IsNot Nothing Then
+			mudtProps.flgBMRendered = False
+			mbm.Dispose()
+		End If
 		If mudtProps.flgViewBlanked Then
 			mbm = New Bitmap(mViewCtrl.ClientSize.Width, mViewCtrl.ClientSize.Height)
 			With Graphics.FromImage(mbm)
@@ -353,6 +357,7 @@ Partial Public Class View3D
 				.DrawImage(bm, 0, 0)
 				bm.Dispose()
 				bm = bmD
+				.Dispose()
 			End With
 		End If
 	End Sub
