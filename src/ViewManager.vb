@@ -155,7 +155,7 @@ Public Class ViewManager
         End With
     End Sub
     Public Sub Cursor_Set3DLocation(ByVal loc3D As PointF)
-        mVPreview.Cursor3D_loc = loc3D
+        If mudtProps.preview_Init Then mVPreview.Cursor3D_loc = loc3D
         mVMain.Cursor3D_loc = loc3D
         mVMon2.Cursor3D_loc = loc3D
         mVMon3.Cursor3D_loc = loc3D
@@ -196,7 +196,7 @@ Public Class ViewManager
     End Property
 
     Public Sub hot_SwapLeftRight()
-        mon_SwapRLView(Type_Monitor.Preview)
+        If mudtProps.preview_Init Then mon_SwapRLView(Type_Monitor.Preview)
         mon_SwapRLView(Type_Monitor.Main)
         mon_SwapRLView(Type_Monitor.Second)
         mon_SwapRLView(Type_Monitor.Third)
@@ -279,7 +279,7 @@ Public Class ViewManager
     End Sub
 
     Public Sub imgShow()
-        mVPreview.Show()
+        If mudtProps.preview_Init Then mVPreview.Show()
         mVMain.Show()
         mVMon2.Show()
         mVMon3.Show()
@@ -346,7 +346,7 @@ Public Class ViewManager
                         .mVMain.Visible = Not Value 'Ensure that every gets rendered (prevent flickering)
                     Case Type_Monitor.Main
                         .mVMain.Visible = Value
-                        .mVPreview.IsActive = Not Value 'Ensure that every gets rendered (prevent flickering)
+                        If .mudtProps.preview_Init Then .mVPreview.IsActive = Not Value 'Ensure that every gets rendered (prevent flickering)
                     Case Else
                         get_View3D(mon).Visible = Value
                 End Select
