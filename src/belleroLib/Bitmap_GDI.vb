@@ -426,6 +426,7 @@ Public Class Bitmap_GDI
             Case PresData.a_EVBEVELType.ViewTypes.Blank_BkgColor
                 'clear the screen to the background color
                 gDest.Clear(RP.BkgColor)
+                Return True
 
             Case PresData.a_EVBEVELType.ViewTypes.Blank_Black
                 'clear the screen to black
@@ -575,8 +576,12 @@ Public Class Bitmap_GDI
         'exclude initial croprect
         Dim rc As RectangleF = RP.CropRect
         rc.Offset(RP.Shift)
-        gDest.ExcludeClip(New Region(rc))
-        gDest.FillRectangle(New SolidBrush(Color.FromArgb(100, Drawing.Color.Blue)), gDest.VisibleClipBounds)
+        Using rgnExclude As New Region(rc)
+            gDest.ExcludeClip(rgnExclude)
+        End Using
+        Using brWash As New SolidBrush(Color.FromArgb(100, Drawing.Color.Blue))
+            gDest.FillRectangle(brWash, gDest.VisibleClipBounds)
+        End Using
         gDest.Clip = SaveRegion
     End Sub
 
@@ -765,6 +770,7 @@ Public Class Bitmap_GDI
                         If BW_w.Load(srcFile, True) Then
                             Dim bm As Bitmap = BW_w.bm_RenderToBitmap(thmSize, PresData.a_EVBEVELType.ViewTypes.CrossEye)
                             bm_SaveToFile(bm, thmFile, 50)
+                            If bm IsNot Nothing Then bm.Dispose()
                         End If
                     End If
                 End If
