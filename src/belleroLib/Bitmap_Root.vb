@@ -70,7 +70,7 @@ Namespace belleroLib
 			If File.Exists(fileName) Then
 				Dim watcher As FileSystemWatcher = New FileSystemWatcher()
 				With watcher
-					.Path = Path.GetDirectoryName(fileName)
+					.Path = Path.GetDirectoryName(Path.GetFullPath(fileName))
 					' The filter is the bare file name, so only this file in the folder raises
 					' events. FileName in NotifyFilter lets a rename raise Renamed.
 					.Filter = Path.GetFileName(fileName)
@@ -205,6 +205,11 @@ Namespace belleroLib
 
 			' Bitmaps have no file, so no watcher is set.
 			If mudtProps.bmRightIsLoaded And mudtProps.bmLeftIsLoaded Then
+				If IsRightleft = True Then
+					mudtProps.Type_Src = Type_scrFile.StereoFile_RL
+				Else
+					mudtProps.Type_Src = Type_scrFile.StereoFile_LR
+				End If
 				BoundingRect = PrepBoundingRect()
 				mflgInit = True
 			End If
@@ -508,6 +513,7 @@ Namespace belleroLib
 			rectBars.Offset(0, rectBars.Height + (2 * spacing))
 			bmAlign_DrawBWGrad(g, rectBars, True)
 
+			strFormat.Dispose()
 			fontSmall.Dispose()
 			fontText.Dispose()
 			brColors.Dispose()
@@ -588,6 +594,7 @@ Namespace belleroLib
 			rect.Offset(xSep, 0)
 			bmAlign_DrawBWGrad(g, rect, False)
 
+			strFormat.Dispose()
 			fontText.Dispose()
 			brColors.Dispose()
 			g.Dispose()
@@ -844,12 +851,12 @@ Namespace belleroLib
 		End Sub
 
 		Private Sub mWatchRight_Renamed(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs) Handles mWatchRight.Renamed
-			' For a rename, e.FullPath is the new path.
-			mWatchChanged(e.FullPath, PresData.a_EVBEVELType.ViewLeftOrRight.Right)
+			' For a rename, e.FullPath is the new path. Only a rename onto the watched name reloads.
+			If String.Compare(e.Name, CType(sender, FileSystemWatcher).Filter, True) = 0 Then mWatchChanged(e.FullPath, PresData.a_EVBEVELType.ViewLeftOrRight.Right)
 		End Sub
 
 		Private Sub mWatchLeft_Renamed(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs) Handles mWatchLeft.Renamed
-			mWatchChanged(e.FullPath, PresData.a_EVBEVELType.ViewLeftOrRight.Left)
+			If String.Compare(e.Name, CType(sender, FileSystemWatcher).Filter, True) = 0 Then mWatchChanged(e.FullPath, PresData.a_EVBEVELType.ViewLeftOrRight.Left)
 		End Sub
 
 		Public Structure Type_RenderProps
