@@ -79,6 +79,8 @@ Namespace belleroLib
         ''' Expects min &lt;= max; a current Value outside the new range is pulled inside it.
         ''' </summary>
         Public Sub a_setLimits(ByVal min As Decimal, ByVal max As Decimal)
+            NumUpDown_Fine.Minimum = Decimal.MinValue
+            NumUpDown_XFine.Minimum = Decimal.MinValue
             NumUpDown.Maximum = max
             NumUpDown_Fine.Maximum = max
             NumUpDown_XFine.Maximum = max
