@@ -71,9 +71,10 @@ Partial Public Class cViewType
     '------------------------------------------------------------------------------------
     Private Function vTypeBtn(ByVal vType As PresData.a_EVBEVELType.ViewTypes) As ToolBarButton
         Dim mTBB As ToolBarButton
+        If PresData.a_EVBEVELType.IsViewAnaglyph(vType) Then Return ViewBtn_Anaglyph
         For Each mTBB In ViewToolbar.Buttons
-            ' The anaglyph button has no Tag, and CInt of Nothing gives 0. An anaglyph view type
-            ' never finds that button unless its value is zero.
+            ' The anaglyph button has no Tag, and CInt of Nothing gives 0. Anaglyph view types
+            ' are mapped to that button above.
             If CInt(mTBB.Tag) = vType Then
                 Return mTBB
             End If
