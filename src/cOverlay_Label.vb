@@ -28,6 +28,7 @@ Public Class cOverlay_Label
 		For Each f As Drawing.FontFamily In fonts.Families
 			oFont.Items.Add(f.Name)
 		Next
+		fonts.Dispose()
 
 		'init the font values
 		Me.init_Font(outOverlay)
@@ -83,6 +84,9 @@ Public Class cOverlay_Label
 	Private Sub btnFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFont.Click
 		Dim oDialog As New FontDialog
 		oDialog.Font = overlay.font
+		' The dialog offers only the sizes that the size box can hold.
+		oDialog.MinSize = CInt(oSize.Minimum)
+		oDialog.MaxSize = CInt(oSize.Maximum)
 		If oDialog.ShowDialog() = DialogResult.OK Then
 			overlay.font = oDialog.Font
 			' Events stay off while the controls catch up, so the dialog's font is not written
