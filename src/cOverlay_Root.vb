@@ -48,6 +48,7 @@ Public Class cOverlay_Root
         Me.mOverlay = outOverlay
         With mOverlay
 
+            mudtprops.overlayType = .overlayType
             Me.oType.Text = .overlayType.ToString()
             Me.oNameTB.Text = .name
             Me.oForeColorBtn.BackColor = .foreColor
@@ -96,7 +97,7 @@ Public Class cOverlay_Root
         odlg.Color = Me.oForeColorBtn.BackColor
         ' The overlay is written only when the user confirms a colour that differs from its
         ' current one; Cancel leaves both untouched.
-        If odlg.ShowDialog() = DialogResult.OK AndAlso odlg.Color <> mOverlay.foreColor Then
+        If odlg.ShowDialog() = DialogResult.OK AndAlso Not mOverlay Is Nothing AndAlso odlg.Color <> mOverlay.foreColor Then
 
             Me.oForeColorBtn.BackColor = odlg.Color
             mOverlay.foreColor = odlg.Color
@@ -110,7 +111,7 @@ Public Class cOverlay_Root
 
         Dim odlg As New ColorDialog
         odlg.Color = Me.oBackColorBtn.BackColor
-        If odlg.ShowDialog() = DialogResult.OK AndAlso odlg.Color <> mOverlay.BackColor Then
+        If odlg.ShowDialog() = DialogResult.OK AndAlso Not mOverlay Is Nothing AndAlso odlg.Color <> mOverlay.BackColor Then
 
             Me.oBackColorBtn.BackColor = odlg.Color
             mOverlay.BackColor = odlg.Color
