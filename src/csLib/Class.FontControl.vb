@@ -16,7 +16,9 @@ Public Class FontComboBox
         nonReadableStringFormat.LineAlignment = StringAlignment.Center
         standardStringFormat.FormatFlags = StringFormatFlags.NoWrap
         If Not DesignMode Then
-            GetFonts(CreateGraphics())
+            Using g As Graphics = CreateGraphics()
+                GetFonts(g)
+            End Using
             '' make sure the name is correct (case & spelling sensitive)
             favourites.Add("Arial") ' default favourite font
             ' Favourites occupy indices 0 to favourites.Count-1 at the top of Items, in the same
@@ -55,9 +57,10 @@ Public Class FontComboBox
     '
     Private Sub DrawSeperator(ByVal g As Graphics, ByVal rect As Rectangle)
         Dim Color As Color = ControlPaint.LightLight(Me.ForeColor)
-        Dim pen As New Pen(Color)
-        g.DrawLine(pen, rect.X + 1, rect.Y + rect.Height - 3, rect.X + rect.Width - 2, rect.Y + rect.Height - 3)
-        g.DrawLine(pen, rect.X + 1, rect.Y + rect.Height - 1, rect.X + rect.Width - 2, rect.Y + rect.Height - 1)
+        Using pen As New Pen(Color)
+            g.DrawLine(pen, rect.X + 1, rect.Y + rect.Height - 3, rect.X + rect.Width - 2, rect.Y + rect.Height - 3)
+            g.DrawLine(pen, rect.X + 1, rect.Y + rect.Height - 1, rect.X + rect.Width - 2, rect.Y + rect.Height - 1)
+        End Using
     End Sub
 
     ''
@@ -180,6 +183,8 @@ Public Class FontComboBox
 
         'Insert dividing line after the favourites
         If (favourites.Count - 1 = e.Index) Then DrawSeperator(g, e.Bounds)
+        brush.Dispose()
+        If font IsNot defaultFont Then font.Dispose()
     End Sub ' OnDrawItem
 
     ''
@@ -193,6 +198,7 @@ Public Class FontComboBox
         Dim fontname As String = Me.Text
         ' Text is empty when nothing is selected, so nothing changes.
         If (fontname = "") Then Exit Sub
+        Me.BeginUpdate()
 
         ' Because favourites mirror the top of Items, this index is also the item's index in
         ' Items.
