@@ -112,7 +112,9 @@ Public Class fOut
                     Exit Property
             End Select
 
-            panCOverlay.Controls.Clear()
+            For i As Integer = panCOverlay.Controls.Count - 1 To 0 Step -1
+                panCOverlay.Controls(i).Dispose()
+            Next i
             panCOverlay.Controls.Add(cOverlay)
 
             'Set the ComboBox selection
