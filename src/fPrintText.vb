@@ -102,26 +102,34 @@ Friend Class fPrintText
             Me.zValue.Text = lValue
         End Set
     End Property
+    Private mLocation As Point
+    Private mSize As Size
     Public Property _Location() As Point ' top left hand corner of text field
         Get
-            ' This fills the implicit return value. CInt throws on an empty or non-numeric box and
-            ' rounds decimals to even, so "12.5" gives 12 and "13.5" gives 14.
-            _Location.X = CInt(zLeft.Text)
-            _Location.Y = CInt(zTop.Text)
+            ' This fills the implicit return value. An empty or non-numeric box keeps the last value
+            ' loaded into the form, and decimals are rounded to even, so "12.5" gives 12 and "13.5" gives 14.
+            Dim lX As Double, lY As Double
+            _Location = mLocation
+            If Double.TryParse(zLeft.Text, lX) Then _Location.X = CInt(lX)
+            If Double.TryParse(zTop.Text, lY) Then _Location.Y = CInt(lY)
         End Get
         Set(ByVal Location As Point)
+            mLocation = Location
             zLeft.Text = Location.X.ToString
             zTop.Text = Location.Y.ToString
         End Set
     End Property
     Public Property _Size() As Size ' width and height of text field
         Get
-            ' Same as _Location: an empty or non-numeric width or height throws here, and decimals
-            ' are rounded to even.
-            _Size.Width = CInt(zWidth.Text)
-            _Size.Height = CInt(zHeight.Text)
+            ' Same as _Location: an empty or non-numeric width or height keeps the last value loaded,
+            ' and decimals are rounded to even.
+            Dim lW As Double, lH As Double
+            _Size = mSize
+            If Double.TryParse(zWidth.Text, lW) Then _Size.Width = CInt(lW)
+            If Double.TryParse(zHeight.Text, lH) Then _Size.Height = CInt(lH)
         End Get
         Set(ByVal Size As Size)
+            mSize = Size
             zWidth.Text = Size.Width.ToString
             zHeight.Text = Size.Height.ToString
         End Set
