@@ -38,6 +38,7 @@ Public Class outOverlay_Border : Inherits outOverlay
         g.ResetClip()
         g.DrawRectangle(objPen, destRect.X, destRect.Y, destRect.Width, destRect.Height)
         g.Clip = clip
+        clip.Dispose()
         objPen.Dispose()
     End Sub
 
