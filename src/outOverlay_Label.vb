@@ -42,9 +42,9 @@ Public Class outOverlay_Label
             Return mudtProps.text
         End Get
         Set(ByVal Value As String)
-            ' The compare ignores case, so changing only letter case ("abc" to "ABC") keeps the
-            ' old text and raises no change event.
-            If String.Compare(Value, mudtProps.text, True) <> 0 Then
+            ' The compare is case-sensitive, so changing only letter case ("abc" to "ABC") stores
+            ' the new text and raises the change event.
+            If String.CompareOrdinal(Value, mudtProps.text) <> 0 Then
                 mudtProps.text = Value
                 OnChanged()
             End If
@@ -216,6 +216,7 @@ Public Class outOverlay_Label
         Dim sf As StringFormat = getStringFormat(mudtProps.TextAlign)
         g.DrawString(mudtProps.text, font, sb, destRect, sf)
         sb.Dispose()
+        sf.Dispose()
     End Sub
 
 #Region "public shared methods"
