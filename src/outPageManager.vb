@@ -26,7 +26,7 @@ Public Class outPageManager
     Dim alPths As New ArrayList
     For Each shItm As ExpTreeLib.CShItem In alItms
       ' only add .jps
-      If Path.GetExtension(shItm.Path) = ".jps" Then
+      If String.Equals(Path.GetExtension(shItm.Path), ".jps", StringComparison.OrdinalIgnoreCase) Then
         alPths.Add(shItm.Path)
       End If
     Next
