@@ -337,7 +337,7 @@ Public MustInherit Class outRoot
 
 		With moutProps
 			clipOld = g.Clip
-			outRect = New RectangleF(.Loc, .Size)
+			outRect = New RectangleF(PointF.Empty, .Size)
 			outRectM = outRect
 			Dim spaceSize As New SizeF(0.1!, 0.1!)
 
