@@ -303,8 +303,13 @@ Partial Public Class FileManager
                             Case FileOp_typeOnDuplicate.overwrite
                                 ' The existing file is deleted before the copy. If the copy then
                                 ' fails, the destination is gone and the count stays the same.
-                                IO.File.Delete(strNew)
-                                flgProceed = True
+                                ' A file copied onto itself is skipped.
+                                If String.Compare(IO.Path.GetFullPath(strFile), IO.Path.GetFullPath(strNew), True) = 0 Then
+                                    flgProceed = False
+                                Else
+                                    IO.File.Delete(strNew)
+                                    flgProceed = True
+                                End If
                             Case FileOp_typeOnDuplicate.rename
                                 strNew = FileOp_GetUniqueFileName(strNew)
                                 If strNew Is Nothing Then flgProceed = False Else flgProceed = True
@@ -351,8 +356,13 @@ Partial Public Class FileManager
                             Case FileOp_typeOnDuplicate.overwrite
                                 ' The existing file is deleted before the move. If the move then
                                 ' fails, the destination is gone and the count stays the same.
-                                IO.File.Delete(strNew)
-                                flgProceed = True
+                                ' A file moved onto itself is skipped.
+                                If String.Compare(IO.Path.GetFullPath(strFile), IO.Path.GetFullPath(strNew), True) = 0 Then
+                                    flgProceed = False
+                                Else
+                                    IO.File.Delete(strNew)
+                                    flgProceed = True
+                                End If
                             Case FileOp_typeOnDuplicate.rename
                                 strNew = FileOp_GetUniqueFileName(strNew)
                                 If strNew Is Nothing Then flgProceed = False Else flgProceed = True
@@ -458,8 +468,7 @@ Partial Public Class FileManager
             Dim arrFIs(cnt) As FileItem
             Dim ndx As Integer
             Dim fi As FileItem
-            For Each strKey As String In mFilteredKeys
-                fi = Item(strKey)
+            For Each fi In mFiles.Values
                 If PresData.a_EVBEVELType.File_IsType(fi.Path, filter) Then
                     arrFIs.SetValue(fi, ndx)
                     ndx += 1
@@ -488,9 +497,8 @@ Partial Public Class FileManager
 
     'is the file selected
     Public Function Selected_IsSelected(ByVal path As String) As Boolean
-        ' Keys are stored in lower case and Contains is case-sensitive, so only a lower-case path
-        ' matches.
-        Return mSelKeys.Contains(path)
+        ' Keys are stored in lower case, so the path is lowered before the look-up.
+        Return mSelKeys.Contains(path.ToLower)
     End Function
 
     'the selected file paths
@@ -978,10 +986,11 @@ Partial Public Class FileManager
 
             If udtThmUpdate = Type_thmUpdate.Update_Always _
                 Or (udtThmUpdate = Type_thmUpdate.Update_OnlyIfNoThmFile And Not flgThmFileExist) _
-                Or (udtThmUpdate = Type_thmUpdate.Update_IfDifferent And Not (flgThmFileLoad Or flgThmValidSize)) Then
+                Or (udtThmUpdate = Type_thmUpdate.Update_IfDifferent And Not (flgThmFileLoad And flgThmValidSize)) Then
 
                 Dim bmThm As Bitmap = objBM.bm_RenderToBitmap(thmSize, PresData.a_EVBEVELType.ViewTypes.CrossEye)
                 Call belleroLib.Bitmap_GDI.bm_SaveToFile(bmThm, thmFile, 50)
+                If bmThm IsNot Nothing Then bmThm.Dispose()
             End If
         Catch ex As Exception
 
