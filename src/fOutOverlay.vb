@@ -156,7 +156,10 @@ Public Class fOutOverlay
                             obj = Nothing
                     End Select
                     If Not obj Is Nothing Then
-                        panCOverlay.Controls.Clear()
+                        ' The editor being replaced is disposed, which also takes it off the panel.
+                        For i As Integer = panCOverlay.Controls.Count - 1 To 0 Step -1
+                            panCOverlay.Controls(i).Dispose()
+                        Next i
                         panCOverlay.Controls.Add(obj)
                         cbOverlays.SelectedItem = Value
                     End If
