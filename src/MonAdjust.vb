@@ -241,11 +241,14 @@ Public Class MonAdjust
             ' The writer opens the file only after Load has finished with it, so reading and
             ' writing never overlap.
             myWriter = New XmlTextWriter(aFile, Nothing)
-            myWriter.Formatting = Formatting.Indented
+            Try
+                myWriter.Formatting = Formatting.Indented
 
-            ' Write the XML document to file.
-            myXmlDocument.Save(myWriter)
-            myWriter.Close()
+                ' Write the XML document to file.
+                myXmlDocument.Save(myWriter)
+            Finally
+                myWriter.Close()
+            End Try
 
         Catch ex As Exception
             'do nothing
