@@ -121,11 +121,25 @@ Public Class LibraryTests
         fm.Sel_Add(Path.Combine(fm.Dir, "B.JPG"))
         fm.Sel_Invert()
         Assert.Equal("c.jpg,a.jps", Names(fm.Selected_Paths()))
+        Assert.True(fm.Selected_IsSelected(Path.Combine(fm.Dir, "A.JPS")))
         fm.Cur_SetTo_FirstLast(FileManager.Type_FileSet.Selected, FileManager.Type_FirstLast.Last)
         fm.Cur_SetTo_PreviousNext(FileManager.Type_FileSet.Selected, FileManager.Type_PreviousNext.NextItem)
         Assert.Equal("c.jpg", Path.GetFileName(fm.Cur_Path))
         fm.Cur_SetTo_PreviousNext(FileManager.Type_FileSet.Filtered, FileManager.Type_PreviousNext.Previous, False)
         Assert.Equal("", fm.Cur_Path)
+    End Sub
+
+    ' Overwrite onto the folder a file is in would delete the file before copying or moving it.
+    <Fact>
+    Public Sub Copy_and_move_with_overwrite_onto_their_own_folder_keep_the_file()
+        Dim dir As String = MakeFolder()
+        Dim a() As String = {Path.Combine(dir, "a.jps")}
+        Dim fm As New FileManager(dir), fm2 As New FileManager2(dir)
+        fm.FileOp_Copy(a, dir, FileManager.FileOp_typeOnDuplicate.overwrite)
+        fm.FileOp_Move(a, dir, FileManager.FileOp_typeOnDuplicate.overwrite)
+        fm2.FileOp_Copy(a, dir, FileManager2.FileOp_typeOnDuplicate.overwrite)
+        fm2.FileOp_Move(a, dir, FileManager2.FileOp_typeOnDuplicate.overwrite)
+        Assert.Equal(200, New FileInfo(a(0)).Length)
     End Sub
 
     Private Class Parent

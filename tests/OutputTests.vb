@@ -303,6 +303,18 @@ Public Class OutputTests
     End Sub
 
     <Fact>
+    Public Sub A_JPS_file_in_upper_case_is_a_card_too()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "outputtests_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(dir)
+        SavePair(Path.Combine(dir, "a.JPS"), 400, 150, Brushes.Blue, Brushes.Red, Imaging.ImageFormat.Jpeg)
+        SavePair(Path.Combine(dir, "b.jps"), 400, 150, Brushes.Blue, Brushes.Red, Imaging.ImageFormat.Jpeg)
+        Dim pm As New outPageManager
+        pm.LoadDir(dir)
+        Directory.Delete(dir, True)
+        Assert.Equal(2, pm.objCards.Count)
+    End Sub
+
+    <Fact>
     Public Sub Page_2_starts_with_the_card_after_page_1_and_cards_keep_their_margins()
         Dim pm As New outPageManager
         pm.bkgColor_Page = Color.White
@@ -481,6 +493,8 @@ Public Class OutputTests
         pic.alignment = ContentAlignment.MiddleCenter
         Dim eLbl As New cOverlay_Label(lbl), ePic As New cOverlay_Pic(pic)
         Assert.Equal(30D, Ctl(Of NumericUpDown)(eLbl, "oSize").Value)
+        Ctl(Of TextBox)(eLbl, "oText").Text = "X"
+        Assert.Equal("X", lbl.text)
         Assert.Equal(30.0F, lbl.font_size)
         Assert.Equal(ContentAlignment.BottomRight, lbl.TextAlign)
         Assert.Equal(mPic, Ctl(Of TextBox)(ePic, "oFile").Text)

@@ -254,6 +254,26 @@ Public Class PageLayoutTests
         End Using
     End Sub
 
+    ' OK with the left box emptied keeps the label where it was.
+    <Fact>
+    Public Sub OK_with_an_emptied_position_box_keeps_the_labels_place()
+        Using pm As PageManager = NewLayout(5, 1, 1, 1)
+            Dim p As Page_Prep = Prep(pm)
+            Layout(pm).Show()
+            Application.DoEvents()
+            Dim before As Point = p.PageLabel(1).Location
+            Ctl(Of TabControl)(p, "TabControl").SelectedTab = Ctl(Of TabPage)(p, "LabelTab")
+            OnDialog(Of Form)(Sub() Ctl(Of Button)(p, "PageEditText1Btn").PerformClick(),
+                Sub(dlg)
+                    Ctl(Of TextBox)(dlg, "zTitle").Text = "Header"
+                    Ctl(Of TextBox)(dlg, "zLeft").Text = ""
+                    Ctl(Of Button)(dlg, "btnOK").PerformClick()
+                End Sub, disposed:=False)
+            Assert.Equal("Header", p.PageLabel(1).Tag)
+            Assert.Equal(before, p.PageLabel(1).Location)
+        End Using
+    End Sub
+
     ' A print style is saved under its name in the settings file and listed and loaded by the next
     ' dialog; Save as new keeps the first and saves a numbered copy; Remove takes it off the list.
     <Fact>

@@ -300,6 +300,7 @@ Public Class SlideShowTests
         Assert.Equal(2, fm.Files_Count(Type_FileExt.StereoRL))
         fm.Sel_All()
         Assert.Equal(3, fm.Selected_FileItems.Length)
+        Assert.True(fm.Selected_IsSelected(Path.Combine(dir, "A.jps")))
 
         fm.Cur_SetTo_FirstLast(FileManager2.Type_FileSet.Filtered, FileManager2.Type_FirstLast.Last)
         fm.Cur_SetTo_PreviousNext(FileManager2.Type_FileSet.Filtered, FileManager2.Type_PreviousNext.NextItem)
