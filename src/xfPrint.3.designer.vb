@@ -1,4 +1,0 @@
-Partial Public Class xfPrint
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class xfPrint
-    Inherits System.Windows.Forms.Form
-
-End Class
