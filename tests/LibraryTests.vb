@@ -2,7 +2,7 @@ Imports System.Drawing.Imaging
 Imports belleroLib
 Imports PresData
 
-' Library controls and helpers (job 16): each hosted in a plain Form and worked through its own code.
+' Library controls and helpers: each hosted in a plain Form and worked through its own code.
 Public Class LibraryTests
     Implements IDisposable
 
