@@ -131,27 +131,26 @@ Public Class Bitmap_GDI
                 Dim width As Integer = CInt(Floor(bm.Width / 2))
 
                 'setup rects that represent the left and right views
-                Dim rect As Rectangle
+                Dim rcLeftView As Rectangle
                 ' Each half is Floor(Width / 2) wide, so an odd width drops the last column: 1001
                 ' pixels gives two 500-pixel views. A 1-pixel-wide image gives empty halves; Clone
                 ' then throws and the call returns False.
-                Dim rcLeft As Rectangle
+                Dim rcRightView As Rectangle
                 If IsRightLeft Then
-                    rcLeft = New Rectangle(0, 0, width, bm.Height)
-                    rect = New Rectangle(width, 0, width, bm.Height)
+                    rcRightView = New Rectangle(0, 0, width, bm.Height)
+                    rcLeftView = New Rectangle(width, 0, width, bm.Height)
                 Else
-                    rect = New Rectangle(0, 0, width, bm.Height)
-                    rcLeft = New Rectangle(width, 0, width, bm.Height)
+                    rcLeftView = New Rectangle(0, 0, width, bm.Height)
+                    rcRightView = New Rectangle(width, 0, width, bm.Height)
                 End If
 
                 'get stereo image from into the separate left/right views
-                Dim bmLeft As Bitmap = bm.Clone(rcLeft, bm.PixelFormat)
-                Dim bmRight As Bitmap = bm.Clone(rect, bm.PixelFormat)
-                ' The half taken by rect always becomes the Left view and the half taken by rcLeft
-                ' becomes the Right view, whatever the local names suggest. With IsRightLeft the
-                ' right half of the file is the left view; otherwise the left half is.
-                Load(bmRight, PresData.a_EVBEVELType.ViewLeftOrRight.Left)
-                Load(bmLeft, PresData.a_EVBEVELType.ViewLeftOrRight.Right)
+                Dim bmRightView As Bitmap = bm.Clone(rcRightView, bm.PixelFormat)
+                Dim bmLeftView As Bitmap = bm.Clone(rcLeftView, bm.PixelFormat)
+                ' With IsRightLeft the right half of the file is the left view; otherwise the left
+                ' half is.
+                Load(bmLeftView, PresData.a_EVBEVELType.ViewLeftOrRight.Left)
+                Load(bmRightView, PresData.a_EVBEVELType.ViewLeftOrRight.Right)
 
                 bm.Dispose()
 
@@ -185,22 +184,21 @@ Public Class Bitmap_GDI
                 'how big are the views
                 Dim width As Integer = CInt(Floor(StereoImageBM.Width / 2))
                 'setup rects that represent the left and right views
-                Dim rect As Rectangle
-                Dim rcLeft As Rectangle
+                Dim rcLeftView As Rectangle
+                Dim rcRightView As Rectangle
                 If IsRightLeft Then
-                    rcLeft = New Rectangle(0, 0, width, StereoImageBM.Height)
-                    rect = New Rectangle(width, 0, width, StereoImageBM.Height)
+                    rcRightView = New Rectangle(0, 0, width, StereoImageBM.Height)
+                    rcLeftView = New Rectangle(width, 0, width, StereoImageBM.Height)
                 Else
-                    rect = New Rectangle(0, 0, width, StereoImageBM.Height)
-                    rcLeft = New Rectangle(width, 0, width, StereoImageBM.Height)
+                    rcLeftView = New Rectangle(0, 0, width, StereoImageBM.Height)
+                    rcRightView = New Rectangle(width, 0, width, StereoImageBM.Height)
                 End If
 
                 'get stereo image from into the separate left/right views
-                Dim bmLeft As Bitmap = StereoImageBM.Clone(rcLeft, StereoImageBM.PixelFormat)
-                Dim bmRight As Bitmap = StereoImageBM.Clone(rect, StereoImageBM.PixelFormat)
-                ' As in LoadStereoFile, the rect half becomes the Left view.
-                Load(bmRight, PresData.a_EVBEVELType.ViewLeftOrRight.Left)
-                Load(bmLeft, PresData.a_EVBEVELType.ViewLeftOrRight.Right)
+                Dim bmRightView As Bitmap = StereoImageBM.Clone(rcRightView, StereoImageBM.PixelFormat)
+                Dim bmLeftView As Bitmap = StereoImageBM.Clone(rcLeftView, StereoImageBM.PixelFormat)
+                Load(bmLeftView, PresData.a_EVBEVELType.ViewLeftOrRight.Left)
+                Load(bmRightView, PresData.a_EVBEVELType.ViewLeftOrRight.Right)
                 Return True
             End If
         Catch ex As Exception
@@ -365,26 +363,26 @@ Public Class Bitmap_GDI
             Case PresData.a_EVBEVELType.ViewTypes.Parallel
                 'shift over to the left by one half the view width, render the
                 'left view, shift back over and render the right view
-                Dim dblHalfWidth As Single = CSng(gDest.VisibleClipBounds.Width / 4)
+                Dim quarterWidth As Single = gDest.VisibleClipBounds.Width / 4
                 ' The offset is a quarter of the clip width. Each view is drawn centred on the
                 ' origin, so -W/4 centres it in the left half and +W/2 moves it to the centre of
                 ' the right half. For 800 pixels the shifts are -200, +400, then -200, a net of
                 ' zero, so the caller's transform is left as it was.
-                gDest.TranslateTransform(-dblHalfWidth, 0)
+                gDest.TranslateTransform(-quarterWidth, 0)
                 flgResult = Bitmap_GDI.bm_RenderToGDI(Bitmap(PresData.a_EVBEVELType.ViewLeftOrRight.Left), gDest, RP)
-                gDest.TranslateTransform(2 * dblHalfWidth, 0)
+                gDest.TranslateTransform(2 * quarterWidth, 0)
                 flgResult = flgResult And Bitmap_GDI.bm_RenderToGDI(Bitmap(PresData.a_EVBEVELType.ViewLeftOrRight.Right), gDest, RP)
-                gDest.TranslateTransform(-dblHalfWidth, 0)
+                gDest.TranslateTransform(-quarterWidth, 0)
 
             Case PresData.a_EVBEVELType.ViewTypes.CrossEye
                 'same as parallel but swap the render order
-                Dim dblHalfWidth As Single = CSng(gDest.VisibleClipBounds.Width / 4)
+                Dim quarterWidth As Single = gDest.VisibleClipBounds.Width / 4
                 ' Same shifts as Parallel, but the right view goes in the left half.
-                gDest.TranslateTransform(-dblHalfWidth, 0)
+                gDest.TranslateTransform(-quarterWidth, 0)
                 flgResult = Bitmap_GDI.bm_RenderToGDI(Bitmap(PresData.a_EVBEVELType.ViewLeftOrRight.Right), gDest, RP)
-                gDest.TranslateTransform(2 * dblHalfWidth, 0)
+                gDest.TranslateTransform(2 * quarterWidth, 0)
                 flgResult = flgResult And Bitmap_GDI.bm_RenderToGDI(Bitmap(PresData.a_EVBEVELType.ViewLeftOrRight.Left), gDest, RP)
-                gDest.TranslateTransform(-dblHalfWidth, 0)
+                gDest.TranslateTransform(-quarterWidth, 0)
 
             Case PresData.a_EVBEVELType.ViewTypes.Anaglyph_RBGrey, PresData.a_EVBEVELType.ViewTypes.Anaglyph_RBColor, PresData.a_EVBEVELType.ViewTypes.Anaglyph_RBTrueColor
 
@@ -459,7 +457,7 @@ Public Class Bitmap_GDI
         Dim srcSize As SizeF = BoundingRect.Size
         Dim rcFit As Rectangle = GetRectFittedToDest(srcSize, destSize)
         Dim RP As Type_RenderProps = bm_GetRenderPropsDefault(New SizeF(rcFit.Width, rcFit.Height))
-        RP.Scale = New PointF(CSng(rcFit.Width / srcSize.Width), CSng(rcFit.Height / srcSize.Height))
+        RP.Scale = New PointF(rcFit.Width / srcSize.Width, rcFit.Height / srcSize.Height)
 
         Dim bm As New Bitmap(sz.Width, sz.Height)
         Dim flgResult As Boolean
@@ -520,8 +518,7 @@ Public Class Bitmap_GDI
 
         Dim rcClip As RectangleF
         If RP.flgVisibleClipNoCrop Then
-            Dim rcVisible As RectangleF = gDest.VisibleClipBounds
-            rcClip = New RectangleF(rcVisible.X, rcVisible.Y, rcVisible.Width, rcVisible.Height)
+            rcClip = gDest.VisibleClipBounds
         Else
             rcClip = RP.CropRect
         End If
@@ -549,8 +546,8 @@ Public Class Bitmap_GDI
         ' The image is drawn centred on the origin, the same centring PrepBoundingRect uses, so
         ' all transforms act relative to the image centre. Example: an 800x600 bitmap is drawn
         ' from (-400,-300).
-        Dim rcSrc As New Point(CInt(-bm.Width / 2), CInt(-bm.Height / 2))
-        gDest.DrawImageUnscaled(bm, rcSrc)
+        Dim ptTopLeft As New Point(CInt(-bm.Width / 2), CInt(-bm.Height / 2))
+        gDest.DrawImageUnscaled(bm, ptTopLeft)
 
         'restore graphics state
         gDest.Restore(st)
@@ -755,7 +752,7 @@ Public Class Bitmap_GDI
             If Not IO.Directory.Exists(destDir) Then Throw New Exception("Dest directory does not exist")
 
             ' One instance is reused for every file.
-            Dim BW_w As New Bitmap_GDI
+            Dim bmLoader As New Bitmap_GDI
             For Each srcFile As String In IO.Directory.GetFiles(srcDir)
                 ' Only .jps files are processed, matched without regard to case; other files are
                 ' ignored.
@@ -767,8 +764,8 @@ Public Class Bitmap_GDI
                     ' at quality 50. Existing thumbnails are skipped unless flgOverWriteExisting
                     ' is set.
                     If flgOverWriteExisting Or Not IO.File.Exists(thmFile) Then
-                        If BW_w.Load(srcFile, True) Then
-                            Dim bm As Bitmap = BW_w.bm_RenderToBitmap(thmSize, PresData.a_EVBEVELType.ViewTypes.CrossEye)
+                        If bmLoader.Load(srcFile, True) Then
+                            Dim bm As Bitmap = bmLoader.bm_RenderToBitmap(thmSize, PresData.a_EVBEVELType.ViewTypes.CrossEye)
                             bm_SaveToFile(bm, thmFile, 50)
                             If bm IsNot Nothing Then bm.Dispose()
                         End If
