@@ -516,7 +516,7 @@ Namespace _Imaging
             Dim factor As Double = (100 + nContrast) / 100
             factor *= factor
 
-            Dim R(255) As Byte
+            Dim gammaTable(255) As Byte
 
             Dim x, y As Integer
 
@@ -527,7 +527,7 @@ Namespace _Imaging
                     ' The table holds round(255 * (i / 255) ^ (1 / Gamma)). Example with Gamma 2:
                     ' i 64 gives about 127.75, plus 0.5 truncates to 128. 0 and 255 map to
                     ' themselves, and gamma above 1 brightens mid-tones.
-                    R(i) = CByte(Math.Min(255, CInt(Fix(255 * Math.Pow(i / 255.0, 1 / Gamma) + 0.5))))
+                    gammaTable(i) = CByte(Math.Min(255, CInt(Fix(255 * Math.Pow(i / 255.0, 1 / Gamma) + 0.5))))
                 Next
             End If
 
@@ -570,16 +570,16 @@ Namespace _Imaging
                     End If
 
                     If bContrast Then
-                        ' Each value goes back to the byte offset it was read from, so channel
-                        ' order is preserved whatever the local is called. Offset 0 is blue.
-                        Dim nPixelR As Integer = Marshal.ReadByte(Scan0, 0)
+                        ' Each value goes back to the byte offset it was read from. Offset 0 is
+                        ' blue.
+                        Dim nPixelB As Integer = Marshal.ReadByte(Scan0, 0)
                         Dim nPixelG As Integer = Marshal.ReadByte(Scan0, 1)
-                        Dim nPixelB As Integer = Marshal.ReadByte(Scan0, 2)
+                        Dim nPixelR As Integer = Marshal.ReadByte(Scan0, 2)
 
                         ' The formula is ((v / 255 - 0.5) * factor + 0.5) * 255, clamped to 0..255
                         ' and then truncated. Example with factor 2.25: v 100 gives 65.6, written
                         ' as 65; v 200 gives 290.6, clamped to 255.
-                        pixelF = nPixelB / 255.0
+                        pixelF = nPixelR / 255.0
                         pixelF -= 0.5
                         pixelF *= factor
                         pixelF += 0.5
@@ -605,7 +605,7 @@ Namespace _Imaging
                         End If
                         Marshal.WriteByte(Scan0, 1, CByte(Fix(pixelF)))
 
-                        pixelF = nPixelR / 255.0
+                        pixelF = nPixelB / 255.0
                         pixelF -= 0.5
                         pixelF *= factor
                         pixelF += 0.5
@@ -623,9 +623,9 @@ Namespace _Imaging
 
                         ' The lookup is indexed by the byte itself, so every value from 0 to 255
                         ' has an entry.
-                        Marshal.WriteByte(Scan0, 2, R(Marshal.ReadByte(Scan0, 2)))
-                        Marshal.WriteByte(Scan0, 1, R(Marshal.ReadByte(Scan0, 1)))
-                        Marshal.WriteByte(Scan0, 0, R(Marshal.ReadByte(Scan0, 0)))
+                        Marshal.WriteByte(Scan0, 2, gammaTable(Marshal.ReadByte(Scan0, 2)))
+                        Marshal.WriteByte(Scan0, 1, gammaTable(Marshal.ReadByte(Scan0, 1)))
+                        Marshal.WriteByte(Scan0, 0, gammaTable(Marshal.ReadByte(Scan0, 0)))
 
                     End If
 
@@ -659,13 +659,13 @@ Namespace _Imaging
             Dim Scan0 As System.IntPtr = bmData.Scan0
             Dim nPixel As Integer = 0
 
-            Dim xheight = b.Height
+            Dim rowCount = b.Height
             ' Each row is walked as Width * 3 independent bytes, so blue, green and red all get
             ' the same offset. The padding after them is skipped at the row end.
-            Dim xwidth = b.Width * 3
+            Dim rowBytes = b.Width * 3
 
-            For y = 0 To xheight - 1
-                For x = 0 To xwidth - 1
+            For y = 0 To rowCount - 1
+                For x = 0 To rowBytes - 1
                     nPixel = Marshal.ReadByte(Scan0, 0) + nBrightness
                     If nPixel < 0 Then
                         nPixel = 0
@@ -713,11 +713,11 @@ Namespace _Imaging
 
                 For x = 0 To b.Width - 1
 
-                    Dim nPixelR As Integer = Marshal.ReadByte(Scan0, 0)
+                    Dim nPixelB As Integer = Marshal.ReadByte(Scan0, 0)
                     Dim nPixelG As Integer = Marshal.ReadByte(Scan0, 1)
-                    Dim nPixelB As Integer = Marshal.ReadByte(Scan0, 2)
+                    Dim nPixelR As Integer = Marshal.ReadByte(Scan0, 2)
 
-                    pixel = nPixelB / 255.0
+                    pixel = nPixelR / 255.0
                     pixel -= 0.5
                     pixel *= factor
                     pixel += 0.5
@@ -744,7 +744,7 @@ Namespace _Imaging
                     End If
                     Marshal.WriteByte(Scan0, 1, CByte(Fix(pixel)))
 
-                    pixel = nPixelR / 255.0
+                    pixel = nPixelB / 255.0
                     pixel -= 0.5
                     pixel *= factor
                     pixel += 0.5
@@ -888,24 +888,22 @@ Namespace _Imaging
             Dim Scan0 As System.IntPtr = bmData.Scan0
 
 
-            Dim nVal As Byte
+            Dim pb As Byte
             Dim nOffset As Integer = stride - b.Width * 3
 
             For y = 0 To b.Height - 1
 
                 For x = 0 To b.Width - 1
                     ' All three bytes are read into locals before any write, so writing offset 0
-                    ' first does not change the inputs of the other two writes. pg holds offset 2,
-                    ' which is red, and pr holds offset 1, which is green, so each weight lands on
-                    ' the matching channel.
-                    nVal = Marshal.ReadByte(Scan0, 0)
-                    Dim pr As Byte = Marshal.ReadByte(Scan0, 1)
-                    Dim pg As Byte = Marshal.ReadByte(Scan0, 2)
+                    ' first does not change the inputs of the other two writes. Offset 0 is blue.
+                    pb = Marshal.ReadByte(Scan0, 0)
+                    Dim pg As Byte = Marshal.ReadByte(Scan0, 1)
+                    Dim pr As Byte = Marshal.ReadByte(Scan0, 2)
                     ' All three writes compute the same value, so the pixel ends with red = green
                     ' = blue.
-                    Marshal.WriteByte(Scan0, 0, CByte(Fix(0.299 * pg + 0.587 * pr + 0.114 * nVal)))
-                    Marshal.WriteByte(Scan0, 1, CByte(Fix(0.299 * pg + 0.587 * pr + 0.114 * nVal)))
-                    Marshal.WriteByte(Scan0, 2, CByte(Fix(0.299 * pg + 0.587 * pr + 0.114 * nVal)))
+                    Marshal.WriteByte(Scan0, 0, CByte(Fix(0.299 * pr + 0.587 * pg + 0.114 * pb)))
+                    Marshal.WriteByte(Scan0, 1, CByte(Fix(0.299 * pr + 0.587 * pg + 0.114 * pb)))
+                    Marshal.WriteByte(Scan0, 2, CByte(Fix(0.299 * pr + 0.587 * pg + 0.114 * pb)))
                     'y = 0.299r + 0.587g + 0.114b
                     Scan0 = Scan0 + 3
                 Next
