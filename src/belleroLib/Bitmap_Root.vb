@@ -384,8 +384,8 @@ Namespace belleroLib
 			If (srcSize.Width = 0) Or (srcSize.Height = 0) Then
 				minRelative = 1
 			Else
-				Dim scaleX As Double = CDbl(destSize.Width / srcSize.Width)
-				Dim scaleY As Double = CDbl(destSize.Height / srcSize.Height)
+				Dim scaleX As Double = destSize.Width / srcSize.Width
+				Dim scaleY As Double = destSize.Height / srcSize.Height
 				minRelative = IIf(scaleX < scaleY, scaleX, scaleY)
 			End If
 
@@ -407,8 +407,8 @@ Namespace belleroLib
 			If (srcSize.Width = 0) Or (srcSize.Height = 0) Then
 				minRelative = 1
 			Else
-				Dim scaleX As Double = CDbl(destSize.Width / srcSize.Width)
-				Dim scaleY As Double = CDbl(destSize.Height / srcSize.Height)
+				Dim scaleX As Double = destSize.Width / srcSize.Width
+				Dim scaleY As Double = destSize.Height / srcSize.Height
 				minRelative = IIf(scaleX < scaleY, scaleX, scaleY)
 			End If
 
@@ -529,8 +529,8 @@ Namespace belleroLib
 			Dim bmNew As New Bitmap(bmSize.Width, bmSize.Height)
 			Dim g As Graphics = Graphics.FromImage(bmNew)
 
-			Dim penLines As Color = Color.BlueViolet
-			Dim bkLines As Color = Color.GhostWhite
+			Dim lineColor As Color = Color.BlueViolet
+			Dim titleColor As Color = Color.GhostWhite
 			Dim bkField As Color = Color.Beige
 
 			Dim brColors As SolidBrush = New SolidBrush(Color.Black)
@@ -544,14 +544,14 @@ Namespace belleroLib
 
 			g.Clear(bkField)
 
-			bmAlign_DrawLines(g, penLines)
+			bmAlign_DrawLines(g, lineColor)
 
 			' The black panel covers the central 80%, including the centre square left by
 			' bmAlign_DrawLines.
 			g.FillRectangle(brColors, New RectangleF(10 * OneBMWidth, 10 * OneBMHeight, 80 * OneBMWidth, 80 * OneBMHeight))
 			' The brush is recoloured after the panel fill, so the title text is drawn in
 			' GhostWhite on black.
-			brColors.Color = bkLines
+			brColors.Color = titleColor
 
 			Dim spacing As Integer = 2
 			Dim rect As New RectangleF()
@@ -615,7 +615,7 @@ Namespace belleroLib
 
 		Private Shared Sub bmAlign_DrawColorGrad(ByVal g As Graphics, ByVal gradRect As RectangleF, ByVal AsHorizontal As Boolean)
 			' The upper bound of 1 gives two colours, the count LinearColors takes.
-			Dim gradSolors(1) As Color
+			Dim gradColors(1) As Color
 			Dim gradSep As Single
 
 			Dim br As LinearGradientBrush
@@ -633,9 +633,9 @@ Namespace belleroLib
 			End If
 			g.FillRectangle(br, gradRect)
 
-			gradSolors(0) = Color.Yellow
-			gradSolors(1) = Color.Green
-			br.LinearColors = gradSolors
+			gradColors(0) = Color.Yellow
+			gradColors(1) = Color.Green
+			br.LinearColors = gradColors
 			If AsHorizontal Then
 				gradRect.X = gradRect.X + gradSep
 			Else
@@ -643,9 +643,9 @@ Namespace belleroLib
 			End If
 			g.FillRectangle(br, gradRect)
 
-			gradSolors(0) = Color.Green
-			gradSolors(1) = Color.Cyan
-			br.LinearColors = gradSolors
+			gradColors(0) = Color.Green
+			gradColors(1) = Color.Cyan
+			br.LinearColors = gradColors
 			If AsHorizontal Then
 				gradRect.X = gradRect.X + gradSep
 			Else
@@ -653,9 +653,9 @@ Namespace belleroLib
 			End If
 			g.FillRectangle(br, gradRect)
 
-			gradSolors(0) = Color.Cyan
-			gradSolors(1) = Color.Blue
-			br.LinearColors = gradSolors
+			gradColors(0) = Color.Cyan
+			gradColors(1) = Color.Blue
+			br.LinearColors = gradColors
 			If AsHorizontal Then
 				gradRect.X = gradRect.X + gradSep
 			Else
@@ -663,9 +663,9 @@ Namespace belleroLib
 			End If
 			g.FillRectangle(br, gradRect)
 
-			gradSolors(0) = Color.Blue
-			gradSolors(1) = Color.Magenta
-			br.LinearColors = gradSolors
+			gradColors(0) = Color.Blue
+			gradColors(1) = Color.Magenta
+			br.LinearColors = gradColors
 			If AsHorizontal Then
 				gradRect.X = gradRect.X + gradSep
 			Else
