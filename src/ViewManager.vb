@@ -13,7 +13,7 @@ Public Class ViewManager
     Private mobjBM As New Bitmap_GDI
     Private mVPreview, mVMain, mVMon2, mVMon3 As View3D
 
-    Private WithEvents mDialogTimer As Windows.Forms.Timer
+    Private WithEvents mHideTimer As Windows.Forms.Timer
     Private mflgBMLoaded As Boolean
     Private mCurrentImgFile As String
 
@@ -51,13 +51,13 @@ Public Class ViewManager
 
         Dim iMon As Integer = 2
         Dim cntMon As Integer = Screen.AllScreens.Length
-        Dim rcX As Rectangle = Screen.PrimaryScreen.Bounds
+        Dim rcPrimary As Rectangle = Screen.PrimaryScreen.Bounds
         'Since 'SplitScreen' and 'Mirror Display' are not activated under Vista
         'use the second monitor as the third monitor
         For iScreen As Integer = 0 To (cntMon - 1)
             Dim rcScreen As Rectangle = Screen.AllScreens(iScreen).Bounds
             Dim flgTakeScreen As Boolean = True
-            Dim rTest As Rectangle = Rectangle.Intersect(rcX, rcScreen)
+            Dim rTest As Rectangle = Rectangle.Intersect(rcPrimary, rcScreen)
             flgTakeScreen = (rTest.Width = 0) Or (rTest.Height = 0)
 
             If flgTakeScreen Then
@@ -83,10 +83,10 @@ Public Class ViewManager
             End If
         Next
 
-        ' The timer is only created here. frmCursor starts it on mouse movement, and the tick
+        ' The timer is only created here. ShowCursorOn starts it on mouse movement, and the tick
         ' stops it again.
-        mDialogTimer = New Windows.Forms.Timer
-        mDialogTimer.Interval = 2000
+        mHideTimer = New Windows.Forms.Timer
+        mHideTimer.Interval = 2000
     End Sub
 
     Sub New()
@@ -257,11 +257,8 @@ Public Class ViewManager
                     ' The load size is the largest width and the largest height among main and the
                     ' active extra monitors, taken per axis. For example, main 1600x1200 and mon2
                     ' 1920x1080 give 1920x1200.
-                    Dim x As Integer = Max(szLoad.Width, .View_Size.Width)
-                    Dim y As Integer = Max(szLoad.Height, .View_Size.Height)
-
-                    szLoad.Width = x
-                    szLoad.Height = y
+                    szLoad.Width = Max(szLoad.Width, .View_Size.Width)
+                    szLoad.Height = Max(szLoad.Height, .View_Size.Height)
                 End If
             End With
         Next
@@ -435,10 +432,10 @@ Public Class ViewManager
         End Set
     End Property
 #Region " MouseMessages "
-    Private Sub mDialogTimer_Tick(ByVal sender As Object, _
-         ByVal e As System.EventArgs) Handles mDialogTimer.Tick
+    Private Sub mHideTimer_Tick(ByVal sender As Object, _
+         ByVal e As System.EventArgs) Handles mHideTimer.Tick
         ' This is only reached after a MouseMove3D handler has set MonWithCursor, because only
-        ' frmCursor enables the timer.
+        ' ShowCursorOn enables the timer.
         Dim fView3D As View3D = get_View3D(mudtProps.MonWithCursor)
 
         ' The toolbar and cursor stay visible while the mouse is over the toolbar of the monitor
@@ -448,7 +445,7 @@ Public Class ViewManager
             If mudtProps.flgActive_Cursor Then Cursor_SetVisible(False)
         End If
 
-        mDialogTimer.Stop()
+        mHideTimer.Stop()
     End Sub
 #End Region
 #Region " Events "
@@ -474,12 +471,11 @@ Public Class ViewManager
     ''' object.
     ''' </summary>
     Private Sub onChangedViewType(ByVal sender As View3D, ByVal vType As ViewTypes)
-        Dim mon As Type_Monitor = get_mon(sender)
-        RaiseEvent Changed_ViewType(mon, vType)
+        RaiseEvent Changed_ViewType(get_mon(sender), vType)
     End Sub
 #End Region
 #Region " MousMove3D events from mView3D object"
-    Private Sub frmCursor(ByVal v3D As View3D, ByVal frac3D As PointF)
+    Private Sub ShowCursorOn(ByVal v3D As View3D, ByVal frac3D As PointF)
         v3D.Cursor3D_loc = frac3D
 
         'Activate/Deactivate cursor
@@ -490,18 +486,18 @@ Public Class ViewManager
 
         ' Enabling a Forms timer that is already running does not restart it. The tick therefore
         ' comes 2000 ms after the first move since the last tick, not after the latest move.
-        mDialogTimer.Enabled = True
+        mHideTimer.Enabled = True
     End Sub
     ''' <summary>
     ''' Each MouseMove3D handler forwards the cursor to every view except its sender. The preview is
-    ''' set directly and never through frmCursor.
+    ''' set directly and never through ShowCursorOn.
     ''' </summary>
     Private Sub mVPreview_MouseMove3D(ByVal sender As View3D, ByVal frac3D As PointF)
 
         mudtProps.MonWithCursor = Type_Monitor.Preview
-        frmCursor(mVMain, frac3D)
-        frmCursor(mVMon2, frac3D)
-        frmCursor(mVMon3, frac3D)
+        ShowCursorOn(mVMain, frac3D)
+        ShowCursorOn(mVMon2, frac3D)
+        ShowCursorOn(mVMon3, frac3D)
     End Sub
     Private Sub mVMain_MouseMove3D(ByVal sender As View3D, ByVal frac3D As PointF)
 
@@ -509,21 +505,21 @@ Public Class ViewManager
         ' mVPreview exists only when preview_Init is set, so this guard keeps it from being
         ' touched without a preview control.
         If mudtProps.preview_Init Then mVPreview.Cursor3D_loc = frac3D
-        frmCursor(mVMon2, frac3D)
-        frmCursor(mVMon3, frac3D)
+        ShowCursorOn(mVMon2, frac3D)
+        ShowCursorOn(mVMon3, frac3D)
     End Sub
     Private Sub mVMon2_MouseMove3D(ByVal sender As View3D, ByVal frac3D As PointF)
 
         mudtProps.MonWithCursor = Type_Monitor.Second
         If mudtProps.preview_Init Then mVPreview.Cursor3D_loc = frac3D
-        frmCursor(mVMain, frac3D)
-        frmCursor(mVMon3, frac3D)
+        ShowCursorOn(mVMain, frac3D)
+        ShowCursorOn(mVMon3, frac3D)
     End Sub
     Private Sub mVMon3_MouseMove3D(ByVal sender As View3D, ByVal frac3D As PointF)
         mudtProps.MonWithCursor = Type_Monitor.Third
         If mudtProps.preview_Init Then mVPreview.Cursor3D_loc = frac3D
-        frmCursor(mVMain, frac3D)
-        frmCursor(mVMon2, frac3D)
+        ShowCursorOn(mVMain, frac3D)
+        ShowCursorOn(mVMon2, frac3D)
     End Sub
 #End Region
 
