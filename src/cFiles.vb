@@ -207,12 +207,12 @@ Public Class cFiles
     Public Sub f_select(ByVal displayIndex() As Integer)
         ListView.SelectedItems.Clear()
 
-        Dim intTemp As Integer
-        For Each intTemp In displayIndex
+        Dim ndx As Integer
+        For Each ndx In displayIndex
             ' Indices refer to the current sorted order of the items. An index out of range
             ' throws. Each selection raises SelectedIndexChanged, which pushes the selection to
             ' the file manager again.
-            ListView.Items(intTemp).Selected = True
+            ListView.Items(ndx).Selected = True
         Next
     End Sub
     Public Sub f_ChangeDir(ByVal path As String)
