@@ -191,7 +191,6 @@ Partial Public Class Page_Prep
     Private Function DataValidate() As Boolean
 
         'Page
-        Dim Editads As Integer = CType(zViewWidth.Text, Integer)
         ' The minimum view size is 10 hundredths, or 0.1 inch. The check only raises small values
         ' and never lowers large ones. Non-numeric text throws before any check, and decimal text
         ' such as "12.5" is rounded by the conversion.
@@ -529,7 +528,7 @@ Partial Public Class Page_Prep
             '    This assumes that the view port is part of teh card and can be no larger
             '    than the card.
             '------------------------------------------------------------------------
-            Dim DisplayScaleFactor As Single = CType(g.VisibleClipBounds.Height / pp_PageSize.Height, Single)
+            Dim DisplayScaleFactor As Single = g.VisibleClipBounds.Height / pp_PageSize.Height
 
             '----------------------------------------------------------------------
             '  Setup scale fact for displaying w/ proper scale factor
@@ -622,10 +621,10 @@ Partial Public Class Page_Prep
         '---------------------------------------------
         ' Save current graphics state so that we can restore after transformation
         '---------------------------------------------
-        Dim WhatToDrawNowState As GraphicsState
+        Dim savedState As GraphicsState
         ' The state is saved before translating so the offset for this card does not pile onto the
         ' offsets of earlier cards. Each Save here is matched by the Restore at the end.
-        WhatToDrawNowState = g.Save()
+        savedState = g.Save()
 
         '---------------------------------------------
         '  Figure out where to print card
@@ -647,14 +646,14 @@ Partial Public Class Page_Prep
         '  Translate Transform has absolute offset 
         '----------------------------------
         Dim CardLeft As Single
-        CardLeft = PageOrigin.X + CType(ColIndex * CardWidth, Integer)
+        CardLeft = PageOrigin.X + ColIndex * CardWidth
         Dim CardTop As Single
-        CardTop = PageOrigin.Y + CType(RowIndex * CardHeight, Integer)
+        CardTop = PageOrigin.Y + RowIndex * CardHeight
         g.TranslateTransform(CardLeft, CardTop)
         Page_DrawCard(g, RenderProps)
 
         '  Restore Graphics original state
-        g.Restore(WhatToDrawNowState)
+        g.Restore(savedState)
 
     End Sub
     '-------------------------------------------------------------------------
@@ -843,22 +842,22 @@ Partial Public Class Page_Prep
 
         '  Create an array of tiny dots
         'Scale to one inch
-        Dim plainsize As New Size(2, 1)
+        Dim inchSize As New Size(2, 1)
 
         ' The test bitmap covers 2 x 1 inches at the device resolution. At 96 dpi this is 192 x 96
         ' pixels.
-        Dim pixeimgsize As New Size(plainsize.Width * CType(g.DpiX, Integer), plainsize.Height * CType(g.DpiY, Integer))
-        Dim pixelimg As New Bitmap(pixeimgsize.Width, pixeimgsize.Height, g)
-        For x As Integer = 0 To pixeimgsize.Width - 1
-            For y As Integer = 0 To pixeimgsize.Height - 1
+        Dim pixelImgSize As New Size(inchSize.Width * CType(g.DpiX, Integer), inchSize.Height * CType(g.DpiY, Integer))
+        Dim pixelimg As New Bitmap(pixelImgSize.Width, pixelImgSize.Height, g)
+        For x As Integer = 0 To pixelImgSize.Width - 1
+            For y As Integer = 0 To pixelImgSize.Height - 1
                 'create box
                 If x < 10 Then
                     pixelimg.SetPixel(x, y, Color.Red)
                 ElseIf y < 10 Then
                     pixelimg.SetPixel(x, y, Color.Red)
-                ElseIf x > pixeimgsize.Width - 10 Then
+                ElseIf x > pixelImgSize.Width - 10 Then
                     pixelimg.SetPixel(x, y, Color.Red)
-                ElseIf y > pixeimgsize.Height - 10 Then
+                ElseIf y > pixelImgSize.Height - 10 Then
                     pixelimg.SetPixel(x, y, Color.Red)
                 End If
             Next y
@@ -873,10 +872,10 @@ Partial Public Class Page_Prep
         Dim TestBrush As New SolidBrush(Color.Blue)
         ' DPI values are printed twice at different offsets so their positions can be checked
         ' against the drawn box.
-        Dim TestPoint2 As String = "GraphicsObject  DpiX = " + g.DpiX.ToString + "   DpiY = " + g.DpiY.ToString
+        Dim dpiText As String = "GraphicsObject  DpiX = " + g.DpiX.ToString + "   DpiY = " + g.DpiY.ToString
 
-        g.DrawString(TestPoint2, TestDPIFont, TestBrush, 100, 350)
-        g.DrawString(TestPoint2, TestDPIFont, TestBrush, 50, 400)
+        g.DrawString(dpiText, TestDPIFont, TestBrush, 100, 350)
+        g.DrawString(dpiText, TestDPIFont, TestBrush, 50, 400)
     End Sub
 #End Region
 
