@@ -122,7 +122,6 @@ Partial Public Class Page_Prep
         '   We must account for both the rows and columns as well as the
         '   multiple copies of the data
         Dim NumSlides As Integer = pp_NumRows * pp_NumColumns
-        Dim NumCopies As Integer = pp_NumDataCopies
         ' The total already holds every copy; a page holds a full layout, the last one what is left.
         Return Math.Max(0, Math.Min(NumSlides, pp_NumSlidesTotal - (PageNum - 1) * NumSlides))
     End Function
@@ -161,7 +160,7 @@ Partial Public Class Page_Prep
             Return CInt(Me.PreviewPageNum.Value)
         End Get
         Set(ByVal Value As Integer)
-            Me.PreviewPageNum.Value = CDec(Value)
+            Me.PreviewPageNum.Value = Value
         End Set
     End Property
 
@@ -687,12 +686,9 @@ Partial Public Class Page_Prep
         ' SelectedItem is Nothing when the selection is cleared to index -1, so this handler
         ' relies on an item being selected.
         Dim RotationValue As String
-        Dim RotateEnum As System.Type
 
         '   Get the text of the value the user selected
         RotationValue = Me.imgRotateCBO.SelectedItem.ToString
-
-        RotateEnum = GetType(PresData.a_EVBEVELType.RF_RotateType)
 
         '   Mark the data dirty and update the preview screen
         DataIsDirty = True
@@ -702,12 +698,9 @@ Partial Public Class Page_Prep
     Private Sub imgFlipCBO_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles imgFlipCBO.SelectedIndexChanged
         Dim FlipValue As String
-        Dim FlipEnum As System.Type
 
         '   Get the text of the value the user selected
         FlipValue = Me.imgFlipCBO.SelectedItem.ToString
-
-        FlipEnum = GetType(PresData.a_EVBEVELType.RF_FlipType)
 
         '   Mark the data dirty and update the preview screen
         DataIsDirty = True
@@ -993,10 +986,10 @@ Partial Public Class Page_Prep
 
     '   Takes the current values in the Value portion of a label and copies
     '   them to the FormLabel control.
-    Private Sub CardPageLabel_TextPrep(ByRef text As Label, ByVal value As Label)
+    Private Sub CardPageLabel_TextPrep(ByRef mockup As Label, ByVal value As Label)
         ' The mockup text comes from the label's Tag, not its Text. Every label passed in here
         ' must therefore carry a non-Nothing Tag.
-        With text
+        With mockup
             '   Copy the text values that can be changed during End User operation
             .Enabled = True
             .Text = value.Tag.ToString
@@ -1057,7 +1050,7 @@ Partial Public Class Page_Prep
     Private Function zValidateAsDigit( _
     ByRef e As System.Windows.Forms.KeyPressEventArgs) As Boolean
         '   The numbers 48-57 are digits 0-9, Asc(8) indicates a backspace
-        If e.KeyChar = Convert.ToChar(8) Or Char.IsDigit(e.KeyChar) Then
+        If e.KeyChar = ControlChars.Back Or Char.IsDigit(e.KeyChar) Then
             Return True
         End If
         ' Marking the key handled keeps it out of the textbox. Backspace is let through above so
@@ -1072,7 +1065,7 @@ Partial Public Class Page_Prep
     Private Function zValidateAsDigit( _
     ByVal c As Char) As Boolean
         '   The numbers 48-57 are digits 0-9, Asc(8) indicates a backspace
-        If c = Convert.ToChar(8) Or Char.IsDigit(c) Then
+        If c = ControlChars.Back Or Char.IsDigit(c) Then
             Return True
         End If
         Return False
