@@ -47,7 +47,7 @@ Public Class SlideShow3DP
 
     Private WithEvents mLicense As bellero_License  'Program Registration Codes/options
 
-    Private mColorDialog As Color = Color.Tan       'Dialog backColor
+    Private mDialogBackColor As Color = Color.Tan       'Dialog backColor
 
     ''' <summary>
     ''' This is copied from the tool strip's active view types and decides which entries the view
@@ -463,9 +463,9 @@ Public Class SlideShow3DP
         ElseIf Not String.Equals(file, mudtProps.curViewFile) Then
 
             'Display status
-            Dim blnFullScreen As Boolean = Not mobjVM.mon_Visible(Type_Monitor.Main)
+            Dim blnMainHidden As Boolean = Not mobjVM.mon_Visible(Type_Monitor.Main)
             ' The wait cursor is shown during the load only when the Main view is not visible.
-            If blnFullScreen Then
+            If blnMainHidden Then
                 'Do not use ticking mouse cursor in fullscreen mode
                 Me.Cursor = Cursors.WaitCursor  'disable ticking mouse cursors
             End If
@@ -511,7 +511,7 @@ Public Class SlideShow3DP
             End Try
 
             'Crossover time for timer
-            If blnFullScreen Then
+            If blnMainHidden Then
                 Me.Cursor = Cursors.Default              'enable ticking mouse cursors
             End If
             mShowTimer.Enabled = blnTimerEnabled
@@ -705,8 +705,7 @@ Public Class SlideShow3DP
         Dim dlg As New FolderBrowserDialog
         dlg.ShowNewFolderButton = False
         dlg.SelectedPath = mobjFM.Dir
-        Dim dlgrtrn As DialogResult = dlg.ShowDialog()
-        If dlgrtrn = DialogResult.OK Then
+        If dlg.ShowDialog() = DialogResult.OK Then
             ' The comparison ignores case, so choosing the same folder again does not reload it.
             If String.Compare(dlg.SelectedPath, mobjFM.Dir, True) <> 0 Then
                 'Make new directory current, get first image file
@@ -786,9 +785,9 @@ Public Class SlideShow3DP
         Dim dlg As New fTiming()
 
         'load settings to dialog
-        dlg.BackColor = mColorDialog
+        dlg.BackColor = mDialogBackColor
         ' NumericUpDown.Value is a Decimal; 7000 ms shows as 7.
-        dlg.TimingUpDown.Value = CType(CInt(mudtProps.Timing / 1000), Decimal)
+        dlg.TimingUpDown.Value = CInt(mudtProps.Timing / 1000)
 
         'show dialog and get results
         If dlg.ShowDialog = DialogResult.OK Then

@@ -366,22 +366,22 @@ Public Class SlideShow3DPv43
         ElseIf index <> Me.mudtProps.CurIndex Then
             ' True when the Main monitor display is not visible. The wait cursor is only shown
             ' then.
-            Dim fMonVis As Boolean = Not (Me.mobjVM.mon_Visible(PresData.a_EVBEVELType.Type_Monitor.Main))
-            If fMonVis = True Then Me.Cursor = Cursors.WaitCursor
+            Dim fMainHidden As Boolean = Not (Me.mobjVM.mon_Visible(PresData.a_EVBEVELType.Type_Monitor.Main))
+            If fMainHidden = True Then Me.Cursor = Cursors.WaitCursor
             ' The timer's prior state is saved and restored so a stopped show stays stopped.
             ' Re-enabling a Windows Forms timer restarts its interval, so the next slide's full
             ' delay counts from after this load.
-            Dim cT As Boolean = Me.mShowTimer.Enabled
+            Dim timerWasEnabled As Boolean = Me.mShowTimer.Enabled
             Me.mShowTimer.Enabled = False
             Try
                 Me.Slide_SetCurrent(index)
-                Dim fN As String = Me.mFiles(Me.mudtProps.CurIndex)
+                Dim file As String = Me.mFiles(Me.mudtProps.CurIndex)
                 ' Files of the StereoRL type hold the right view in the left half. Every other
                 ' file is loaded as left/right.
-                If PresData.a_EVBEVELType.File_IsType(fN, PresData.a_EVBEVELType.Type_FileExt.StereoRL) Then
-                    Me.mobjVM.imgLoadTwin(fN, True)
+                If PresData.a_EVBEVELType.File_IsType(file, PresData.a_EVBEVELType.Type_FileExt.StereoRL) Then
+                    Me.mobjVM.imgLoadTwin(file, True)
                 Else
-                    Me.mobjVM.imgLoadTwin(fN, False)
+                    Me.mobjVM.imgLoadTwin(file, False)
                 End If
                 Me.mobjVM.imgShow()
                 Dim sb As New System.Text.StringBuilder
@@ -393,8 +393,8 @@ Public Class SlideShow3DPv43
                 Me.Status_FileNum.Text = "Stereo File " & (Me.mudtProps.CurIndex + 1).ToString & " of " & Me.mudtProps.NumFiles.ToString
                 Me.Status_FileName.Text = "Cannot load:  " & Me.mFiles(Me.mudtProps.CurIndex) & "  (" & ex.Message & ")"
             End Try
-            If fMonVis = True Then Me.Cursor = Cursors.Default
-            Me.mShowTimer.Enabled = cT
+            If fMainHidden = True Then Me.Cursor = Cursors.Default
+            Me.mShowTimer.Enabled = timerWasEnabled
         End If
     End Sub
 
@@ -569,24 +569,22 @@ Public Class SlideShow3DPv43
 
 #Region "File/Settings Menu handlers"
     Private Sub mnuFile_Directory_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFile_Directory.Click
-        Dim mnui As New System.Windows.Forms.FolderBrowserDialog
-        mnui.ShowNewFolderButton = False
-        mnui.SelectedPath = Me.mDir
-        If mnui.ShowDialog() = DialogResult.OK Then
-            If String.Compare(mnui.SelectedPath, Me.mDir, True) <> 0 Then
-                Me.Dir = mnui.SelectedPath
+        Dim dlg As New System.Windows.Forms.FolderBrowserDialog
+        dlg.ShowNewFolderButton = False
+        dlg.SelectedPath = Me.mDir
+        If dlg.ShowDialog() = DialogResult.OK Then
+            If String.Compare(dlg.SelectedPath, Me.mDir, True) <> 0 Then
+                Me.Dir = dlg.SelectedPath
                 Me.Show_cmd(cShowToolBar.Type_ShowCmd.cmd_GoFirst)
             End If
         End If
-        mnui.Dispose()
+        dlg.Dispose()
     End Sub
     Private Sub mnuFile_SaveSettings_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFile_SaveSettings.Click
         If Me.State_Save() = True Then
-            Dim msg As String = "Settings saved."
-            Windows.Forms.MessageBox.Show(msg, "Note", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
+            Windows.Forms.MessageBox.Show("Settings saved.", "Note", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
         Else
-            Dim msg As String = "Problem with save, setting not saved."
-            Windows.Forms.MessageBox.Show(msg, "Note", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
+            Windows.Forms.MessageBox.Show("Problem with save, setting not saved.", "Note", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
 
         End If
     End Sub
@@ -647,10 +645,10 @@ Public Class SlideShow3DPv43
         Me.Show_StartStop()
     End Sub
 
-    Private mColorDialog As Color = System.Drawing.Color.Tan
+    Private mDialogBackColor As Color = System.Drawing.Color.Tan
     Private Sub mnuShow_Timing_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuShow_Timing.Click
         Dim ff As New StereoSlideShow.fTiming
-        ff.BackColor = Me.mColorDialog
+        ff.BackColor = Me.mDialogBackColor
         ' Converts the stored milliseconds to whole seconds for the dialog, so 5000 shows as 5.
         ff.TimingUpDown.Value = CInt(mudtProps.Timing / 1000)
         If ff.ShowDialog() = Windows.Forms.DialogResult.OK Then
