@@ -791,7 +791,7 @@ Partial Public Class FileManager
     Private Function System_Collections_IComparer_Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
         Dim x1 As FileItem = mFiles(x)
         Dim y1 As FileItem = mFiles(y)
-        Dim int As Integer
+        Dim result As Integer
         'folders always sorted to top
 
         If x1.IsFolder Xor y1.IsFolder Then
@@ -804,22 +804,22 @@ Partial Public Class FileManager
 
         Select Case mudtProps.SortOrder
             Case Type_SortOrder.Extension
-                int = String.Compare(IO.Path.GetExtension(x1.Path), IO.Path.GetExtension(y1.Path), True)
+                result = String.Compare(IO.Path.GetExtension(x1.Path), IO.Path.GetExtension(y1.Path), True)
             Case Type_SortOrder.FileDate
-                int = Date.Compare(x1.CShItem.LastWriteTime, y1.CShItem.LastWriteTime)
+                result = Date.Compare(x1.CShItem.LastWriteTime, y1.CShItem.LastWriteTime)
             Case Type_SortOrder.Name
-                int = String.Compare(x1.DisplayName, y1.DisplayName, True)
+                result = String.Compare(x1.DisplayName, y1.DisplayName, True)
             Case Type_SortOrder.Type
-                int = String.Compare(x1.CShItem.TypeName, y1.CShItem.TypeName, True)
+                result = String.Compare(x1.CShItem.TypeName, y1.CShItem.TypeName, True)
             Case Type_SortOrder.Size
-                int = x1.CShItem.Length.CompareTo(y1.CShItem.Length)
+                result = x1.CShItem.Length.CompareTo(y1.CShItem.Length)
             Case Else
                 ' Reached only for values outside Type_SortOrder.
-                int = x1.ToString.CompareTo(y1)
+                result = x1.ToString.CompareTo(y1)
         End Select
         ' Only the order within files, or within folders, is flipped by SortReversed.
-        If mudtProps.SortReversed Then int *= -1
-        Return int
+        If mudtProps.SortReversed Then result *= -1
+        Return result
     End Function
 
     Private Function FileSetKeys(ByVal FileSetType As Type_FileSet) As ArrayList
@@ -862,30 +862,30 @@ Partial Public Class FileManager
         Dim ndx As Integer = -1
         Dim arr As ArrayList = FileSetKeys(FileSet)
         'the index of the file key
-        Dim inti As Integer = arr.IndexOf(FI.Path.ToLower)
+        Dim ndxCurrent As Integer = arr.IndexOf(FI.Path.ToLower)
         'was it found?
-        If inti < 0 Then
+        If ndxCurrent < 0 Then
             'do nothing?
             ndx = -1
         ElseIf BeforeAfter = Type_BeforeAfter.Before Then
-            If inti = 0 Then
+            If ndxCurrent = 0 Then
                 If flgLoop Then
                     ndx = arr.Count - 1
                 Else
                     ndx = -1
                 End If
             Else
-                ndx = inti - 1
+                ndx = ndxCurrent - 1
             End If
         Else
-            If inti = arr.Count - 1 Then
+            If ndxCurrent = arr.Count - 1 Then
                 If flgLoop Then
                     ndx = 0
                 Else
                     ndx = -1
                 End If
             Else
-                ndx = inti + 1
+                ndx = ndxCurrent + 1
             End If
         End If
         'was the next found indexfound?
@@ -1008,14 +1008,14 @@ Partial Public Class FileManager
         ' C:\pics\a.jpg with root EVBEVEL thumbs gives EVBEVEL thumbs\C_\pics. Without the replacement,
         ' the drive-rooted path would make Combine drop the root folder.
         srcDir = srcDir.Replace(IO.Path.VolumeSeparatorChar, "_")
-        'path would be thumbnail folder 1 folder root + file dir with a_EVBEVELType.VolumeSeparatorChar replaces with a "_"
+        'path would be thumbnail folder 1 folder root + file dir with IO.Path.VolumeSeparatorChar replaces with a "_"
         Return IO.Path.Combine(thmsDirRoot, srcDir)
     End Function
     Public Shared Function Thm_File(ByVal srcFile As String, ByVal thmDir As String) As String
         Dim thmFile As String = IO.Path.Combine(thmDir, IO.Path.GetFileName(srcFile))
         'what's the file type
         If PresData.a_EVBEVELType.File_IsType(srcFile, PresData.a_EVBEVELType.Type_FileExt.StereoRL) Then
-            'we up rates with jps for this, unfortuanate type is a stereo pair, save output type as jpgs
+            'we up rates with jps for this, unfortuanate type is a stereo pair, save output type as .jps
             thmFile = IO.Path.ChangeExtension(thmFile, ".jps")
         ElseIf PresData.a_EVBEVELType.File_IsType(srcFile, PresData.a_EVBEVELType.Type_FileExt.Image) Then
             thmFile = IO.Path.ChangeExtension(thmFile, ".jpg")

@@ -221,8 +221,7 @@ NextPath:
     Refresh()
   End Sub
   Public Sub Refresh()
-    Dim si As CShItem = CShItem.GetCShItem(Me.Dir)
-    SetDir(si)
+    SetDir(CShItem.GetCShItem(Me.Dir))
   End Sub
 
   ''' -----------------------------------------------------------------------------
@@ -473,12 +472,12 @@ NextPath:
       'Files of this type that are not in the folder filter.
       Dim ndxMax As Integer = Files_Count(filter) - 1
       FIs = New CShItem(ndxMax) {}
-      For Each pPath As CShItem In mFiles.Values
-        If PresData.a_EVBEVELType.File_IsType(pPath.Path, filter) Then
-          FIs.SetValue(pPath, i)
+      For Each shItem As CShItem In mFiles.Values
+        If PresData.a_EVBEVELType.File_IsType(shItem.Path, filter) Then
+          FIs.SetValue(shItem, i)
           i += 1
         End If
-      Next pPath
+      Next shItem
     End If
     Return FIs
   End Function
@@ -743,11 +742,11 @@ NextPath:
       Optional ByVal flgLoop As Boolean = True)
     Dim curitem As CShItem = Cur_FileItem
 
-    Dim bboAfter As Type_BeforeAfter
+    Dim beforeAfter As Type_BeforeAfter
     If PrevNext = Type_PreviousNext.Previous Then
-      bboAfter = Type_BeforeAfter.Before
+      beforeAfter = Type_BeforeAfter.Before
     Else
-      bboAfter = Type_BeforeAfter.After
+      beforeAfter = Type_BeforeAfter.After
     End If
 
     ' Without a current file, the first file of the set is taken whichever direction was asked
@@ -757,7 +756,7 @@ NextPath:
     Else
       ' If the current file is not in the set, or the end is reached with flgLoop False, Nothing
       ' comes back and the current file is cleared.
-      Cur_FileItem = Sort_FileItem(FileSet, bboAfter, Cur_FileItem, flgLoop)
+      Cur_FileItem = Sort_FileItem(FileSet, beforeAfter, Cur_FileItem, flgLoop)
     End If
   End Sub
 
@@ -1078,7 +1077,7 @@ NextPath:
 
     Dim bm As belleroLib.Bitmap_GDI = New belleroLib.Bitmap_GDI
     Dim thmFile As String
-    Dim flgFileExists, flgThmSameRatio, flgMerge As Boolean
+    Dim flgFileExists, flgThmValidSize, flgThmLoaded As Boolean
 
     ' Every failure is swallowed, including a missing source. The caller then gets the Bitmap_GDI
     ' as constructed, with nothing loaded into it.
@@ -1094,32 +1093,32 @@ NextPath:
         ' thumbnail is ignored and the source is loaded instead.
         If (File.GetCreationTime(thmFile) > _
             File.GetCreationTime(srcFile)) Then
-          flgMerge = bm.Load_WithStereoAutoDetect(thmFile)
+          flgThmLoaded = bm.Load_WithStereoAutoDetect(thmFile)
         End If
       End If
 
       ' check size, same ratio
-      If (flgMerge) Then
+      If (flgThmLoaded) Then
         Dim thmCurSize As Rectangle = bm.BoundingRect
         ' The cached bitmap is kept when one side matches the requested size exactly and the other
         ' side is not larger. For a requested 300x150, a cached 300x120 or 280x150 is kept and a
         ' cached 200x100 is rejected.
         If (thmCurSize.Width = thmSize.Width) Then
-          If (thmCurSize.Height <= thmSize.Height) Then flgThmSameRatio = True
+          If (thmCurSize.Height <= thmSize.Height) Then flgThmValidSize = True
         ElseIf (thmCurSize.Height = thmSize.Height) AndAlso (thmCurSize.Width <= thmSize.Width) Then
-          flgThmSameRatio = True
+          flgThmValidSize = True
         End If
       End If
 
       ' create new thumbnail
-      If (flgMerge = False) Or (flgThmSameRatio = False) Then
+      If (flgThmLoaded = False) Or (flgThmValidSize = False) Then
         bm.Load_WithStereoAutoDetect(srcFile)
       End If
 
       ' save thumbNail
       If (udtThmUpdate = Type_thmUpdate.Update_Always) Or _
           ((udtThmUpdate = Type_thmUpdate.Update_OnlyIfNoThmFile) And (flgFileExists = False)) Or _
-          ((udtThmUpdate = Type_thmUpdate.Update_IfDifferent) And ((flgMerge And flgThmSameRatio) = False)) _
+          ((udtThmUpdate = Type_thmUpdate.Update_IfDifferent) And ((flgThmLoaded And flgThmValidSize) = False)) _
           Then
         Dim bmThm As Bitmap = bm.bm_RenderToBitmap(thmSize, PresData.a_EVBEVELType.ViewTypes.CrossEye)
         belleroLib.Bitmap_GDI.bm_SaveToFile(bmThm, thmFile, 50)
