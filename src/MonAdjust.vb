@@ -8,7 +8,7 @@ Imports System.Windows.Forms
 Public Class MonAdjust
 
 #Region "Structures"
-    Private Structure MonAjustProps
+    Private Structure MonAdjustProps
         Dim apMain As fAlign.Type_AlignProps
         Dim apMon2 As fAlign.Type_AlignProps
         Dim apMon3 As fAlign.Type_AlignProps
@@ -20,7 +20,7 @@ Public Class MonAdjust
     ''' Props taken when AlignMon starts. The DefaultView fields follow choices made in the dialog
     ''' and are applied when it closes.
     ''' </summary>
-    Private mudtProps As MonAjustProps
+    Private mudtProps As MonAdjustProps
 
     Private WithEvents mfAlign As fAlign
 #End Region
@@ -226,7 +226,6 @@ Public Class MonAdjust
     ''' </summary>
     Private Sub mfAlign__Save() Handles mfAlign.a_Save
         Dim myXmlDocument As New XmlDocument
-        Dim mc_ModuleName = "MonitorAdjust"
         Dim aFile = "SlideShow3DP.config"
 
         Try

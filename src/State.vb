@@ -232,14 +232,14 @@ Public Class State
         ' The key goes between double quotes as is; a key containing a double quote makes the
         ' XPath invalid and SelectSingleNode throws.
         Dim xAddStr As String = _
-         xNodeStr & "/add[@key=" & Chr(34) & key & Chr(34) & "]"
+         xNodeStr & "/add[@key=" & ControlChars.Quote & key & ControlChars.Quote & "]"
 
         Dim xNode As XmlNode = xDoc.DocumentElement.SelectSingleNode(xAddStr)
         ' Nothing means the entry or its value attribute is absent. An entry with value="" returns
         ' an empty string, which callers take as a real value.
         If xNode Is Nothing Then Return Nothing
         Try
-            xValue = CType(xNode.Attributes.GetNamedItem("value").Value, String)
+            xValue = xNode.Attributes.GetNamedItem("value").Value
         Catch e As Exception
             xValue = Nothing
         End Try
@@ -306,7 +306,7 @@ Public Class State
         Dim xNodeStr As String = _
          "/" & xDoc.DocumentElement.Name & "/" & sNode
         Dim xAddStr As String = _
-         xNodeStr & "/add[@key=" & Chr(34) & key & Chr(34) & "]"
+         xNodeStr & "/add[@key=" & ControlChars.Quote & key & ControlChars.Quote & "]"
 
         Dim xNode As XmlNode = xDoc.DocumentElement.SelectSingleNode(xAddStr)
         If xNode Is Nothing Then

@@ -99,7 +99,7 @@ Public Class StereoCursor
 		Return Loc2D
 	End Function
 
-	Private ReadOnly Property Cusor_BufferBM(ByVal LeftOrRight As ViewLeftOrRight) As Bitmap
+	Private ReadOnly Property Cursor_BufferBM(ByVal LeftOrRight As ViewLeftOrRight) As Bitmap
 		Get
 			Return Nothing
 		End Get

@@ -12,7 +12,7 @@ Public Class fHelp_Keyboard
 
 	End Sub
 
-    Private Sub fShowHelp_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub fHelp_Keyboard_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Init_ShowCodes()
     End Sub
 
