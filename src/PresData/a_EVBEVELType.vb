@@ -306,24 +306,24 @@ Public Class a_EVBEVELType
     Private Shared Function ViewNames() As String()
         ' Each name is stored at the index equal to its ViewTypes value, so ViewName and ViewType
         ' convert by plain indexing. Slots for numbers without a name stay Nothing.
-        Dim names(22) As String
-        names(0) = "None"
-        names(2) = "Left"
-        names(3) = "Right"
-        names(4) = "Parallel"
-        names(5) = "CrossEye"
-        names(7) = "Anaglyph RBGrey"
-        names(8) = "Anaglyph RBColor"
-        names(9) = "Anaglyph RBTrueColor"
-        names(10) = "Pengin in"
-        names(11) = "Pengin out"
-        names(12) = "OverUnder RL"
-        names(13) = "OverUnder LR"
-        names(15) = "Left mirrored"
-        names(16) = "Right mirrored"
-        names(20) = "Blank Black"
-        names(21) = "Blank White"
-        names(22) = "Blank BkgColor"
+        Dim names(ViewTypes.Blank_BkgColor) As String
+        names(ViewTypes.None) = "None"
+        names(ViewTypes.Left) = "Left"
+        names(ViewTypes.Right) = "Right"
+        names(ViewTypes.Parallel) = "Parallel"
+        names(ViewTypes.CrossEye) = "CrossEye"
+        names(ViewTypes.Anaglyph_RBGrey) = "Anaglyph RBGrey"
+        names(ViewTypes.Anaglyph_RBColor) = "Anaglyph RBColor"
+        names(ViewTypes.Anaglyph_RBTrueColor) = "Anaglyph RBTrueColor"
+        names(ViewTypes.PenginL) = "Pengin in"
+        names(ViewTypes.PenginR) = "Pengin out"
+        names(ViewTypes.OverUnderRL) = "OverUnder RL"
+        names(ViewTypes.OverUnderLR) = "OverUnder LR"
+        names(ViewTypes.LeftMirrored) = "Left mirrored"
+        names(ViewTypes.RightMirrored) = "Right mirrored"
+        names(ViewTypes.Blank_Black) = "Blank Black"
+        names(ViewTypes.Blank_White) = "Blank White"
+        names(ViewTypes.Blank_BkgColor) = "Blank BkgColor"
         Return names
     End Function
 
@@ -398,13 +398,11 @@ Public Class a_EVBEVELType
     End Function
 
     Public Shared Function ViewNamesForPreview() As String()
-        Dim names() As String = ViewNamesReducedSet()
-        Return names
+        Return ViewNamesReducedSet()
     End Function
 
     Public Shared Function ViewNamesForScene() As String()
-        Dim names() As String = ViewNamesReducedSet()
-        Return names
+        Return ViewNamesReducedSet()
     End Function
 
     Public Enum ViewAspectTypes
@@ -606,8 +604,7 @@ Public Class a_EVBEVELType
     End Sub
 
     Public Function CompNames() As Hashtable
-        Dim comps As Hashtable = mcolComps
-        Return comps
+        Return mcolComps
     End Function
 
     Public Function CompType(ByVal value As String) As CompTypes
