@@ -139,20 +139,20 @@ Public Class cViewType2
 
   Public Property vt_ActiveViewTypes() As a_EVBEVELType.ViewTypes()
     Get
-      Dim aerAct As a_EVBEVELType.ViewTypes() = New a_EVBEVELType.ViewTypes(mVTypes.Count - 1) {}
+      Dim activeTypes As a_EVBEVELType.ViewTypes() = New a_EVBEVELType.ViewTypes(mVTypes.Count - 1) {}
       Dim i As Integer = 0
 
       For Each vType As a_EVBEVELType.ViewTypes In mVTypes.Keys
         If CType(mVTypes(vType), ToolStripItem).Enabled Then
-          aerAct.SetValue(vType, i)
+          activeTypes.SetValue(vType, i)
           i = i + 1
         End If
       Next
 
       ' Trims to the enabled count: with nine entries and seven enabled, seven remain; none
       ' enabled gives an empty array.
-      ReDim Preserve aerAct(i - 1)
-      Return aerAct
+      ReDim Preserve activeTypes(i - 1)
+      Return activeTypes
     End Get
 
     Set(ByVal value As a_EVBEVELType.ViewTypes())

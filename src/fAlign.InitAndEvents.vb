@@ -146,8 +146,8 @@ Partial Public Class fAlign
     End Sub
 
     Private Sub Init_View_anaSelect(ByVal cb As ComboBox)
-        Dim mlst_viewAna As New ArrayList()
-        With mlst_viewAna
+        Dim anaglyphChoices As New ArrayList()
+        With anaglyphChoices
             ' The anaglyph radio starts tagged Anaglyph_RBColor; picking another entry here retags
             ' it.
             .Add(New NumNameValue(1, "anaglyph rbColor", PresData.a_EVBEVELType.ViewTypes.Anaglyph_RBColor))
@@ -155,7 +155,7 @@ Partial Public Class fAlign
             .Add(New NumNameValue(3, "anaglyph rbTrueColor", PresData.a_EVBEVELType.ViewTypes.Anaglyph_RBTrueColor))
         End With
 
-        cb.DataSource = mlst_viewAna
+        cb.DataSource = anaglyphChoices
         cb.DisplayMember = "Name"
         cb.ValueMember = "Value"
         ' The handler is added after binding, so the initial selection does not check the anaglyph
@@ -331,8 +331,8 @@ Partial Public Class fAlign
         ' Sibling controls are found by name, so each view tab page's controls must be named with
         ' the page name followed by "_right", "_left", "_mirror", "_anaglyph", "_crosseye" or
         ' "_parallel".
-        rbR = DirectCast(tp.Controls(CStr(tp.Name & "_right")), RadioButton)
-        rbL = DirectCast(tp.Controls(CStr(tp.Name & "_left")), RadioButton)
+        rbR = DirectCast(tp.Controls(tp.Name & "_right"), RadioButton)
+        rbL = DirectCast(tp.Controls(tp.Name & "_left"), RadioButton)
 
         If cb.Checked Then
             rbR.Tag = PresData.a_EVBEVELType.ViewTypes.RightMirrored
@@ -360,7 +360,7 @@ Partial Public Class fAlign
         cb = DirectCast(sender, ComboBox)
         tp = DirectCast(cb.Parent, TabPage)
         mon = CType(tp.Tag, Type_MonNum)
-        rbAna = DirectCast(tp.Controls(CStr(tp.Name & "_anaglyph")), RadioButton)
+        rbAna = DirectCast(tp.Controls(tp.Name & "_anaglyph"), RadioButton)
         vType = CType(cb.SelectedValue, PresData.a_EVBEVELType.ViewTypes)
 
         ' The tag must be set before the radio is checked, because checking it fires
@@ -500,7 +500,7 @@ Partial Public Class fAlign
         Dim props As Type_AlignProps
         Dim gb As GroupBox
         Dim rb As RadioButton
-        Dim clt As Control
+        Dim ctl As Control
 
         props = Me.AlignProps(MonNum)
         If props.AlignView <> view Then
@@ -515,9 +515,9 @@ Partial Public Class fAlign
                     Return False
             End Select
             mflgUpdate = False
-            For Each clt In gb.Controls
-                If TypeOf clt Is RadioButton Then
-                    rb = DirectCast(clt, RadioButton)
+            For Each ctl In gb.Controls
+                If TypeOf ctl Is RadioButton Then
+                    rb = DirectCast(ctl, RadioButton)
                     ' A radio is matched by comparing its tag, as an integer, with the view value.
                     If CInt(rb.Tag) = view Then rb.Checked = True
                 End If

@@ -205,7 +205,7 @@ Partial Public Class fAlign
         Return True
     End Function
 
-    Private Sub mon2_view_crossway_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Private Sub mon2_view_crosseye_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
             Handles mon2_view_crosseye.CheckedChanged
 
     End Sub

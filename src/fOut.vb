@@ -131,17 +131,17 @@ Public Class fOut
 
     Private Sub overlay_AddNew(ByVal overlayType As outOverlay.Type_Overlay)
         Dim overlay As outOverlay
-        Dim overlayName As String
+        Dim nameSuffix As String
         Dim flgOK As Boolean
 
         Select Case overlayType
             Case outOverlay.Type_Overlay.label
                 overlay = New outOverlay_Label
-                overlayName = "_Text"
+                nameSuffix = "_Text"
                 flgOK = True
             Case outOverlay.Type_Overlay.pic
                 overlay = New outOverlay_Pic
-                overlayName = "_Pic"
+                nameSuffix = "_Pic"
                 flgOK = True
             Case Else
                 Exit Sub
@@ -152,7 +152,7 @@ Public Class fOut
             ' "Overlay4_Text". The compare ignores case.
             For i As Integer = 1 To 1000     'find a unique overlay name
                 Dim flgUnique As Boolean = True
-                overlay.name = "Overlay" & (cbOverlays.Items.Count + i).ToString & overlayName
+                overlay.name = "Overlay" & (cbOverlays.Items.Count + i).ToString & nameSuffix
 
                 ' Starts at 1 to skip the placeholder.
                 For j As Integer = 1 To cbOverlays.Items.Count - 1

@@ -92,18 +92,18 @@ Public Class fOutOverlay
     End Property
     Public Property overlays() As outOverlay()
         Get
-            Dim lngLen As Integer
-            Dim lngRet() As outOverlay
+            Dim count As Integer
+            Dim result() As outOverlay
             Dim i As Integer
             ' Index 0 of cbOverlays is the "--- none ---" placeholder, so the result has Count - 1
             ' entries and combo item i + 1 goes to slot i. For example, 3 combo items give 2
             ' overlays.
-            lngLen = cbOverlays.Items.Count - 1
-            lngRet = Array.CreateInstance(GetType(outOverlay), lngLen)
-            For i = 0 To lngLen - 1
-                lngRet.SetValue(cbOverlays.Items.Item(i + 1), i)
+            count = cbOverlays.Items.Count - 1
+            result = Array.CreateInstance(GetType(outOverlay), count)
+            For i = 0 To count - 1
+                result.SetValue(cbOverlays.Items.Item(i + 1), i)
             Next
-            Return lngRet
+            Return result
         End Get
         Set(ByVal Value As outOverlay())
             mOverlays = Value
@@ -203,19 +203,19 @@ Public Class fOutOverlay
         Loop While i <= 1000
         ' If no free name is found within 1001 tries, nothing is added.
         If flgOk Then
-            Dim x As Boolean
+            Dim flgCreated As Boolean
             Select Case overlayType
                 Case outOverlay.Type_Overlay.label
                     obj = New outOverlay_Label(strName)
                     strType = "_Text"
-                    x = True
+                    flgCreated = True
                 Case outOverlay.Type_Overlay.pic
                     obj = New outOverlay_Pic()
                     strType = "_Pic"
-                    x = True
+                    flgCreated = True
             End Select
-            ' x stays False for any other type, so a Nothing obj is never used.
-            If x Then
+            ' flgCreated stays False for any other type, so a Nothing obj is never used.
+            If flgCreated Then
                 obj.name = strName & strType
                 cbOverlays.Items.Add(obj)
                 mobjView.overlay_add(obj)

@@ -55,7 +55,7 @@ Public Class FontComboBox
     ' parameters: g - Graphics object
     '             rect - item's rectangle
     '
-    Private Sub DrawSeperator(ByVal g As Graphics, ByVal rect As Rectangle)
+    Private Sub DrawSeparator(ByVal g As Graphics, ByVal rect As Rectangle)
         Dim Color As Color = ControlPaint.LightLight(Me.ForeColor)
         Using pen As New Pen(Color)
             g.DrawLine(pen, rect.X + 1, rect.Y + rect.Height - 3, rect.X + rect.Width - 2, rect.Y + rect.Height - 3)
@@ -182,7 +182,7 @@ Public Class FontComboBox
         e.DrawFocusRectangle()
 
         'Insert dividing line after the favourites
-        If (favourites.Count - 1 = e.Index) Then DrawSeperator(g, e.Bounds)
+        If (favourites.Count - 1 = e.Index) Then DrawSeparator(g, e.Bounds)
         brush.Dispose()
         If font IsNot defaultFont Then font.Dispose()
     End Sub ' OnDrawItem
