@@ -62,8 +62,8 @@ Partial Public Class outOverlay_Grid : Inherits outOverlay
         Dim objPen As New Pen(color)
         objPen.DashStyle = Drawing2D.DashStyle.Dot
 
-        Dim uNI As Integer = numIntervals.X
-        Dim vNI As Integer = numIntervals.Y
+        Dim numCols As Integer = numIntervals.X
+        Dim numRows As Integer = numIntervals.Y
 
         Dim StepSize As SizeF
         StepSize.Width = destRect.Width / numIntervals.X
@@ -71,12 +71,12 @@ Partial Public Class outOverlay_Grid : Inherits outOverlay
 
 
         Dim newPT As PointF
-        For u As Integer = 1 To vNI
-            newPT.Y = u * StepSize.Height + destRect.Top
+        For row As Integer = 1 To numRows
+            newPT.Y = row * StepSize.Height + destRect.Top
             g.DrawLine(objPen, destRect.Left, newPT.Y, destRect.Right, newPT.Y)
         Next
-        For v As Integer = 1 To uNI
-            newPT.X = v * StepSize.Width + destRect.Left
+        For col As Integer = 1 To numCols
+            newPT.X = col * StepSize.Width + destRect.Left
             g.DrawLine(objPen, newPT.X, destRect.Top, newPT.X, destRect.Bottom)
         Next
         objPen.Dispose()

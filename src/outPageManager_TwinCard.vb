@@ -59,10 +59,10 @@ Public Class outPageManager_TwinCard
 	''' <summary>
 	''' Screen DPI, read from a throwaway form's Graphics and used as the view render resolution.
 	''' </summary>
-	Private Function getDesplayResolution() As PointF
+	Private Function getDisplayResolution() As PointF
 		Dim frm As New Form
 		Dim g As Graphics = frm.CreateGraphics
-		getDesplayResolution = New PointF(g.DpiX, g.DpiY)
+		getDisplayResolution = New PointF(g.DpiX, g.DpiY)
 		g.Dispose()
 		frm.Dispose()
 	End Function
@@ -71,7 +71,7 @@ Public Class outPageManager_TwinCard
 	''' Default layout: a 5.82 x 3.92 in page holding two 5 x 1.5 in cards.
 	''' </summary>
 	Public Sub initLayout_AmazingCard()
-		Dim useCards As Integer
+		Dim numCol As Integer
 		Dim pageSize As SizeF
 		Dim pageMargin As out_Margin
 		Dim cardSize As SizeF
@@ -79,7 +79,7 @@ Public Class outPageManager_TwinCard
 		Dim spaceSize As SizeF
 		Dim viewResolution As PointF
 
-		useCards = 1
+		numCol = 1
 
 		pageSize = New SizeF(5.82!, 3.92!)
 		pageMargin = New out_Margin(0.365!, 0.0!, 0.04!, 0.04!)
@@ -89,11 +89,11 @@ Public Class outPageManager_TwinCard
 		' left before the page's top and bottom margins are taken out.
 		spaceSize = New SizeF(1.0!, pageSize.Height - 2 * cardSize.Height - pageMargin.top - pageMargin.bottom)
 
-		viewResolution = getDesplayResolution()
+		viewResolution = getDisplayResolution()
 
 		With Me.objPage
 			.render_Unit = GraphicsUnit.Inch
-			.init_Layout(pageSize, pageMargin, cardSize, useCards, spaceSize)
+			.init_Layout(pageSize, pageMargin, cardSize, numCol, spaceSize)
 		End With
 		With Me.objDefaultCard
 			' State_Reset clears every property, so the background colour is read first and
@@ -137,7 +137,7 @@ Public Class outPageManager_TwinCard
 	''' in after init_Layout.
 	''' </summary>
 	Public Sub initLayout_3DPixCard()
-		Dim useCards As Integer
+		Dim numCol As Integer
 		Dim pageSize As SizeF
 		Dim pageMargin As out_Margin
 		Dim cardSize, spaceSize As SizeF
@@ -145,7 +145,7 @@ Public Class outPageManager_TwinCard
 		Dim cardLayoutSize As SizeF
 		Dim viewResolution As PointF
 
-		useCards = 1
+		numCol = 1
 		pageSize = New SizeF(6.0!, 4.0!)
 		pageMargin = New out_Margin(0.5!, 0.5!, 0.05!, 0.05!)
 		cardLayoutSize = New SizeF(5.0!, 1.7!)
@@ -153,11 +153,11 @@ Public Class outPageManager_TwinCard
 		cardSize = New SizeF(5.0!, 1.75!)
 		cardMargin = New out_Margin(0, 0, 0, 0)
 
-		viewResolution = getDesplayResolution()
+		viewResolution = getDisplayResolution()
 
 		With Me.objPage
 			.render_Unit = GraphicsUnit.Inch
-			.init_Layout(pageSize, pageMargin, cardSize, useCards, spaceSize)
+			.init_Layout(pageSize, pageMargin, cardSize, numCol, spaceSize)
 			.layoutCellSize = cardLayoutSize
 		End With
 
