@@ -277,9 +277,9 @@ Public MustInherit Class outRoot
 		If Not margin.IsEmpty Then
 			' The margin rectangle is in local coordinates after the translation. It clips to the
 			' content area and moves the origin there.
-			Dim mRect As RectangleF = margin.ToRectF(destRect.Size)
-			g.SetClip(ClipPath(mRect), Drawing2D.CombineMode.Intersect)
-			g.TranslateTransform(mRect.Left, mRect.Top)
+			Dim marginRect As RectangleF = margin.ToRectF(destRect.Size)
+			g.SetClip(ClipPath(marginRect), Drawing2D.CombineMode.Intersect)
+			g.TranslateTransform(marginRect.Left, marginRect.Top)
 		End If
 
 		'rotateFlip stuff
@@ -329,7 +329,6 @@ Public MustInherit Class outRoot
 	''' </summary>
 	Private Sub Render_LayoutGrid(ByVal g As Graphics)
 		Dim sThis As String
-		Dim xDiff As Single
 
 		Dim clipOld As Region
 		Dim outRect As RectangleF
@@ -352,19 +351,18 @@ Public MustInherit Class outRoot
 			End If
 			Dim pLoc As PointF = outRect.Location
 			Dim pSize As SizeF = outRect.Size
-			Dim sizeSpace As SizeF = SizeF.Add(spaceSize, spaceSize)
+			Dim shrinkStep As SizeF = SizeF.Add(spaceSize, spaceSize)
 			Dim fnt As Font = System.Windows.Forms.Control.DefaultFont
 			Dim LabelOffset As New SizeF(spaceSize.Width / 4, -fnt.GetHeight(g) / 2)
 			' Each pass moves in 0.1 on every side and shrinks each axis by 0.2. The loop stops
 			' once either side is 0.1 or less.
 			While pSize.Width > spaceSize.Width And pSize.Height > spaceSize.Height
-				xDiff = pLoc.X
-				sThis = xDiff.ToString("0.#")
+				sThis = pLoc.X.ToString("0.#")
 
 				g.DrawRectangle(GridPen, pLoc.X, pLoc.Y, pSize.Width, pSize.Height)
 				g.DrawString(sThis, fnt, System.Drawing.Brushes.Black, PointF.Add(pLoc, LabelOffset))
 				pLoc = PointF.Add(pLoc, spaceSize)
-				pSize = SizeF.Subtract(pSize, sizeSpace)
+				pSize = SizeF.Subtract(pSize, shrinkStep)
 			End While
 
 			GridPen.Color = Color.Red
@@ -434,14 +432,14 @@ Public MustInherit Class outRoot
 								ByVal sNode As String, _
 								ByVal keyPrefix As String) Implements State.IState.State_Load
 
-		Dim inBkgColor As Color
+		Dim oldBkgColor As Color
 
 		With Me.moutProps
 			' The old colour is kept so BackColorChanged fires only on a real change.
-			inBkgColor = .bkgColor
+			oldBkgColor = .bkgColor
 			State.xml_LoadProp(.bkgColor, Color.Empty, keyPrefix & "bkgColor", sNode, xDoc)
 
-			If Not inBkgColor.Equals(.bkgColor) Then
+			If Not oldBkgColor.Equals(.bkgColor) Then
 				RaiseEvent BackColorChanged(Me, New EventArgs)
 			End If
 

@@ -437,7 +437,6 @@ Partial Public Class outView : Inherits outRoot
     ''' Draws in pixel page units inside a saved graphics state, after clearing to the back colour.
     ''' </summary>
     Private Overloads Sub Render(ByVal g As Graphics, ByVal destSize As SizeF)
-        Dim inchUnits As Boolean = g.PageUnit = GraphicsUnit.Inch
         Dim gs As GraphicsState = g.Save
         g.PageUnit = GraphicsUnit.Pixel
 
@@ -447,23 +446,23 @@ Partial Public Class outView : Inherits outRoot
             Dim destSizePx As Size = pixelSize(g.DpiX, g.DpiY)
             Dim RP As Type_RP = Render_GetRP_(srcRect, destSizePx)
             Dim halfW, halfH As Single
-            halfW = CSng(destSize.Width / 2)
-            halfH = CSng(destSize.Height / 2)
+            halfW = destSize.Width / 2
+            halfH = destSize.Height / 2
             Dim VT As ViewTypes = moutProps.view_Type
             g.Clear(Me.BackColor)
             Select Case VT
                 Case ViewTypes.Parallel, ViewTypes.CrossEye, ViewTypes.PenginL, ViewTypes.PenginR
                     ' Cross-eye swaps the pair, putting the right image on the left half. Parallel
                     ' and the mirrored types keep the left image on the left.
-                    Dim LR As Boolean = VT <> ViewTypes.CrossEye
+                    Dim leftFirst As Boolean = VT <> ViewTypes.CrossEye
                     ' Each half is centred at a quarter and three quarters of the width. Example:
                     ' width 800 gives centres at x 200 and 600, both at half the height.
-                    Dim halfW_10 As Single = CSng(halfW / 2.0F)
-                    Dim destCenterX As Single = halfW + halfW_10
+                    Dim leftCenterX As Single = halfW / 2.0F
+                    Dim rightCenterX As Single = halfW + leftCenterX
                     '------ Left
                     Dim RPLR As Bitmap_Root.Type_RenderProps
                     Dim vtLR As ViewTypes
-                    If LR Then
+                    If leftFirst Then
                         RPLR = RP.RP_Left
                         vtLR = ViewTypes.Left
                         ' The mirrored types flip one image horizontally: PenginL flips the left
@@ -475,9 +474,9 @@ Partial Public Class outView : Inherits outRoot
                         RPLR = RP.RP_Right
                         vtLR = ViewTypes.Right
                     End If
-                    Render(g, vtLR, RPLR, halfW_10, halfH)
+                    Render(g, vtLR, RPLR, leftCenterX, halfH)
                     '------ Right
-                    If LR Then
+                    If leftFirst Then
                         RPLR = RP.RP_Right
                         vtLR = ViewTypes.Right
                         If VT = ViewTypes.PenginR Then
@@ -487,7 +486,7 @@ Partial Public Class outView : Inherits outRoot
                         RPLR = RP.RP_Left
                         vtLR = ViewTypes.Left
                     End If
-                    Render(g, vtLR, RPLR, destCenterX, halfH)
+                    Render(g, vtLR, RPLR, rightCenterX, halfH)
                 ' Any other view type draws a single image centred in the view, using the left
                 ' render props.
                 Case Else
