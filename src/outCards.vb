@@ -28,11 +28,11 @@ Public Class outCards
         End Get
         Set(ByVal Value As outCard)
             ' Assignments at or past Count are silently ignored.
-            If index < Count Then List.Item(index) = CType(Value, outCard)
+            If index < Count Then List.Item(index) = Value
         End Set
     End Property
     Public Function Add(ByVal card As outCard) As Integer
-        Return List.Add(CType(card, outCard))
+        Return List.Add(card)
     End Function
 
 #End Region

@@ -226,7 +226,7 @@ Public Class outOverlay_Label
     ''' </summary>
     Public Overloads Shared Sub Render(ByVal g As Graphics, ByVal loc As PointF, ByVal str As String, ByVal font As Font, ByVal brush As Brush, ByVal format As StringFormat)
         Try
-            g.DrawString(str, font, brush, CType(loc, PointF), format)
+            g.DrawString(str, font, brush, loc, format)
         Catch ex As System.Exception
             ' invalid foreground color SHOULD be handled (see below) but just to make sure
         End Try
@@ -237,7 +237,7 @@ Public Class outOverlay_Label
     Public Overloads Shared Sub Render(ByVal g As Graphics, ByVal loc As PointF, ByVal str As String, ByVal font As Font, ByVal color As System.Drawing.Color)
         Dim sb As New SolidBrush(color)
         Try
-            g.DrawString(str, font, sb, CType(loc, PointF))
+            g.DrawString(str, font, sb, loc)
         Catch ex As Exception
             ' invalid foreground color
             '   if foreground color equals background color, 

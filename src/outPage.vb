@@ -74,18 +74,17 @@ Public Class outPage : Inherits outRoot
     Dim rect As RectangleF = pageMargin.ToRectF(pageSize)
 
     ' Then compute size of a card from pageSize, numCol/Row and cardSpacing
-    Dim iSz As SizeF = rect.Size
     ' Adding one spacing before dividing makes n cells plus n-1 gaps fill the inner rectangle.
     ' E.g. 580x470 inside, spacing 10, 2x3 gives (590/2-10, 480/3-10) = 285x150. NumCol and NumRow
     ' must be non-zero.
-    Dim cd As SizeF = iSz + cardSpacing ' get cell size, which includes spacing 
+    Dim cellSz As SizeF = rect.Size + cardSpacing ' get cell size, which includes spacing 
     ' then add factor in
-    cd.Width = cd.Width / NumCol
-    cd.Height = cd.Height / NumRow
+    cellSz.Width = cellSz.Width / NumCol
+    cellSz.Height = cellSz.Height / NumRow
     ' remove spacing from card size
-    cd -= cardSpacing
+    cellSz -= cardSpacing
     ' then set initial layout
-    init_Layout(pageSize, pageMargin, cd, NumCol, cardSpacing)
+    init_Layout(pageSize, pageMargin, cellSz, NumCol, cardSpacing)
   End Sub
   Sub init_Layout_FitCardSize(pageSize As SizeF, pageMargin As out_Margin, _
                               cardSize As SizeF, cardSpacing As SizeF)
@@ -257,7 +256,7 @@ Public Class outPage : Inherits outRoot
   End Sub
   ''' <summary> Load from passed outPage</summary>
   Public Overloads Sub State_Load(ByVal objPage As outPage)
-    MyBase.State_Load(CType(objPage, outRoot))
+    MyBase.State_Load(objPage)
   End Sub
   Public Overrides Sub State_Load(ByVal xDoc As System.Xml.XmlDocument, ByVal sNode As String, ByVal keyPrefix As String)
     MyBase.State_Load(xDoc, sNode, keyPrefix)

@@ -260,7 +260,7 @@ Public Class out_Margin
         Dim objSize As New SizeF(left + right, top + bottom)
         Dim objRet As New Rectangle
         With objRet
-            .Size = CType(outerSize - objSize.ToSize, Size)
+            .Size = outerSize - objSize.ToSize
             .Location = New Point(CInt(left), CInt(top))
         End With
         Return objRet
