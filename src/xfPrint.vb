@@ -81,9 +81,9 @@ Partial Public Class xfPrint
 		DataInitCBO()
 
 		' Page labels 1 and 2, then card labels 1 to 4, numbered as the edit modes are.
-		mudtProps.Labels = New Type_LabelEx() {LabelEx_Prep(1, PageTitleText1, PageEnableText1Chk), LabelEx_Prep(2, PageTitleText2, PageEnableText2Chk), _
-			LabelEx_Prep(3, crdTitleText1, crdEnableText1Chk), LabelEx_Prep(4, crdTitleText2, crdEnableText2Chk), _
-			LabelEx_Prep(5, crdTitleText3, crdEnableText3Chk), LabelEx_Prep(6, crdTitleText4, crdEnableText4Chk)}
+		mudtProps.Labels = New Type_LabelEx() {LabelEx_Prep(Type_EditTextMode.PageText1, PageTitleText1, PageEnableText1Chk), LabelEx_Prep(Type_EditTextMode.PageText2, PageTitleText2, PageEnableText2Chk), _
+			LabelEx_Prep(Type_EditTextMode.CardText1, crdTitleText1, crdEnableText1Chk), LabelEx_Prep(Type_EditTextMode.CardText2, crdTitleText2, crdEnableText2Chk), _
+			LabelEx_Prep(Type_EditTextMode.CardText3, crdTitleText3, crdEnableText3Chk), LabelEx_Prep(Type_EditTextMode.CardText4, crdTitleText4, crdEnableText4Chk)}
 
 		' Default layout in hundredths of an inch: three 7 x 3 inch cards down a letter page.
 		zNumRows.Value = 3 : zNumCols.Value = 1
@@ -128,17 +128,15 @@ Partial Public Class xfPrint
 			If mPrintType = Type_PrintType.PrintPreview Then
 				'  Make preview print, print from the first slide
 				.PagesTotal = 1
-				Dim it As Integer
-				Dim Copies As Integer
+				Dim numCells As Integer
 				Dim i As Integer
-				it = CInt(zNumRows.Value * zNumCols.Value)
-				Copies = CInt(DataCopy.Value)
+				numCells = CInt(zNumRows.Value * zNumCols.Value)
 				' One slide per cell. For example, 3 rows by 4 columns gives 12.
-				For i = 1 To it
+				For i = 1 To numCells
 					' have to scan it out to find the number of slides
 					' without actually cycling through them
 				Next i
-				.SlidesTotal = it
+				.SlidesTotal = numCells
 			Else
 				' All pages of the layout, or the range from the From page on.
 				.PagesTotal = CInt(PreviewPageTotal.Tag)
@@ -199,7 +197,7 @@ Partial Public Class xfPrint
 	Private Sub Page_Prep(ByRef g As Graphics)
 		Dim rectClip As RectangleF
 
-		Const DotsPerInch As Double = 0.01
+		Const InchesPerUnit As Double = 0.01
 		' The paper choice gives the page size in hundredths of an inch.
 		If RadioButton2.Checked Then mudtPageProps.PageSize = New Size(850, 1400) Else mudtPageProps.PageSize = New Size(850, 1100)
 		' Every z* text box is read as hundredths of an inch: on a printer one Display unit is
@@ -240,8 +238,8 @@ Partial Public Class xfPrint
 		sz = New Size
 		With sz
 			' Converts to device pixels. At 300 dpi, a width of 250 gives 300 * 250 * 0.01 = 750.
-			.Width = CInt(g.DpiX * CInt(zViewWidth.Text) * DotsPerInch)
-			.Height = CInt(g.DpiY * CInt(zViewHeight.Text) * DotsPerInch)
+			.Width = CInt(g.DpiX * CInt(zViewWidth.Text) * InchesPerUnit)
+			.Height = CInt(g.DpiY * CInt(zViewHeight.Text) * InchesPerUnit)
 		End With
 
 	End Sub
@@ -434,28 +432,28 @@ Partial Public Class xfPrint
 	Private Sub Page_DrawTest(ByRef g As Graphics)
 		'  TEST CODE: Draw Bitmap using DPI of Screen graphics
 
-		Dim size2500k As Size = New Size(2, 1)
+		Dim inchSize As Size = New Size(2, 1)
 		' The bitmap is 2 by 1 inches at the graphics DPI, so 300 dpi gives 600 by 300 pixels.
-		Dim size300k As Size = New Size(size2500k.Width * CInt(g.DpiX), size2500k.Height * CInt(g.DpiY))
-		Dim image300k As Bitmap = New Bitmap(size300k.Width, size300k.Height, g)
+		Dim pixelImgSize As Size = New Size(inchSize.Width * CInt(g.DpiX), inchSize.Height * CInt(g.DpiY))
+		Dim pixelimg As Bitmap = New Bitmap(pixelImgSize.Width, pixelImgSize.Height, g)
 		Dim x, y As Integer
 
-		For x = 0 To size300k.Width - 1
-			For y = 0 To size300k.Height - 1
+		For x = 0 To pixelImgSize.Width - 1
+			For y = 0 To pixelImgSize.Height - 1
 				' The left and top bands are 10 pixels wide, and the right and bottom bands are 9.
 				If x < 10 Then
-					image300k.SetPixel(x, y, Color.Red)
+					pixelimg.SetPixel(x, y, Color.Red)
 				ElseIf y < 10 Then
-					image300k.SetPixel(x, y, Color.Red)
-				ElseIf x > size300k.Width - 10 Then
-					image300k.SetPixel(x, y, Color.Red)
-				ElseIf y > size300k.Height - 10 Then
-					image300k.SetPixel(x, y, Color.Red)
+					pixelimg.SetPixel(x, y, Color.Red)
+				ElseIf x > pixelImgSize.Width - 10 Then
+					pixelimg.SetPixel(x, y, Color.Red)
+				ElseIf y > pixelImgSize.Height - 10 Then
+					pixelimg.SetPixel(x, y, Color.Red)
 				End If
 			Next y
 		Next x
 
-		g.DrawImageUnscaled(image300k, 100, 200)
+		g.DrawImageUnscaled(pixelimg, 100, 200)
 
 		' -- write to status bar DPI of graphics and printer driver
 
