@@ -144,7 +144,7 @@ Friend Class fPrintText
             ' The size comes from the font, so 8.25 shows as "Font 8.25pt", using the current
             ' culture's decimal separator.
             zFont.Text = "Font " & lValue.SizeInPoints.ToString & "pt"
-            lblFontName.Text = lValue.Name.ToString
+            lblFontName.Text = lValue.Name
         End Set
     End Property
     Public Property _ForeColor() As Color
@@ -176,7 +176,7 @@ Friend Class fPrintText
 
             zAlign_lbl.TextAlign = lValue
             ' The enum name is shown, for example "MiddleCenter".
-            zAlign_lbl.Text = DirectCast(zAlign_lbl.TextAlign, ContentAlignment).ToString
+            zAlign_lbl.Text = zAlign_lbl.TextAlign.ToString
         End Set
     End Property
     Public Property txtFormTitle() As String
