@@ -41,8 +41,7 @@ Public Class cFileProps
     gbImage.Enabled = mflgFile
     gbMetadata.Enabled = mflgFile
     If (mflgFile) Then
-      Dim odf As New FileInfo(sFile)
-      lblFile.Text = odf.FullName
+      lblFile.Text = New FileInfo(sFile).FullName
       ' Runs after the enable above, so image attributes stay off for existing files that are not
       ' images.
       If Not PresData.a_EVBEVELType.File_IsType(sFile, PresData.a_EVBEVELType.Type_FileExt.Image) Then

@@ -184,13 +184,11 @@ Partial Public Class cOut_Root
     End Sub
     Private Sub root_RotateFlip_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles root_RotateFlip.SelectedIndexChanged
         If mflgOut = False Then Exit Sub
-        Dim enum1 As Object = System.Enum.Parse(GetType(RotateFlipType), root_RotateFlip.SelectedItem.ToString)
-        mOut.RotateFlip = enum1
+        mOut.RotateFlip = System.Enum.Parse(GetType(RotateFlipType), root_RotateFlip.SelectedItem.ToString)
     End Sub
     Private Sub root_RenderUnit_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles root_RenderUnit.SelectedValueChanged
         If mflgOut = False Then Exit Sub
-        Dim enum1 As Object = System.Enum.Parse(GetType(GraphicsUnit), root_RenderUnit.SelectedItem.ToString)
-        mOut.render_Unit = enum1
+        mOut.render_Unit = System.Enum.Parse(GetType(GraphicsUnit), root_RenderUnit.SelectedItem.ToString)
     End Sub
     Private Sub root_RenderScaling_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles root_RenderScaling.ValueChanged
         If mflgOut = False Then Exit Sub

@@ -138,26 +138,20 @@ Public Class cOut_View
         'update value
         'avoids changing parent object if values were reset from backup
         If mflgOut Then
-            Dim tes As Object
-            tes = [Enum].Parse(GetType(PresData.a_EVBEVELType.ViewTypes), view_type.SelectedItem.ToString())
             ' The parsed enum is stored as its integer value.
-            mOut.view_Type = CInt(tes)
+            mOut.view_Type = CInt([Enum].Parse(GetType(PresData.a_EVBEVELType.ViewTypes), view_type.SelectedItem.ToString()))
         End If
     End Sub
 
     Private Sub view_leftRotateFlip_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles view_leftRotateFlip.SelectedValueChanged
         If mflgOut Then
-            Dim tes As Object
-            tes = [Enum].Parse(GetType(Drawing.RotateFlipType), view_leftRotateFlip.SelectedItem.ToString())
-            mOut.view_leftRotateFlip = CInt(tes)
+            mOut.view_leftRotateFlip = CInt([Enum].Parse(GetType(Drawing.RotateFlipType), view_leftRotateFlip.SelectedItem.ToString()))
         End If
     End Sub
 
     Private Sub view_rightRotateFlip_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles view_rightRotateFlip.SelectedValueChanged
         If mflgOut Then
-            Dim tes As Object
-            tes = [Enum].Parse(GetType(Drawing.RotateFlipType), view_rightRotateFlip.SelectedItem.ToString())
-            mOut.view_rightRotateFlip = CInt(tes)
+            mOut.view_rightRotateFlip = CInt([Enum].Parse(GetType(Drawing.RotateFlipType), view_rightRotateFlip.SelectedItem.ToString()))
         End If
     End Sub
 
@@ -201,8 +195,7 @@ Public Class cOut_View
 
     Private Sub view_interpolation_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles view_interpolation.SelectedValueChanged
         If mflgOut Then
-            Dim tes As Object = [Enum].Parse(GetType(Drawing.Drawing2D.InterpolationMode), view_interpolation.SelectedItem.ToString())
-            mOut.render_Interpolation = CInt(tes)
+            mOut.render_Interpolation = CInt([Enum].Parse(GetType(Drawing.Drawing2D.InterpolationMode), view_interpolation.SelectedItem.ToString()))
         End If
     End Sub
 
