@@ -225,35 +225,10 @@ Public Class MonAdjust
     ''' so it resolves against the current working directory. Any read or write failure is ignored.
     ''' </summary>
     Private Sub mfAlign__Save() Handles mfAlign.a_Save
-        Dim myXmlDocument As New XmlDocument
-        Dim aFile = "SlideShow3DP.config"
-
-        Try
-            If System.IO.File.Exists(aFile) Then
-                myXmlDocument.Load(aFile)
-            Else
-                myXmlDocument.LoadXml("<Configuration></Configuration>")
-            End If
-            mVManager.MonAdjust_Save(myXmlDocument)
-
-            Dim myWriter As XmlTextWriter
-            ' The writer opens the file only after Load has finished with it, so reading and
-            ' writing never overlap.
-            myWriter = New XmlTextWriter(aFile, Nothing)
-            Try
-                myWriter.Formatting = Formatting.Indented
-
-                ' Write the XML document to file.
-                myXmlDocument.Save(myWriter)
-            Finally
-                myWriter.Close()
-            End Try
-
-        Catch ex As Exception
-            'do nothing
-        End Try
-
-        If myXmlDocument IsNot Nothing Then myXmlDocument = Nothing
+        ' State.xml_Save loads the file (or starts an empty Configuration root), lets
+        ' MonAdjust_Save write into it, rewrites it indented and closes the writer even when the
+        ' write fails; a failure is ignored here.
+        State.xml_Save("SlideShow3DP.config", AddressOf mVManager.MonAdjust_Save)
     End Sub
 
     Private Sub mfAlign__MainVisible(ByVal AsVisible As Boolean) Handles mfAlign.a_MainVisible
