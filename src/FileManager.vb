@@ -101,6 +101,7 @@ Partial Public Class FileManager
     ''' </summary>
     Private mSelKeys As New ArrayList 'keys of filtered files after selecting or not (mSelected(Ndx)=true)
     Private WithEvents mWatcher As New System.IO.FileSystemWatcher()
+    Private mSync As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
     'current source directory and sort order
     Private msrcDir As FileItem
     'suppress events
@@ -224,10 +225,10 @@ Partial Public Class FileManager
         'set the source dir
         mudtProps.srcDir = FI.Path
         msrcDir = FI
-        'and the file watchers
+        'and the file watchers; My Computer is no file system folder, which the watcher refuses
         With mWatcher
-            .Path = FI.Path
-            .EnableRaisingEvents = True
+            If FI.CShItem.IsFileSystem Then .Path = FI.Path
+            .EnableRaisingEvents = FI.CShItem.IsFileSystem
         End With
         ' These are raised even during BeginUpdate, because mflgEvents gates only the selection
         ' and current-file events.
@@ -1085,10 +1086,11 @@ Partial Public Class FileManager
         Return mSelKeys
     End Function
     ''' <summary>
-    ''' FileSystemWatcher raises events on a worker thread unless SynchronizingObject is set, so the
-    ''' lists can change while the UI is reading them.
+    ''' FileSystemWatcher raises events on a worker thread, so they are posted on to the thread that
+    ''' made this object (sender mSync marks the posted call), which also reads the lists.
     ''' </summary>
     Private Sub mWatcher_OnChange(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs) Handles mWatcher.Changed, mWatcher.Created, mWatcher.Deleted
+        If mSync IsNot Nothing And sender IsNot mSync Then mSync.Post(Sub(o) mWatcher_OnChange(mSync, e), Nothing) : Exit Sub
         ' Temporary and lock files that editors create are ignored.
         If e.Name.StartsWith("~") Then Exit Sub
         If e.Name.EndsWith("tmp") Then Exit Sub

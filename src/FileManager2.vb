@@ -200,9 +200,10 @@ NextPath:
     With mudtProps
       .srcDir = item.Path
     End With
+    ' My Computer is no file system folder, which the watcher refuses, so it is not watched.
     With mWatcher
-      .Path = item.Path
-      .EnableRaisingEvents = True  ' watch is set with a path
+      If item.IsFileSystem Then .Path = item.Path
+      .EnableRaisingEvents = item.IsFileSystem  ' watch is set with a path
     End With
 
     ' These two events are raised even between BeginUpdate and EndUpdate.

@@ -142,6 +142,31 @@ Public Class LibraryTests
         Assert.Equal(200, New FileInfo(a(0)).Length)
     End Sub
 
+    ' The watcher's events reach the lists and the listeners on the thread that made the manager.
+    <Fact>
+    Public Sub A_file_made_in_the_watched_folder_is_listed_on_the_managers_thread()
+        Dim before As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
+        Try
+            Dim dir As String = MakeFolder()
+            Dim fm As New FileManager(dir), fm2 As New FileManager2(dir)
+            Dim threads As New List(Of Integer)
+            AddHandler fm.Change_FileNew, Sub(p) threads.Add(Threading.Thread.CurrentThread.ManagedThreadId)
+            AddHandler fm2.Change_FileNew, Sub(p) threads.Add(Threading.Thread.CurrentThread.ManagedThreadId)
+            File.WriteAllBytes(Path.Combine(dir, "f.jpg"), New Byte(9) {})
+            For i As Integer = 1 To 100
+                If threads.Count >= 2 Then Exit For
+                Threading.Thread.Sleep(50)
+                Application.DoEvents()
+            Next
+            Assert.Equal({Threading.Thread.CurrentThread.ManagedThreadId, Threading.Thread.CurrentThread.ManagedThreadId}, threads.ToArray())
+            Assert.Contains("f.jpg", Names(fm.Files_Paths()))
+            Assert.Contains("f.jpg", Names(fm2.Files_Paths()))
+        Finally
+            Threading.SynchronizationContext.SetSynchronizationContext(before)
+        End Try
+    End Sub
+
     Private Class Parent
         Implements fProp_iCtrlParent
         Public Dirty As New List(Of Boolean)
