@@ -89,7 +89,7 @@ Public Class fOut
 
     Public Property SelectedOverlay() As outOverlay
         Get
-            Return CType(cbOverlays.SelectedItem, outOverlay)
+            Return TryCast(cbOverlays.SelectedItem, outOverlay)
         End Get
         Set(ByVal Value As outOverlay)
             'Add a Control instance enabling display of, and interaction

@@ -135,7 +135,8 @@ Public Class fOutOverlay
     End Property
     Public Property SelectedOverlay() As outOverlay
         Get
-            Return cbOverlays.SelectedItem
+            ' The placeholder is no overlay and gives Nothing.
+            Return TryCast(cbOverlays.SelectedItem, outOverlay)
         End Get
         Set(ByVal Value As outOverlay)
             ' Nothing clears the edit panel and selects the placeholder.

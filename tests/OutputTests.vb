@@ -131,6 +131,7 @@ Public Class OutputTests
 
                 Ctl(Of Button)(dlg, "btnDelete").PerformClick()
                 Assert.Equal(1, cb.Items.Count)
+                Assert.Null(dlg.SelectedOverlay)    ' the placeholder
                 Assert.Equal(0, Diff(before, Shot(pan), New Rectangle(0, 0, 2 * w, h)))
                 dlg.Close()
             End Sub)
