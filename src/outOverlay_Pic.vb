@@ -110,13 +110,15 @@ Public Class outOverlay_Pic
         ' Image-type files go through Bitmap_GDI.Load_WithStereoAutoDetect; anything else uses the
         ' plain Bitmap path.
         If PresData.a_EVBEVELType.File_IsType(mudtProps.picFile, PresData.a_EVBEVELType.Type_FileExt.Image) Then
-            With New Bitmap_GDI
-                .Load_WithStereoAutoDetect(mudtProps.picFile)
-                RenderOverlay(g, destRect, .Bitmap)
-            End With
+            Using bm As New Bitmap_GDI
+                bm.Load_WithStereoAutoDetect(mudtProps.picFile)
+                RenderOverlay(g, destRect, bm.Bitmap)
+            End Using
         Else
             ' New Bitmap throws if the file is missing or is not a readable image.
-            RenderOverlay(g, destRect, New Bitmap(mudtProps.picFile))
+            Using bm As New Bitmap(mudtProps.picFile)
+                RenderOverlay(g, destRect, bm)
+            End Using
         End If
     End Sub
 
