@@ -630,17 +630,17 @@ Partial Public Class Page_Prep
         '  Figure out where to print card
         '---------------------------------------------
 
-        Dim PageOrigin As New Point(CType(zPageViewLeft.Text, Integer), CType(zPageViewTop.Text, Integer))
+        Dim PageOrigin As New Point(CType(Val(zPageViewLeft.Text), Integer), CType(Val(zPageViewTop.Text), Integer))
 
         '  Add card width and card separation
         'Adding/subtracting x,y,height, width in 1/100 inch.  100  = 1inch
         Dim CardWidth As Integer
         ' The column pitch is the card width plus the left gap, in hundredths of an inch. With
         ' width 250 and gap 25, column index 2 starts 550 units right of the page origin.
-        CardWidth = CType(zCardWidth.Text, Integer) + CType(zCardLeft.Text, Integer)
+        CardWidth = CType(Val(zCardWidth.Text), Integer) + CType(Val(zCardLeft.Text), Integer)
 
         Dim CardHeight As Integer
-        CardHeight = CType(zCardHeight.Text, Integer) + CType(zCardTop.Text, Integer)
+        CardHeight = CType(Val(zCardHeight.Text), Integer) + CType(Val(zCardTop.Text), Integer)
 
         '----------------------------------
         '  Translate Transform has absolute offset 
@@ -675,7 +675,7 @@ Partial Public Class Page_Prep
         '---------------------------------------------
         '  Setup clip rectangle for card
         Dim CardBoundingRect As New Rectangle(0, 0, _
-          CType(zCardWidth.Text, Integer), CType(zCardHeight.Text, Integer))
+          CType(Val(zCardWidth.Text), Integer), CType(Val(zCardHeight.Text), Integer))
         ' The clip is in the current, already translated coordinates, so the card always starts at
         ' (0, 0) local to where the caller placed it.
         g.SetClip(CardBoundingRect)
@@ -691,10 +691,10 @@ Partial Public Class Page_Prep
         '-------------------------------------
         If RenderProps.flgShowImages Then
             '  Setup clip rectangle for card
-            Dim ViewPortRect As New Rectangle(CType(zViewLeft.Text, Integer) _
-            , CType(zViewTop.Text, Integer) _
-            , CType(zViewWidth.Text, Integer) _
-            , CType(zViewHeight.Text, Integer))
+            Dim ViewPortRect As New Rectangle(CType(Val(zViewLeft.Text), Integer) _
+            , CType(Val(zViewTop.Text), Integer) _
+            , CType(Val(zViewWidth.Text), Integer) _
+            , CType(Val(zViewHeight.Text), Integer))
             ' SetClip replaces the card clip rather than intersecting it, so the view port
             ' rectangle alone limits the image drawing.
             g.SetClip(ViewPortRect)
@@ -702,14 +702,14 @@ Partial Public Class Page_Prep
             '------------------------------------
             '  Move origin to location for printing this card
             '------------------------------------
-            g.TranslateTransform(CType(zViewLeft.Text, Integer), CType(zViewTop.Text, Integer))
+            g.TranslateTransform(CType(Val(zViewLeft.Text), Integer), CType(Val(zViewTop.Text), Integer))
 
             '------------------------------------
             '  Actual picture, if it exists, is drawn offset from 
             '  viewport x/y offset.  Reset0 tehg image to 0 offset
             '  in case the view port has moved.
             '------------------------------------
-            g.TranslateTransform(-CType(zViewLeft.Text, Integer), -CType(zViewTop.Text, Integer))
+            g.TranslateTransform(-CType(Val(zViewLeft.Text), Integer), -CType(Val(zViewTop.Text), Integer))
         End If
 
         '-------------------------------
@@ -721,7 +721,7 @@ Partial Public Class Page_Prep
         ' The clip was reset just above, so a pen centred on the card edge is not cut down to its
         ' inner half.
         If crdBorderVisible.Checked Then
-            g.DrawRectangle(CardBorderPen, 0, 0, CType(zCardWidth.Text, Integer), CType(zCardHeight.Text, Integer))
+            g.DrawRectangle(CardBorderPen, 0, 0, CType(Val(zCardWidth.Text), Integer), CType(Val(zCardHeight.Text), Integer))
         End If
         If RenderProps.flgShowText Then Page_DrawLabels(g, RenderProps.flgShowTextAreas, Type_Label.prnCard)
 

@@ -170,10 +170,9 @@ Partial Public Class Page_Prep
             Dim udtPageSize As Size
 
             '   Get the size values from the textboxes
-            udtPageSize.Width = CInt(Me.zPageWidth.Text)
-            ' CInt throws InvalidCastException on empty or non-numeric text, so these textboxes
-            ' must hold digits.
-            udtPageSize.Height = CInt(Me.zPageHeight.Text)
+            ' Val reads a box the user is still typing in, where an emptied box counts as 0.
+            udtPageSize.Width = CInt(Val(Me.zPageWidth.Text))
+            udtPageSize.Height = CInt(Val(Me.zPageHeight.Text))
             '   If the width and height are both zero then the user hasn't said
             '   anything about the size of the page so we set the width of
             '   the page to include the view and the margins and the height of
@@ -181,12 +180,12 @@ Partial Public Class Page_Prep
             If udtPageSize.Width = 0 Then
                 ' A view 400 wide placed 50 from the left gives a page width of 500, with equal
                 ' margins on both sides.
-                udtPageSize.Width = CInt(Me.zPageViewWidth.Text) + (2 * CInt(Me.zPageViewLeft.Text))
+                udtPageSize.Width = CInt(Val(Me.zPageViewWidth.Text)) + (2 * CInt(Val(Me.zPageViewLeft.Text)))
             End If
             ' Height is checked separately from width, so a set width with a zero height still
             ' derives the height from the view.
             If udtPageSize.Height = 0 Then
-                udtPageSize.Height = CInt(Me.zPageViewHeight.Text) + (2 * CInt(Me.zPageViewTop.Text))
+                udtPageSize.Height = CInt(Val(Me.zPageViewHeight.Text)) + (2 * CInt(Val(Me.zPageViewTop.Text)))
             End If
 
             '   Then return them to the caller

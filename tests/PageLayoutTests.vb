@@ -205,10 +205,12 @@ Public Class PageLayoutTests
     End Sub
 
     ' Sizes are whole hundredths of an inch; anything else keeps the focus and marks the box itself.
+    ' Meanwhile the column spinner, which takes no focus, still redraws the preview.
     <Theory>
     <InlineData("zPageWidth", "")>
     <InlineData("zPageHeight", "12a")>
     <InlineData("zCardWidth", "-5")>
+    <InlineData("zCardHeight", "")>
     <InlineData("zViewWidth", " 40")>
     Public Sub A_wrong_size_is_refused_and_marked_on_its_own_box(ByVal box As String, ByVal text As String)
         Using pm As PageManager = NewLayout(5, 1, 1, 1)
@@ -218,6 +220,7 @@ Public Class PageLayoutTests
             Dim errors As ErrorProvider = CType(GetType(Page_Prep).GetProperty("ErrorProvider", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p), ErrorProvider)
             Dim tb As TextBox = Ctl(Of TextBox)(p, box)
             tb.Text = text
+            Ctl(Of NumericUpDown)(p, "zNumCols").Value = 2
             Assert.False(p.ValidateChildren())
             Assert.NotEqual("", errors.GetError(tb))
             Assert.Equal("", errors.GetError(Ctl(Of TextBox)(p, "zPageViewLeft")))
